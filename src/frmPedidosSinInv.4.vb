@@ -1,0 +1,516 @@
+Imports System.Data.SqlClient
+
+Partial Public Class frmPedidosSinInv
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Returns True only when the order and type match a row. If several rows match, each one
+    ''' overwrites the header and reloads both grids, so the last row wins.
+    ''' </summary>
+    Private Function TraerDatosPedido(Pedido1 As String, Tipo As String) As Boolean
+        On Error GoTo L0
+        TraerDatosPedido = False
+
+        Dim Sql As String = ""
+
+        Sql = " Select        "
+        Sql = Sql & " P.id_empresa,   "
+        Sql = Sql & " P.id_sucursal, S.Id_sucursal as Id_Suc, "
+        Sql = Sql & " Coalesce(P.concepto_gasto,'') concepto_gasto,"
+        Sql = Sql & " Pedido,       "
+        Sql = Sql & " Tipo,         "
+        Sql = Sql & " Fecha,        "
+        Sql = Sql & " proveedor,    "
+        Sql = Sql & " id_Cliente,   "
+        Sql = Sql & " Solicita,     "
+        Sql = Sql & " depto,        "
+        Sql = Sql & " P.Estatus,      "
+        Sql = Sql & " id_comprador, "
+        Sql = Sql & " observ1,      "
+        Sql = Sql & " observ2,      "
+        Sql = Sql & " formato,      "
+        Sql = Sql & " moneda,       "
+        Sql = Sql & " autonumsuc,   "
+        Sql = Sql & " P.fum,          "
+        Sql = Sql & " P.id_usuario,   "
+        Sql = Sql & " EstatusImp,   "
+        Sql = Sql & " centrogastos, "
+        Sql = Sql & " Articulos,    "
+        Sql = Sql & " RecArticulos, "
+        Sql = Sql & " Cantidad,     "
+        Sql = Sql & " RecCantidad,  "
+        Sql = Sql & " Subtotal,         "
+        Sql = Sql & " Total,"
+        Sql = Sql & " RecNeto,      "
+        Sql = Sql & " RecCosto,     "
+        Sql = Sql & " PedidoCombustible      "
+        Sql = Sql & " From Pedidos P Left join Gob_Rel_DirEmpSuc S on P.Id_Sucursal= S.id_sucursal and P.Id_Empresa=S.Id_Empresa "
+        Sql = Sql & " Where Pedido = @Pedido"
+        Sql = Sql & " And Tipo     = @Tipo"
+
+        Dim cmd As New SqlCommand(Sql, Glb_cnnServer)
+        cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido1))
+        ' A Nothing type is sent as an empty string rather than DBNull.
+        cmd.Parameters.AddWithValue("@Tipo", If(Tipo, ""))
+        Dim dr As SqlDataReader
+        dr = cmd.ExecuteReader
+        Dim rfolio As String
+        Dim i As Int32 = 0
+        If dr.HasRows Then
+            ' The handler is detached while fields are loaded, so setting the supplier code below
+            ' does not fire TxtCodProveedor_TextChanged. It is re-attached only after the loop.
+            RemoveHandler TxtCodProveedor.TextChanged, AddressOf TxtCodProveedor_TextChanged
+            Do While dr.Read
+                i = i + 1
+                ' Format yields a dd/MM/yyyy string that is converted back to a Date, so the
+                ' result depends on the current culture's date order.
+                DpFecha.Value = Format(dr("Fecha"), "dd/MM/yyyy")
+                Glb_Id_Empresa = Trim(dr("id_empresa"))
+                rfolio = dr("Id_Suc")
+                cboSuc.Text = rfolio
+                CmbDepartamento.SelectedText = Trim(dr("Depto"))
+                CmbDepartamento.Text = Trim(dr("Depto"))
+                cmbTipoPedido.Text = Trim(Tipo)
+                TxtPedido.Text = Trim(dr("Pedido"))
+                DpFecha.Value = Format(DpFecha.Value, "dd/MM/yyyy")
+                TxtCodProveedor.Text = Trim(dr("Proveedor"))
+
+                TxtNomProveedor.Text = TraeProveedor(Trim(dr("Proveedor")), "", Trim(dr("Tipo")))
+
+                CmbMoneda.Text = Trim(dr("Moneda"))
+                TxtEstatus.Text = Trim(dr("Estatus"))
+                TxtConcepto.Text = Trim(dr("Observ1"))
+                TxtRenglones.Text = FormatNumber(dr("cantidad"), 2)
+
+                TxtSubtotal.Text = IIf(dr("Total").ToString.Length = 0, "", FormatNumber(dr("Total"), 2))
+                TxtTotal.Text = FormatNumber(dr("Subtotal"), 2)
+
+                EstatusPedido = Trim(dr("Estatus"))
+
+                ' PedidoCombustible selects how totals are computed. It must be set here, before
+                ' the two grid loads, because both read RecalcularTotales. True uses
+                ' TotalesDetalleGasolina; anything else recalculates with TotalesDetalle.
+                If Trim(dr("PedidoCombustible")) = True Then
+                    RecalcularTotales = False
+                Else
+                    RecalcularTotales = True
+                End If
+
+                ' Both loads read TxtPedido.Text, and the detail load also reads Glb_Id_Empresa,
+                ' so those must be filled above before these calls. Taxes load after the detail
+                ' lines, and totals are recomputed after each load, so the final totals see both
+                ' tables.
+                RellenaGridArti()
+                RellenaGridImpuestos()
+            Loop
+            AddHandler TxtCodProveedor.TextChanged, AddressOf TxtCodProveedor_TextChanged
+            TraerDatosPedido = True
+        Else
+            TraerDatosPedido = False
+        End If
+        dr.Close()
+        dr = Nothing
+        ' This runs whether or not the order was found.
+        ConsultarXMLPedido()
+        Exit Function
+L0:
+        ' On error the function returns False and shows the message. Fields filled before the
+        ' failure keep their values.
+        dr = Nothing
+        TraerDatosPedido = False
+        MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error (TraerDatosPedido)")
+    End Function
+    Private Function InsertaPedidoSinInv() As Boolean
+        Try
+            dpFechaMovto = Pub_FechayHora_Str(Me.DpFecha.Value, 0)
+
+            ' The values are positional: each slot is read by its place in the array, so inserting
+            ' or reordering entries shifts every later value. The numeric entries become strings,
+            ' and the Nothing entries stay Nothing.
+            Dim RowParametro() As String = {
+                Trim(Glb_Id_Empresa),
+                Trim(cboSuc.Text),
+                Me.cmbTipoPedido.Text.Trim,
+                Me.dpFechaMovto,
+                Trim(Me.TxtCodProveedor.Text),
+                "000000",
+                0,
+                "GENERAL",
+                Glb_Id_Usuario,
+                "",
+                "ORDEN",
+                Trim(TxtConcepto.Text),
+                "",
+                Trim(CmbMoneda.Text),
+                1,
+                0,
+                "XXXXXXXXXX",
+                "000000000000",
+                "",
+                "",
+                "",
+                "",
+                "",
+                Nothing,
+                Nothing,
+                Nothing}
+
+            Dim mistrArr(4) As String
+
+            mistrArr = PRO_SP_InsertaPedidosCompras(RowParametro)
+
+            ' A third element of zero means success, and the first element is then the new order
+            ' number. Val returns 0 for empty or non-numeric text, so such a result also counts as
+            ' success.
+            If Val(mistrArr(2)) = 0 Then
+                Pedido = mistrArr(0)
+                TxtPedido.Text = mistrArr(0)
+                InsertaPedidoSinInv = True
+            Else
+                MsgBox("El Pedido  no pudo actualizarse Correctamente, verifique informacion e intente nuevamente ", MsgBoxStyle.Information, "Pedido De Compras") : InsertaPedidoSinInv = False
+            End If
+
+        Catch ex As Exception
+            InsertaPedidoSinInv = False
+            MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( InsertaPedidoSinInv )")
+        End Try
+
+    End Function
+    Private Sub CmdModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdModificar.Click
+
+        If Grid.Rows.Count < 1 Then
+            MsgBox("Selecciona una celda valida e intenta de nuevo la funcion", MsgBoxStyle.Information, "Celda Invalida") : Exit Sub
+        End If
+
+        ' AccionPedidosSinInv drives CmdAceptar: 1 inserts, 2 modifies, 3 only returns to the
+        ' list, 5 cancels, 6 updates.
+        AccionPedidosSinInv = 2
+        Pedido = Trim(Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColPedido").Value.ToString)
+        TipoPedido = Trim(Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColTipo").Value.ToString)
+        ' Fila and Columna keep the selected grid row. Cancel and update use them later to restyle
+        ' that row without reloading the grid.
+        Fila = Grid.CurrentCell.RowIndex
+        Columna = Grid.CurrentCell.ColumnIndex
+
+        Dim Cont As Int32 = 1
+
+        If TraerDatosPedido(Pedido, TipoPedido) = True Then
+            If Trim(EstatusPedido) <> "Captura" Then
+                MsgBox("El pedido seleccionado : " & Pedido & " no presenta un estatus de captura, no es posible modificarlo", MsgBoxStyle.Critical, "Estatus Incorrecto") : Cont = 0
+            End If
+
+            ' If the order is not in "Captura" or is already authorized, it can be edited only
+            ' after frmSupervisor grants MODIFICA_PEDSININV. Either condition alone is enough to
+            ' require it.
+            If Trim(EstatusConfirmoPedido) = "SI" Then
+                MsgBox("El Pedido Seleccionado : " & Pedido & " Ya Fue Autorizado, no es Posible Modificarlo", MsgBoxStyle.Critical, "Estatus Incorrecto") : Cont = 0
+            End If
+
+            If Cont = 0 Then
+                frmSupervisor.txtPermisoAutorizacion.Text = "MODIFICA_PEDSININV"
+                frmSupervisor.ShowDialog()
+                If Supervisor <> "SI" Then
+
+                    MsgBox("No tienes permiso de realizar esta operacion en el sistema NetVOficina " & Chr(13) & "( Modificaion de pedidos sin inventariae ya autorizados ) ",
+                            MsgBoxStyle.Critical, "Permiso Denegado De Modificacion")
+                    Reset()
+                    Exit Sub
+                Else
+                    ' Supervisor is shared state set by the dialog. Putting it back to "NO" makes
+                    ' the next protected edit ask for approval again.
+                    Supervisor = "NO"
+                End If
+            End If
+
+            Me.pnl_conceptos_general.Enabled = True
+            Me.gpb_pago.Enabled = True
+            gpImpuestos(True)
+            ActivaControles("MODIFICAR")
+            SSTab.SelectedTab = TabPedidos
+            ActivaOpciones()
+            DesActivaAcciones()
+            OcultaColumnas()
+            Text = My.Application.Info.ProductName & "( Modificar Pedido : " & Pedido & " )"
+        Else
+            MsgBox("El pedido : " & Trim(Pedido) & " no ha sido localizado, refresca los datos", MsgBoxStyle.Critical, "Pedido no Localizado")
+        End If
+
+    End Sub
+    ''' <summary>
+    ''' The selector dialog leaves its choice in Glb_Proveedor. Errors are ignored, so a failed
+    ''' lookup leaves the boxes as they were.
+    ''' </summary>
+    Private Sub cmdBuscaProvConsulta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBuscaProvConsulta.Click
+        On Error Resume Next
+        frmSelProveedor.CboTipo.Text = CboTipoProv.Text
+        frmSelProveedor.ShowDialog()
+        txtProveedor.Text = Glb_Proveedor
+        txtProveedorConsulta.Text = " " & TraeProveedor(Trim(txtProveedor.Text), "", Trim(CboTipoProv.Text))
+        txtProveedor.Text = Glb_Proveedor
+        CmdRefrescar.Focus()
+    End Sub
+    ''' <summary>
+    ''' Company, branch, supplier and department are checked only when creating (action 1). A
+    ''' modify, cancel or update goes straight to its routine.
+    ''' </summary>
+    Private Sub CmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAceptar.Click
+        RefrescaEstatusPedidoNew = False
+        If AccionPedidosSinInv = 1 Then
+            ' Or evaluates both operands, so ExisteEmpresa is called even when the company id is
+            ' empty.
+            If Len(Glb_Id_Empresa) <= 0 Or ExisteEmpresa(Trim(Glb_Id_Empresa)) <= 0 Then
+                MsgBox("La Empresa Es obligatoria Para Realizar el Pedido, Verifica que Exista La Empresa Seleccionada", MsgBoxStyle.Information, "Empresa Incorrecta") : Exit Sub
+            End If
+
+            If Len(cboSuc.Text) <= 0 Or ExisteSucursal(Trim(Glb_Id_Empresa), Trim(cboSuc.Text)) <= 0 Then
+                MsgBox("La Sucursal es obligatoria Para Realizar el pedido, verifica sucursal " & Pedido, MsgBoxStyle.Information, "Sucursal Incorrecta") : Exit Sub
+            End If
+
+            If Len(Trim(TxtCodProveedor.Text)) <= 0 Or ExisteProveedor(Trim(TxtCodProveedor.Text)) <= 0 Then
+                MsgBox("El proveedor Especificado no existe en la base de datos para Realizar el Pedido, Verifica Proveedor " & Pedido, MsgBoxStyle.Information, "Proveedor Incorrecto") : Exit Sub
+            End If
+
+            If ExisteDeptoCompra(Trim(CmbDepartamento.Text)) <= 0 Then
+                MsgBox("El Departamento Especificado no existe en la base de datos para Realizar el Pedido, Verifica Departamento " & Pedido, MsgBoxStyle.Information, "Departamento Incorrecto") : Exit Sub
+            End If
+        End If
+
+        Select Case AccionPedidosSinInv
+            Case 1
+                If InsertaPedidoSinInv() = False Then Exit Sub
+                ' After the header is inserted, the action switches to modify (2). The next Accept
+                ' then updates this order instead of inserting another. The detail and tax panels
+                ' open only once an order number exists.
+                AccionPedidosSinInv = 2
+                TxtPedido.Text = Trim(Pedido)
+                MsgBox("El pedido de compra : " & Trim(Pedido) & " fue creado correctamente " & Pedido, MsgBoxStyle.Information, "Pedido : " & Trim(Pedido) & " creado correctamente")
+                Me.Cursor = Cursors.Default
+                cboSucDet.SelectedText = cboSuc.Text
+                Me.pnl_conceptos_general.Enabled = True
+                Me.gpb_pago.Enabled = True
+                gpImpuestos(True)
+                cmbTipoPedido.Enabled = False
+            Case 2
+                If MsgBox("Deseas modificar el pedido: " & Trim(TxtPedido.Text) & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmar modificacion de pedido") = MsgBoxResult.No Then Exit Sub
+                If ModificaPedidoSinInv(Trim(Glb_Id_Empresa), Trim(cboSuc.Text), Trim(TxtPedido.Text)) = False Then Exit Sub
+                MsgBox("El pedido: " & Trim(Pedido) & ", de la empresa : " & Trim(Glb_Id_Empresa) & " ha sido modificado ", MsgBoxStyle.Information, "Pedido ")
+
+                Reset() : ActivaAcciones() : DesActivaOpciones() : DesActivaControles()
+                SSTab.SelectedTab = TabIndice : RellenaGrid()
+                cmbTipoPedido.Enabled = False
+            Case 3
+                Reset()
+                SSTab.SelectedTab = TabIndice
+                ActivaAcciones()
+                DesActivaOpciones()
+                DesActivaControles()
+                cmbTipoPedido.Enabled = False
+            Case 5
+                Dim Mistrarr(4) As String
+
+                Mistrarr = PRO_SP_CancelaPedidosCompras(Trim(Glb_Id_Empresa), Trim(Sucursal), Trim(Pedido))
+
+                ' A first element of zero means the cancel succeeded. Otherwise the second element
+                ' holds the message shown to the user.
+                If Val(Mistrarr(0)) = 0 Then
+                    MsgBox("El Pedido de Compra : " & Trim(Pedido) & " Ha Sido Cancelado", MsgBoxStyle.Information, "Pedido Cancelado")
+                    ' The status cell is updated in place. A null status is written as an empty
+                    ' string.
+                    Grid.Rows.Item(Fila).Cells("ColEstatus").Value = If(EstatusPedidoNew, "")
+                    Grid.Rows.Item(Fila).DefaultCellStyle.BackColor = Color.LightPink
+                    Pedido = ""
+                Else
+                    MsgBox(Mistrarr(1), MsgBoxStyle.Information, "Pedido De Compras")
+                End If
+            Case 6
+                BtnActualiza()
+        End Select
+    End Sub
+
+    Private Sub BtnActualiza()
+        If MsgBox("Deseas actualizar el pedido de compra  : " & Trim(TxtPedido.Text), MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Actualizar Pedido") = MsgBoxResult.No Then Exit Sub
+
+        ' Nothing after this runs unless the update routine returns True.
+        If PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, cboSuc.Text, Trim(TxtPedido.Text)) = False Then Exit Sub
+
+        MsgBox("El pedido de compra se actualizo satisfactoriamente ", MsgBoxStyle.Information, "Pedido de compra actualizado")
+
+        ' The grid row is updated from these values rather than reloaded from the database.
+        EstatusPedidoNew = "Actualizad"
+        FormatoPedidoNew = "ORDEN"
+        Reset()
+        SSTab.SelectedTab = TabIndice
+        DesActivaControles()
+        ActivaAcciones()
+        DesActivaOpciones()
+        ' This clears the action cell on the current row but writes status and type on row Fila.
+        ' It relies on both pointing at the same order.
+        Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColAccion").Value = ""
+        Grid.Rows.Item(Fila).Cells("ColEstatus").Value = If(EstatusPedidoNew, "")
+        Grid.Rows.Item(Fila).Cells("ColTipoDocto").Value = If(FormatoPedidoNew, "")
+
+        Grid.Rows.Item(Fila).DefaultCellStyle.BackColor = Color.White
+    End Sub
+    ''' <summary>
+    ''' Detail lines for the order in TxtPedido.Text and company Glb_Id_Empresa, ordered by Renglon.
+    ''' Text columns are trimmed, and missing taxes or retentions come back as 0.
+    ''' </summary>
+    Private Sub RellenaGridArti()
+        On Error GoTo L0
+        Dim Sql As String = ""
+
+        Sql = "  Select Pedido,Renglon, Concepto,coalesce(ctactb_concepto,'')as ctactb_concepto,"
+        Sql = Sql & " Id_Sucursal as Sucursal,Coalesce(Depto,'') as Depto,"
+        Sql = Sql & " Costo as importe ,CostoNeto as Subtotal,  Coalesce(impuestos ,0) as Impuestos,"
+        Sql = Sql & " Coalesce(retenciones,0) as Retenciones, "
+        Sql = Sql & " Coalesce(Sublibro,'') as Sublibro,Coalesce(ctactb_Sublibro,'') as ctactb_Sublibro,"
+        Sql = Sql & " Coalesce(Nombre_Sublibro,'') Nombre_Sublibro,Aplica_Imp,Aplica_Ret "
+        Sql = Sql & " From PedidoServicios  "
+        Sql = Sql & " Where id_empresa = @Id_Empresa"
+        Sql = Sql & " And Pedido = @Pedido       "
+        Sql = Sql & " Order By Renglon Asc"
+
+        Me.Cursor = Cursors.WaitCursor
+        Dim cmd As New SqlCommand(Sql, Glb_cnnServer)
+        cmd.Parameters.AddWithValue("@Id_Empresa", Trim(Glb_Id_Empresa))
+        cmd.Parameters.AddWithValue("@Pedido", Trim(TxtPedido.Text))
+        Dim dr As SqlDataReader
+        dr = cmd.ExecuteReader
+        Dim i As Int32 = 0
+
+        Me.Cursor = Cursors.WaitCursor
+        ' Clearing first keeps a reload from appending to the previous order's lines. With no
+        ' rows, the table stays empty and totals are still recomputed.
+        dtDetallePedido.Rows.Clear()
+        If dr.HasRows Then
+            Do While dr.Read
+                RowTemDetalle = dtDetallePedido.NewRow
+                RowTemDetalle("Pedido") = Trim(dr("Pedido"))
+                RowTemDetalle("Renglon") = dr("Renglon")
+                RowTemDetalle("ctactb_Concepto") = dr("ctactb_Concepto").ToString.Trim
+                RowTemDetalle("Sucursal") = dr("Sucursal").ToString.Trim
+                RowTemDetalle("Departamento") = dr("Depto").ToString.Trim
+                RowTemDetalle("Concepto") = dr("Concepto").ToString.Trim
+                RowTemDetalle("ctactb_Sublibro") = dr("ctactb_Sublibro")
+                RowTemDetalle("Sublibro") = dr("Sublibro")
+                RowTemDetalle("Nombre_Sublibro") = dr("Nombre_Sublibro")
+                RowTemDetalle("Importe") = dr("Importe")
+                RowTemDetalle("Impuestos") = dr("Impuestos")
+                RowTemDetalle("Retenciones") = dr("Retenciones")
+                RowTemDetalle("Subtotal") = dr("Subtotal")
+
+                RowTemDetalle("Aplica_Imp") = dr("Aplica_Imp")
+                RowTemDetalle("Aplica_Ret") = dr("Aplica_Ret")
+
+                dtDetallePedido.Rows.Add(RowTemDetalle)
+            Loop
+        End If
+        If RecalcularTotales Then
+            TotalesDetalle()
+        Else
+            TotalesDetalleGasolina()
+        End If
+        Me.Cursor = Cursors.Default
+        GridArti.DataSource = dtDetallePedido
+        i = dtDetallePedido.Rows.Count
+        ' The progress bar is simply marked complete, whatever the row count.
+        Barra.Value = Barra.Maximum
+        Me.Text = My.Application.Info.ProductName & " (" & i & ") Renglones "
+        dr.Close()
+        dr = Nothing
+        Exit Sub
+L0:
+        Me.Cursor = Cursors.Default
+        MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGridArti )")
+    End Sub
+    ''' <summary>
+    ''' Tax rows for the order in TxtPedido.Text, ordered by tax type and account. Missing text
+    ''' columns become empty, and a missing rate becomes 0.
+    ''' </summary>
+    Private Sub RellenaGridImpuestos()
+        On Error GoTo L0
+        Dim Sql As String = ""
+
+        Sql = "  Select Pedido,Coalesce(ctactb_Imp,'') as ctactb_Imp,"
+        Sql = Sql & " Coalesce(Tipo_Imp,'') as Tipo_Imp,Coalesce(Concepto,'') as Concepto,Coalesce(Porc_Imp,0) as Porc_Imp"
+        Sql = Sql & " From pedidosimpuestos  "
+        Sql = Sql & " Where Pedido = @Pedido       "
+        Sql = Sql & " Order By Tipo_Imp,Ctactb_Imp Asc"
+
+
+        Me.Cursor = Cursors.WaitCursor
+        Dim cmd As New SqlCommand(Sql, Glb_cnnServer)
+        cmd.Parameters.AddWithValue("@Pedido", Trim(TxtPedido.Text))
+        Dim dr As SqlDataReader
+        dr = cmd.ExecuteReader
+
+        Me.Cursor = Cursors.WaitCursor
+        ' Cleared for the same reason as the detail table, so taxes from a previous order never
+        ' remain.
+        dtImpuestos.Rows.Clear()
+        If dr.HasRows Then
+            Do While dr.Read
+                RowTemDetalle = dtImpuestos.NewRow
+                RowTemDetalle("Pedido") = dr("Pedido")
+                RowTemDetalle("ctactb_Imp") = dr("ctactb_Imp")
+                RowTemDetalle("Tipo") = dr("Tipo_Imp")
+                RowTemDetalle("Concepto") = dr("Concepto")
+                RowTemDetalle("Porc_Impuesto") = dr("Porc_Imp")
+                dtImpuestos.Rows.Add(RowTemDetalle)
+            Loop
+        End If
+        If RecalcularTotales Then
+            TotalesDetalle()
+        Else
+            TotalesDetalleGasolina()
+        End If
+        Me.Cursor = Cursors.Default
+        gridImpuestos.DataSource = dtImpuestos
+        dr.Close()
+        dr = Nothing
+        Exit Sub
+L0:
+        Me.Cursor = Cursors.Default
+        MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGridImp )")
+    End Sub
+    ''' <summary>
+    ''' Every action resets the form. Consult (3) also returns to the list first. All paths then
+    ''' restore the title, lock the controls and reload the list.
+    ''' </summary>
+    Private Sub CmdCancela_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdCancela.Click
+
+        Select Case AccionPedidosSinInv
+            Case 1, 2, 4, 5, 6, 7
+                MsgBox("Accion Cancelada", MsgBoxStyle.Exclamation, "Cancelar")
+                Reset()
+                ActivaAcciones()
+                DesActivaOpciones()
+            Case 3
+                Reset()
+                SSTab.SelectedTab = TabIndice
+                ActivaAcciones()
+                DesActivaOpciones()
+        End Select
+        Text = My.Application.Info.ProductName
+        DesActivaControles()
+        SSTab.SelectedTab = TabIndice
+        RellenaGrid()
+    End Sub
+    Private Sub CmdSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSalir.Click
+        ' The action is shared state, so it is zeroed before disposing. This keeps a later opening
+        ' of the form from resuming the old mode.
+        AccionPedidosSinInv = 0
+        Dispose()
+    End Sub
+    Private Sub txtProveedor_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProveedor.LostFocus
+        On Error Resume Next
+        ' A non-numeric code clears both the code and the name instead of looking it up.
+        If Not IsNumeric(txtProveedor.Text) Then
+            txtProveedor.Text = ""
+            txtProveedorConsulta.Text = ""
+        Else
+            txtProveedorConsulta.Text = TraeProveedor(Trim(txtProveedor.Text), "", Trim(CboTipoProv.Text))
+
+        End If
+    End Sub
+End Class
