@@ -154,6 +154,7 @@ Partial Class FrmLibraConciliaCombustible
         Me.Txt_LtsPedidos.Size = New System.Drawing.Size(59, 24)
         Me.Txt_LtsPedidos.TabIndex = 14
         Me.Txt_LtsPedidos.TabStop = False
+        Me.Txt_LtsPedidos.Text = "0"
         Me.Txt_LtsPedidos.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Txt_TotalPedidos
@@ -168,6 +169,7 @@ Partial Class FrmLibraConciliaCombustible
         Me.Txt_TotalPedidos.Size = New System.Drawing.Size(119, 24)
         Me.Txt_TotalPedidos.TabIndex = 15
         Me.Txt_TotalPedidos.TabStop = False
+        Me.Txt_TotalPedidos.Text = "0"
         Me.Txt_TotalPedidos.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Txt_LtsPortal
@@ -182,6 +184,7 @@ Partial Class FrmLibraConciliaCombustible
         Me.Txt_LtsPortal.Size = New System.Drawing.Size(59, 24)
         Me.Txt_LtsPortal.TabIndex = 16
         Me.Txt_LtsPortal.TabStop = False
+        Me.Txt_LtsPortal.Text = "0"
         Me.Txt_LtsPortal.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Txt_TotalPortal
@@ -196,6 +199,7 @@ Partial Class FrmLibraConciliaCombustible
         Me.Txt_TotalPortal.Size = New System.Drawing.Size(119, 24)
         Me.Txt_TotalPortal.TabIndex = 17
         Me.Txt_TotalPortal.TabStop = False
+        Me.Txt_TotalPortal.Text = "0"
         Me.Txt_TotalPortal.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label8

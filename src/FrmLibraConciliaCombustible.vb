@@ -147,7 +147,7 @@ L0:
 
                 Else
                     If txtFolioCon.Text = RsV("Folio_conc") Then
-                        dtPedidosTemp.Rows.Add("", Trim(RsV("Pedido")), Trim(RsV("Id_Vehiculo")), Format(RsV("fecha"), "yyyy/MM/dd"), Trim(RsV("Id_Sucursal")), Trim(RsV("Proveedor")), Trim(RsV("NomProveedor")), Trim(RsV("Concepto")), RsV("Lts"), RsV("Total"))
+                        dtPedidosTemp.Rows.Add("", Trim(RsV("Folio")), Trim(RsV("Pedido")), Format(RsV("fecha"), "yyyy/MM/dd"), Trim(RsV("Proveedor")), Trim(RsV("Nom Proveedor")), Trim(RsV("Cantidad")), Trim(RsV("Subtotal")))
 
                     End If
                 End If
