@@ -31,14 +31,14 @@ Public Module Inicio
         Glb_Modulo = "COMPRAS"
         Try
             Using cnn As SqlConnection = Glb_cnnServer()
-                Dim Cmd As New SqlCommand("SELECT Id_Usuario, Nombre, TipoPerfil, Id_Empleado, Prefijo_Reporte, TipoSucursales FROM Gob_Usuarios WHERE Usuario = @Usuario", cnn)
+                Dim Cmd As New SqlCommand("SELECT Id, Nombre, TipoPerfil, Id_Empleado, Prefijo_Reporte, TipoSucursales FROM Gob_Usuarios WHERE Usuario = @Usuario", cnn)
                 Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
                 Using dr As SqlDataReader = Cmd.ExecuteReader()
                     If Not dr.Read() Then
                         MsgBox("El usuario " & Glb_Usuario & " no existe.", MsgBoxStyle.Critical, "fenroLix")
                         Return False
                     End If
-                    Glb_Id_Usuario = dr("Id_Usuario").ToString
+                    Glb_Id_Usuario = dr("Id").ToString
                     Glb_NombreUsuario = dr("Nombre").ToString
                     Glb_TipoPerfil = dr("TipoPerfil").ToString
                     Glb_Id_Empleado_Logueado = CInt(dr("Id_Empleado"))
