@@ -32,7 +32,7 @@ Partial Public Class FrmLibraPedidos
         End If
         ' Only an empty text or exactly "0" is rejected. Other zero spellings such as "0.00" pass.
         If txtCantSolicitada.Text.Length = 0 Or txtCantSolicitada.Text = "0" Then
-            MsgBox("Debe especificar algun concepto ", MsgBoxStyle.Critical, "Concepto no Valido")
+            MsgBox("Debe especificar la cantidad solicitada ", MsgBoxStyle.Critical, "Cantidad no Valida")
             Guardar = False
             Me.Cursor = Cursors.Default
             Exit Function
@@ -63,6 +63,7 @@ Partial Public Class FrmLibraPedidos
                 If Not CBool(Conexiones.PRO_SP_ABC_Pedidos(sucursal_vehiculo, cmbFiltroVehiculo.SelectedValue.ToString, Pedido, cmbTipoPedido.Text, DpFecha.Value.ToString("yyyy-MM-dd"), cmbCombustibleProveedor.SelectedValue, TxtConcepto.Text, TxtSubtotal.Text, txtImpuestos.Text, txtRetenciones.Text, TxtTotal.Text, txtVehiculoOdometro.Text, NetVariables.Glb_Usuario, dtDetallePedido, ABC, txtCantSolicitada.Text, 0, ClaveEmpleado)) Then
                     Guardar = False
                     Me.Cursor = Cursors.Default
+                    Exit Function
                 End If
 
             Case "3"
@@ -75,6 +76,7 @@ Partial Public Class FrmLibraPedidos
                 If Not CBool(Conexiones.PRO_SP_ABC_Pedidos("", "", Pedido, cmbTipoPedido.Text, DpFecha.Value.ToString("yyyy-MM-dd"), cmbCombustibleProveedor.SelectedValue, TxtConcepto.Text, TxtSubtotal.Text, txtImpuestos.Text, txtRetenciones.Text, TxtTotal.Text, txtVehiculoOdometro.Text, NetVariables.Glb_Usuario, dtDetallePedido, ABC, txtCantSolicitada.Text, txtCantReal.Text, ClaveEmpleado)) Then
                     Guardar = False
                     Me.Cursor = Cursors.Default
+                    Exit Function
                 End If
 
             Case "4"
@@ -285,7 +287,7 @@ Errores:
 
     End Sub
 
-    Private Sub BtnBuscarArticulo_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnBuscarArticulo_Click(sender As System.Object, e As System.EventArgs) Handles BtnBuscarArticulo.Click
         On Error Resume Next
 
         frmSelArticulo.ShowDialog()
@@ -301,7 +303,7 @@ Errores:
 
     End Sub
 
-    Private Sub TxtCodigoArticulo_Leave(sender As Object, e As System.EventArgs)
+    Private Sub TxtCodigoArticulo_Leave(sender As Object, e As System.EventArgs) Handles TxtCodigoArticulo.Leave
         On Error GoTo Errores
 
         If TxtCodigoArticulo.Text.Trim.Length > 0 Then
@@ -339,7 +341,7 @@ Errores:
                     End If
 
                     If txtCostoMax.Text.Trim.Length <= 0 Or CDbl(txtCostoMax.Text) = 0 Then
-                        MsgBox("El Articulo no tiene un Costo Minimo como parametro de validacion verifiquelo antes de continuar")
+                        MsgBox("El Articulo no tiene un Costo Maximo como parametro de validacion verifiquelo antes de continuar")
                         Exit Sub
                     End If
 
@@ -374,8 +376,8 @@ Errores:
     End Sub
 
     Private Sub cmbTipoPedido_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles cmbTipoPedido.SelectedValueChanged
-
-
+        CargaProveedorcombustible(cmbFiltroProveedor, cmbTipoPedido.Text, True)
+        FormatearGrid()
     End Sub
 
     Private Sub HabilitarComponentes()

@@ -348,9 +348,8 @@ L0:
             Columna = GridArti.CurrentCell.ColumnIndex
 
             Dim s_docs As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal)
-            ' Index 0 is the XML button and index 1 is the ticket button. Reordering GridArti's
-            ' columns changes which action runs.
-            If Columna = 0 Then
+            ' The buttons are the ColVerXML and ColVerTicket columns.
+            If Columna = GridArti.Columns("ColVerXML").Index Then
                 ' "Ver" is the marker set by Formatearboton. Any other text means there is nothing
                 ' to open.
                 If GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColVerXML").Value.ToString = "Ver" Then
@@ -369,7 +368,7 @@ L0:
                     End If
                 End If
 
-            ElseIf Columna = 1 Then
+            ElseIf Columna = GridArti.Columns("ColVerTicket").Index Then
                 If GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColVerTicket").Value.ToString = "Ver" Then
 
                     s_docs = s_docs & "\Ticket.JPG"
