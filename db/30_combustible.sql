@@ -1,7 +1,7 @@
 -- Pedidos de combustible y gastos (frmLibraPedidosPorEmpleado / FrmLibraPedidos).
 USE fenrolix;
 
-CREATE TABLE ActFijos_Vehiculo (
+CREATE TABLE IF NOT EXISTS ActFijos_Vehiculo (
     id_vehiculo     INT NOT NULL PRIMARY KEY,
     Id_Empresa      VARCHAR(10) NOT NULL,
     Id_Sucursal     VARCHAR(10) NOT NULL DEFAULT '',
@@ -15,7 +15,7 @@ CREATE TABLE ActFijos_Vehiculo (
 );
 
 -- Proveedores por tipo de pedido (COMBUSTIBLE, CONSUMOS, GASTOS, SERVICIOS).
-CREATE TABLE ProveedorCombustible (
+CREATE TABLE IF NOT EXISTS ProveedorCombustible (
     Id_Empresa   VARCHAR(10) NOT NULL,
     Id_Proveedor INT NOT NULL,
     nombre       VARCHAR(100) NOT NULL,
@@ -23,7 +23,7 @@ CREATE TABLE ProveedorCombustible (
     PRIMARY KEY (Id_Empresa, Id_Proveedor)
 );
 
-CREATE TABLE ActFijos_Pedidos (
+CREATE TABLE IF NOT EXISTS ActFijos_Pedidos (
     Id_Empresa          VARCHAR(10) NOT NULL,
     Pedido              VARCHAR(20) NOT NULL PRIMARY KEY,
     Tipo                VARCHAR(20) NOT NULL,
@@ -45,7 +45,7 @@ CREATE TABLE ActFijos_Pedidos (
     Id_EmpleadoPrestamo INT NOT NULL DEFAULT 0
 );
 
-CREATE TABLE ActFijos_Pedidosdet (
+CREATE TABLE IF NOT EXISTS ActFijos_Pedidosdet (
     Pedido      VARCHAR(20) NOT NULL,
     Renglon     INT NOT NULL,
     Articulo    VARCHAR(30) NOT NULL DEFAULT '',
@@ -65,30 +65,30 @@ CREATE TABLE ActFijos_Pedidosdet (
 );
 
 -- Folio de los pedidos nuevos.
-CREATE TABLE ActFijos_Folios (
+CREATE TABLE IF NOT EXISTS ActFijos_Folios (
     Clave VARCHAR(20) NOT NULL PRIMARY KEY,
     Folio INT NOT NULL DEFAULT 0
 );
-INSERT INTO ActFijos_Folios (Clave, Folio) VALUES ('PEDIDOS', 0);
+INSERT IGNORE INTO ActFijos_Folios (Clave, Folio) VALUES ('PEDIDOS', 0);
 
 -- Relacion empleado-empresa y puestos (lista de pedidos).
-CREATE TABLE Nom_Rel_Emp_Emp (
+CREATE TABLE IF NOT EXISTS Nom_Rel_Emp_Emp (
     id_empleado INT NOT NULL,
     id_empresa  VARCHAR(10) NOT NULL,
     Estatus     INT NOT NULL DEFAULT 1,
     PRIMARY KEY (id_empleado, id_empresa)
 );
 
-CREATE TABLE Nom_Puestos (
+CREATE TABLE IF NOT EXISTS Nom_Puestos (
     Id_Puesto   INT NOT NULL PRIMARY KEY,
     descripcion VARCHAR(100) NOT NULL
 );
 
 -- Catalogos genericos (pubRellenarCboCatalogos).
-CREATE TABLE Gob_Catalogos (
+CREATE TABLE IF NOT EXISTS Gob_Catalogos (
     Catalogo VARCHAR(30) NOT NULL,
     Clave    VARCHAR(30) NOT NULL,
     Orden    INT NOT NULL DEFAULT 0,
     PRIMARY KEY (Catalogo, Clave)
 );
-INSERT INTO Gob_Catalogos (Catalogo, Clave, Orden) VALUES ('TASA_IVA', '0', 1), ('TASA_IVA', '8', 2), ('TASA_IVA', '16', 3);
+INSERT IGNORE INTO Gob_Catalogos (Catalogo, Clave, Orden) VALUES ('TASA_IVA', '0', 1), ('TASA_IVA', '8', 2), ('TASA_IVA', '16', 3);
