@@ -1,0 +1,33 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Data.SqlClient
+
+' Selector del catalogo de articulos: deja la clave elegida en Glb_Articulo y se cierra.
+Public Class frmSelArticulo
+
+    Private Sub frmSelArticulo_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Not Me.Visible Then Exit Sub
+        Try
+            Dim Tabla As New DataTable
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Tabla.Load(New SqlCommand("SELECT Articulo, Nombre FROM alm.Articulos ORDER BY Nombre", Cnn).ExecuteReader())
+            End Using
+            DgvArticulos.DataSource = Tabla
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Articulos")
+        End Try
+    End Sub
+
+    Private Sub CmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAceptar.Click
+        If DgvArticulos.CurrentRow Is Nothing Then Exit Sub
+        Glb_Articulo = Trim(DgvArticulos.CurrentRow.Cells("Articulo").Value.ToString)
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub DgvArticulos_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DgvArticulos.CellDoubleClick
+        If e.RowIndex >= 0 Then CmdAceptar.PerformClick()
+    End Sub
+
+End Class
