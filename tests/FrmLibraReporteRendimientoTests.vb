@@ -10,7 +10,7 @@ Public Class FrmLibraReporteRendimientoTests
         Sql("DELETE FROM ActFijos_Vehiculo WHERE id_vehiculo IN (9201, 9202)")
         Sql("DELETE FROM Nom_Empleados WHERE Id_Empleado = 9201")
         Sql("INSERT INTO Nom_Empleados (Id_Empleado, Nombre, App, Apm) VALUES (9201, 'RAUL', 'RENDON', 'RIOS')")
-        Sql("INSERT INTO ActFijos_Vehiculo (id_vehiculo, Id_Empleado, matricula, conductor) VALUES (9201, 9201, 'RND-9201', 'RAUL RENDON'), (9202, 1, 'RND-9202', 'OTRO')")
+        Sql("INSERT INTO ActFijos_Vehiculo (id_vehiculo, Id_Empresa, Id_Empleado, matricula, conductor) VALUES (9201, '1', 9201, 'RND-9201', 'RAUL RENDON'), (9202, '1', 1, 'RND-9202', 'OTRO')")
         Dim Cargas = {New Object() {"TR1", 9201, New Date(2031, 2, 1), 10000, 30}, New Object() {"TR2", 9201, New Date(2031, 2, 8), 10400, 40},
                       New Object() {"TR3", 9201, New Date(2031, 2, 15), 10700, 25}, New Object() {"TR4", 9202, New Date(2031, 2, 9), 500, 10}}
         For Each C In Cargas
