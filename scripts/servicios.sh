@@ -1,0 +1,78 @@
+#!/usr/bin/env bash
+# Starts what the program and the tests talk to, each only when it is not already running:
+#   MariaDB (data in .db/, 127.0.0.1:3307, socket .db/mysqld.sock, log .db/mariadb.log), and
+#   stubs/SqlServer, the SQL Server stand-in (TDS on 127.0.0.1:1433, log .db/sqlserver.log).
+# db/*.sql are (re)loaded in name order, each with fenrolix as current database, when the database is
+# new or db/ changed (the four databases fenrolix, alm, Prov, Control are dropped and made again).
+# The stand-in is rebuilt and restarted when its sources changed.
+#   bash scripts/servicios.sh         (inside your netns: ip netns exec <you> bash -c '...')
+#   mariadb -S .db/mysqld.sock fenrolix     a SQL shell on the database
+# Stand-in: SQLBatch, sp_executesql with parameters (inlined as literals), procedures by name with
+# OUTPUT parameters (MariaDB CALL; parameters matched by name: @Pedido -> Pedido or p_Pedido),
+# transactions, errors as SqlException (1062 -> 2627, 1451/1452 -> 547). Rewrite (Reescritura.vb):
+# [x] "x" -> `x`, N'..' -> '..', X.dbo.T -> X.T, dbo.T -> T, TOP n -> LIMIT n, GETDATE, ISNULL, LEN,
+# CHARINDEX, SCOPE_IDENTITY/@@IDENTITY, WITH (NOLOCK), SET NOCOUNT/ANSI_* dropped. Traza=1 in
+# stubs/SqlServer/App.config logs every statement; failing statements are always logged.
+set -e
+cd "$(dirname "$0")/.."
+RAIZ=$PWD
+DB=$RAIZ/.db
+SOCK=$DB/mysqld.sock
+mkdir -p "$DB"
+cat > "$DB/my.cnf" <<CNF
+[mysqld]
+datadir=$DB/data
+socket=$SOCK
+pid-file=$DB/mysqld.pid
+log-error=$DB/mariadb.log
+port=3307
+bind-address=127.0.0.1
+skip-name-resolve
+user=root
+lower_case_table_names=1
+character-set-server=utf8mb4
+collation-server=utf8mb4_general_ci
+sql_mode=NO_BACKSLASH_ESCAPES,SIMULTANEOUS_ASSIGNMENT,NO_ENGINE_SUBSTITUTION
+max_connections=1000
+innodb_flush_log_at_trx_commit=0
+innodb_doublewrite=0
+innodb_buffer_pool_size=64M
+CNF
+cliente() { mariadb --defaults-file="$DB/my.cnf" -uroot -S "$SOCK" "$@"; }
+
+if ! mariadb-admin -uroot -S "$SOCK" ping >/dev/null 2>&1; then
+  if [ ! -d "$DB/data/mysql" ]; then
+    rm -rf "$DB/data" "$DB/db.hash"
+    mariadb-install-db --defaults-file="$DB/my.cnf" --skip-test-db >"$DB/install.log" 2>&1
+  fi
+  setsid mariadbd --defaults-file="$DB/my.cnf" >>"$DB/mariadb.log" 2>&1 < /dev/null &
+  for i in $(seq 1 100); do
+    mariadb-admin -uroot -S "$SOCK" ping >/dev/null 2>&1 && break
+    sleep 0.2
+  done
+  cliente -e "CREATE USER IF NOT EXISTS 'fenrolix'@'127.0.0.1' IDENTIFIED BY 'fenrolix';
+              GRANT ALL ON *.* TO 'fenrolix'@'127.0.0.1' WITH GRANT OPTION;"
+fi
+
+HASH=$(cat db/*.sql | sha256sum | cut -d' ' -f1)
+if [ "$(cat "$DB/db.hash" 2>/dev/null)" != "$HASH" ]; then
+  cliente -e "DROP DATABASE IF EXISTS fenrolix; DROP DATABASE IF EXISTS alm; DROP DATABASE IF EXISTS Prov;
+              DROP DATABASE IF EXISTS Control; CREATE DATABASE fenrolix;"
+  for f in db/*.sql; do
+    cliente --database=fenrolix < "$f" || { echo "servicios.sh: error loading $f" >&2; exit 1; }
+  done
+  echo "$HASH" > "$DB/db.hash"
+fi
+
+escucha() { (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; }
+SH=$(cat stubs/SqlServer/*.vb stubs/SqlServer/*.vbproj stubs/SqlServer/App.config | sha256sum | cut -d' ' -f1)
+if [ "$(cat "$DB/sqlserver.hash" 2>/dev/null)" != "$SH" ] || ! escucha; then
+  if [ -f "$DB/sqlserver.pid" ]; then kill "$(cat "$DB/sqlserver.pid")" 2>/dev/null || true; sleep 0.3; fi
+  dotnet build stubs/SqlServer/SqlServer.vbproj -nologo -v q >"$DB/sqlserver.build.log" 2>&1 ||
+    { cat "$DB/sqlserver.build.log" >&2; exit 1; }
+  setsid mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe >>"$DB/sqlserver.log" 2>&1 < /dev/null &
+  echo $! > "$DB/sqlserver.pid"
+  for i in $(seq 1 100); do escucha && break; sleep 0.1; done
+  escucha || { echo "servicios.sh: the stand-in does not answer, see .db/sqlserver.log" >&2; exit 1; }
+  echo "$SH" > "$DB/sqlserver.hash"
+fi
