@@ -285,7 +285,7 @@ L0:
                 TxtPedido.Text = Trim(Pedido)
                 MsgBox("El pedido de compra : " & Trim(Pedido) & " fue creado correctamente " & Pedido, MsgBoxStyle.Information, "Pedido : " & Trim(Pedido) & " creado correctamente")
                 Me.Cursor = Cursors.Default
-                cboSucDet.SelectedText = cboSuc.Text
+                cboSucDet.Text = cboSuc.Text
                 Me.pnl_conceptos_general.Enabled = True
                 Me.gpb_pago.Enabled = True
                 gpImpuestos(True)
@@ -513,4 +513,255 @@ L0:
 
         End If
     End Sub
+    Private Sub frmPedidosSinInv_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If UCase(Trim(Glb_TipoPerfil)) = "INCLUYENTE" Then
+            EvaluarAcciones(Me.Name, CmdNuevo, CmdModificar, CmdConsultar, CmdCancelar)
+        End If
+        On Error GoTo ErrLoad
+
+        CrearDtDetalleArticulos()
+        FormateaGrid()
+        pubRellenarCboSucursales(CboSucursalConsulta, True, New String() {})
+        pubRellenarCboSucursales(cboSuc, False, New String() {})
+        pubRellenarCboSucursales(cboSucDet, False, New String() {})
+        pubRellenarCboCompradores(CboCompradorConsulta, True)
+        If CboSucursalConsulta.Items.Count > 0 Then CboSucursalConsulta.SelectedIndex = 0
+        CboEstatusConsulta.SelectedIndex = 0
+        CboEstatusAutorizacionConsulta.SelectedIndex = 0
+        CboConsultaPedidoCheque.SelectedIndex = 0
+        CboDepartamentoConsulta.SelectedIndex = 0
+        CboTipoProv.Text = "PROVEEDOR"
+        CboTipoProvAcr.Text = "PROVEEDOR"
+        CmbMoneda.SelectedIndex = 0
+        cmbTipoPedido.SelectedIndex = 0
+        DpFechaIni.Value = Date.Today.AddDays(-30)
+        DpFechaFin.Value = Date.Today
+
+        AccionPedidosSinInv = 0
+        Supervisor = "NO"
+        ActivaAcciones()
+        DesActivaOpciones()
+        DesActivaControles()
+        gpImpuestos(False)
+        pnl_conceptos_general.Enabled = False
+        gpb_pago.Enabled = False
+        SSTab.SelectedTab = TabIndice
+        Text = My.Application.Info.ProductName
+        Exit Sub
+ErrLoad:
+        MsgBox(Err.Description, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Error al Cargar Valores")
+    End Sub
+
+    Private Sub CmdRefrescar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdRefrescar.Click
+        RellenaGrid()
+    End Sub
+
+    Private Sub CmdNuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdNuevo.Click
+        AccionPedidosSinInv = 1
+        Reset()
+        DesActivaAcciones()
+        ActivaOpciones()
+        ActivaControles("NUEVO")
+        SSTab.SelectedTab = TabPedidos
+        TxtEstatus.Text = "Captura"
+        CboTipoProvAcr.Text = "PROVEEDOR"
+        ' The order type fills the department list (the department panel stays closed).
+        cmbTipoPedido.SelectedIndex = -1
+        cmbTipoPedido.SelectedIndex = 0
+        Text = " ( Nuevo Pedido Sin Inventariar ) "
+    End Sub
+
+    Private Sub TxtCodProveedor_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtCodProveedor.LostFocus
+        On Error Resume Next
+        If Not IsNumeric(TxtCodProveedor.Text) Then
+            TxtCodProveedor.Text = ""
+            TxtNomProveedor.Text = ""
+        Else
+            TxtNomProveedor.Text = TraeProveedor(Trim(TxtCodProveedor.Text), "", Trim(CboTipoProvAcr.Text))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the company's orders without inventory for the filters, in the column order of Grid,
+    ''' coloured by status, with a totals row at the end.
+    ''' </summary>
+    Private Sub RellenaGrid()
+        On Error GoTo ErrorRellenaGrid
+        Dim Sql As String
+        Dim Cmd As New SqlCommand("", Glb_cnnServer())
+        Dim Dr As SqlDataReader
+        Dim SumaCantidad, SumaSubTotal, SumaImpuestos, SumaRetenciones, SumaTotal As Decimal
+        Dim Partidas As Integer = 0
+
+        Sql = " Select P.Pedido, P.Id_Sucursal, P.Fecha, P.Tipo, P.Formato, P.Depto, P.Estatus, P.EstatusImp,"
+        Sql = Sql & " Coalesce(P.Confirmo,'') as Autorizado, P.Id_Autorizacion, Coalesce(P.Poliza,'') as Poliza, Coalesce(P.CPoliza,'') as CPoliza,"
+        Sql = Sql & " P.Proveedor, PR.Nombre as NomProv, Coalesce(PR.RFC,'') as RFC, P.Articulos, P.Cantidad,"
+        Sql = Sql & " Coalesce(P.Subtotal,0) as Subtotal, Coalesce(P.Impuestos,0) as Impuestos, Coalesce(P.Impuestos_Ret,0) as Impuestos_Ret, Coalesce(P.Total,0) as Total,"
+        Sql = Sql & " Coalesce(P.Observ1,'') as Observ1, Coalesce((select Nombre from Gob_Usuarios N where N.id=P.id_comprador),'') as Comprador, P.Fum, P.Id_Usuario,"
+        Sql = Sql & " Coalesce((Select STUFF(( SELECT ', ' + S.formapago +'-'+ S.folio From solpago S INNER Join RelPedidoPagos R ON R.Movimiento =S.movimiento WHERE R.PEDIDO = P.Pedido FOR XML PATH ('')), 1,2,'')),'') as RelPago"
+        Sql = Sql & " From Pedidos P Inner join Proveedores PR on P.Id_Empresa = PR.Id_Empresa and P.Proveedor = PR.Proveedor"
+        Sql = Sql & " Where P.Id_Empresa = @Id_Empresa and P.Estatus <> 'Eliminado' and P.Tipo in ('SININVENT','ACT. FIJOS','BDP')"
+        Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(Glb_Id_Empresa))
+        If TxtFiltro.Text.Trim.Length > 0 Then
+            Sql = Sql & " And P.Pedido like @Filtro"
+            Cmd.Parameters.AddWithValue("@Filtro", "%" & TxtFiltro.Text.Trim & "%")
+        Else
+            If Trim(UCase(CboEstatusConsulta.Text)) <> "TODOS" And Len(Trim(CboEstatusConsulta.Text)) > 0 Then
+                Sql = Sql & " And P.Estatus = @Estatus"
+                Cmd.Parameters.AddWithValue("@Estatus", Trim(CboEstatusConsulta.Text))
+            End If
+            If Trim(UCase(CboEstatusAutorizacionConsulta.Text)) <> "TODOS" And Len(Trim(CboEstatusAutorizacionConsulta.Text)) > 0 Then
+                Sql = Sql & " And P.Confirmo = @Confirmo"
+                Cmd.Parameters.AddWithValue("@Confirmo", Trim(CboEstatusAutorizacionConsulta.Text))
+            End If
+            If Trim(UCase(CboSucursalConsulta.Text)) <> "TODAS" And Len(Trim(CboSucursalConsulta.Text)) > 0 Then
+                Sql = Sql & " And P.Id_Sucursal = @Id_Sucursal"
+                Cmd.Parameters.AddWithValue("@Id_Sucursal", Trim(CboSucursalConsulta.Text))
+            End If
+            If Len(Trim(txtProveedor.Text)) > 0 Then
+                Sql = Sql & " And P.Proveedor = @Proveedor"
+                Cmd.Parameters.AddWithValue("@Proveedor", Trim(txtProveedor.Text))
+            End If
+            If Trim(UCase(CboCompradorConsulta.Text)) <> "TODOS" And Trim(UCase(CboCompradorConsulta.Text)) <> "TODAS" And Len(Trim(CboCompradorConsulta.Text)) > 0 Then
+                Sql = Sql & " And P.Id_Comprador = @Id_Comprador"
+                Cmd.Parameters.AddWithValue("@Id_Comprador", Trim(CboCompradorConsulta.SelectedValue.ToString))
+            End If
+            If Trim(UCase(CboDepartamentoConsulta.Text)) <> "TODOS" And Len(Trim(CboDepartamentoConsulta.Text)) > 0 Then
+                Sql = Sql & " And P.Tipo = @Tipo"
+                Cmd.Parameters.AddWithValue("@Tipo", Trim(CboDepartamentoConsulta.Text))
+            End If
+            If Trim(UCase(CboConsultaPedidoCheque.Text)) = "PAGADAS" Then
+                Sql = Sql & " And Exists (Select R.Pedido From RelPedidoPagos R Where R.Pedido = P.Pedido)"
+            ElseIf Trim(UCase(CboConsultaPedidoCheque.Text)) = "PENDIENTES" Then
+                Sql = Sql & " And Not Exists (Select R.Pedido From RelPedidoPagos R Where R.Pedido = P.Pedido)"
+            End If
+            Sql = Sql & " And P.Fecha >= @FechaIni And P.Fecha <= @FechaFin"
+            Cmd.Parameters.AddWithValue("@FechaIni", Pub_FechayHora_Str(DpFechaIni.Value, 1))
+            Cmd.Parameters.AddWithValue("@FechaFin", Pub_FechayHora_Str(DpFechaFin.Value, 2))
+        End If
+        Sql = Sql & " Order By P.Id_Sucursal, P.Fecha Desc, P.Pedido Desc"
+        Cmd.CommandText = Sql
+        Dr = Cmd.ExecuteReader()
+
+        Barra.Value = 0
+        Cursor = Cursors.WaitCursor
+        Grid.Rows.Clear()
+        While Dr.Read()
+            Dim Estatus As String = Trim(UCase(Dr("Estatus")))
+            Grid.Rows.Add(If(Estatus = "CAPTURA", "Actualizar", ""), Trim(Dr("Autorizado")), Trim(Dr("EstatusImp")), Trim(Dr("Pedido")), Dr("Id_Autorizacion").ToString, Trim(Dr("RelPago")),
+                Trim(Dr("Id_Sucursal")), Format(Dr("Fecha"), "dd/MM/yyyy"), Trim(Dr("Poliza")), Trim(Dr("CPoliza")), Trim(Dr("Tipo")), Trim(Dr("Formato")), Trim(Dr("Depto")), Trim(Dr("Estatus")),
+                Trim(Dr("Proveedor")), Trim(Dr("NomProv")), Trim(Replace(Dr("RFC"), "-", "")), FormatNumber(Dr("Articulos"), 2), FormatNumber(Dr("Cantidad"), 2),
+                FormatNumber(Dr("Subtotal"), 2), FormatNumber(Dr("Impuestos"), 2), FormatNumber(Dr("Impuestos_Ret"), 2), FormatNumber(Dr("Total"), 2),
+                Trim(Dr("Observ1")), Trim(Dr("Comprador")), If(IsDBNull(Dr("Fum")), "", Format(Dr("Fum"), "dd/MM/yyyy HH:mm:ss")), Trim(Dr("Id_Usuario").ToString))
+            SumaCantidad += CDec(Dr("Cantidad"))
+            SumaSubTotal += CDec(Dr("Subtotal"))
+            SumaImpuestos += CDec(Dr("Impuestos"))
+            SumaRetenciones += CDec(Dr("Impuestos_Ret"))
+            SumaTotal += CDec(Dr("Total"))
+            Select Case Estatus
+                Case "CANCELADO"
+                    Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightPink
+                Case "ACTUALIZAD"
+                    Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.White
+                Case Else
+                    Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightGray
+            End Select
+            Partidas += 1
+            Barra.Maximum = Partidas
+            Barra.Value = Partidas
+        End While
+        Grid.Rows.Add("", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", FormatNumber(SumaCantidad, 2), FormatNumber(SumaSubTotal, 2), FormatNumber(SumaImpuestos, 2), FormatNumber(SumaRetenciones, 2), FormatNumber(SumaTotal, 2))
+        Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightCyan
+        Barra.Value = Barra.Maximum
+        Text = My.Application.Info.ProductName & " (" & CStr(Partidas) & ") Pedidos Sin Inventariar Encontrados "
+        Cursor = Cursors.Default
+        Dr.Close()
+        Dr = Nothing
+        Exit Sub
+ErrorRellenaGrid:
+        Dr = Nothing
+        Cursor = Cursors.Default
+        MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGrid )")
+    End Sub
+
+    ''' <summary>
+    ''' Saves the header on screen, every detail line (PedidoServicios) and every tax
+    ''' (pedidosimpuestos) of the order, and its totals, in one transaction.
+    ''' </summary>
+    Private Function ModificaPedidoSinInv(Empresa As String, Sucursal As String, Pedido1 As String) As Boolean
+        Dim cnn As SqlConnection = Glb_cnnServer()
+        Dim Tr As SqlTransaction = cnn.BeginTransaction()
+        Try
+            Dim Cmd As New SqlCommand("Update Pedidos Set Fecha = @Fecha, Proveedor = @Proveedor, Depto = @Depto, Moneda = @Moneda, Observ1 = @Observ1, Articulos = @Renglones, Cantidad = @Renglones, Subtotal = @Subtotal, Impuestos = @Impuestos, Impuestos_Ret = @Retenciones, Total = @Total, Fum = @Fum, Id_Usuario = @Usuario Where Id_Empresa = @Id_Empresa And Id_Sucursal = @Id_Sucursal And Pedido = @Pedido", cnn, Tr)
+            Cmd.Parameters.AddWithValue("@Fecha", Pub_FechayHora_Str(DpFecha.Value, 0))
+            Cmd.Parameters.AddWithValue("@Proveedor", Trim(TxtCodProveedor.Text))
+            Cmd.Parameters.AddWithValue("@Depto", Trim(CmbDepartamento.Text))
+            Cmd.Parameters.AddWithValue("@Moneda", Trim(CmbMoneda.Text))
+            Cmd.Parameters.AddWithValue("@Observ1", Trim(TxtConcepto.Text))
+            Cmd.Parameters.AddWithValue("@Renglones", dtDetallePedido.Rows.Count)
+            Cmd.Parameters.AddWithValue("@Subtotal", SumaDetalle("Importe"))
+            Cmd.Parameters.AddWithValue("@Impuestos", SumaDetalle("Impuestos"))
+            Cmd.Parameters.AddWithValue("@Retenciones", SumaDetalle("Retenciones"))
+            Cmd.Parameters.AddWithValue("@Total", SumaDetalle("Subtotal"))
+            Cmd.Parameters.AddWithValue("@Fum", Now)
+            Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+            Cmd.Parameters.AddWithValue("@Id_Empresa", Empresa)
+            Cmd.Parameters.AddWithValue("@Id_Sucursal", Sucursal)
+            Cmd.Parameters.AddWithValue("@Pedido", Pedido1)
+            If Cmd.ExecuteNonQuery() = 0 Then Throw New Exception("El pedido " & Pedido1 & " no existe en la sucursal " & Sucursal)
+
+            Cmd = New SqlCommand("Delete From PedidoServicios Where Id_Empresa = @Id_Empresa And Pedido = @Pedido", cnn, Tr)
+            Cmd.Parameters.AddWithValue("@Id_Empresa", Empresa)
+            Cmd.Parameters.AddWithValue("@Pedido", Pedido1)
+            Cmd.ExecuteNonQuery()
+            Dim Renglon As Integer = 0
+            For Each R As DataRow In dtDetallePedido.Select()
+                Renglon += 1
+                Cmd = New SqlCommand("Insert Into PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto, impuestos, retenciones, Sublibro, ctactb_Sublibro, Nombre_Sublibro, Aplica_Imp, Aplica_Ret) Values (@Id_Empresa, @Pedido, @Renglon, @Concepto, @ctactb_concepto, @Id_Sucursal, @Depto, @Costo, @CostoNeto, @impuestos, @retenciones, @Sublibro, @ctactb_Sublibro, @Nombre_Sublibro, @Aplica_Imp, @Aplica_Ret)", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Id_Empresa", Empresa)
+                Cmd.Parameters.AddWithValue("@Pedido", Pedido1)
+                Cmd.Parameters.AddWithValue("@Renglon", Renglon)
+                Cmd.Parameters.AddWithValue("@Concepto", R("Concepto").ToString)
+                Cmd.Parameters.AddWithValue("@ctactb_concepto", R("ctactb_concepto").ToString)
+                Cmd.Parameters.AddWithValue("@Id_Sucursal", R("Sucursal").ToString)
+                Cmd.Parameters.AddWithValue("@Depto", R("Departamento").ToString)
+                Cmd.Parameters.AddWithValue("@Costo", R("Importe"))
+                Cmd.Parameters.AddWithValue("@CostoNeto", R("Subtotal"))
+                Cmd.Parameters.AddWithValue("@impuestos", R("Impuestos"))
+                Cmd.Parameters.AddWithValue("@retenciones", R("Retenciones"))
+                Cmd.Parameters.AddWithValue("@Sublibro", R("Sublibro").ToString)
+                Cmd.Parameters.AddWithValue("@ctactb_Sublibro", R("ctactb_Sublibro").ToString)
+                Cmd.Parameters.AddWithValue("@Nombre_Sublibro", R("Nombre_Sublibro").ToString)
+                Cmd.Parameters.AddWithValue("@Aplica_Imp", R("Aplica_Imp").ToString)
+                Cmd.Parameters.AddWithValue("@Aplica_Ret", R("Aplica_Ret").ToString)
+                Cmd.ExecuteNonQuery()
+            Next
+
+            Cmd = New SqlCommand("Delete From pedidosimpuestos Where Pedido = @Pedido", cnn, Tr)
+            Cmd.Parameters.AddWithValue("@Pedido", Pedido1)
+            Cmd.ExecuteNonQuery()
+            For Each R As DataRow In dtImpuestos.Select()
+                Cmd = New SqlCommand("Insert Into pedidosimpuestos (Pedido, ctactb_Imp, Tipo_Imp, Concepto, Porc_Imp) Values (@Pedido, @ctactb_Imp, @Tipo_Imp, @Concepto, @Porc_Imp)", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Pedido", Pedido1)
+                Cmd.Parameters.AddWithValue("@ctactb_Imp", R("ctactb_Imp").ToString)
+                Cmd.Parameters.AddWithValue("@Tipo_Imp", R("Tipo").ToString)
+                Cmd.Parameters.AddWithValue("@Concepto", R("Concepto").ToString)
+                Cmd.Parameters.AddWithValue("@Porc_Imp", R("Porc_Impuesto"))
+                Cmd.ExecuteNonQuery()
+            Next
+            Tr.Commit()
+            ModificaPedidoSinInv = True
+        Catch ex As Exception
+            Tr.Rollback()
+            ModificaPedidoSinInv = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error ( ModificaPedidoSinInv )")
+        Finally
+            cnn.Close()
+        End Try
+    End Function
+
+    Private Function SumaDetalle(ByVal Columna As String) As Decimal
+        Dim Suma As Object = dtDetallePedido.Compute("sum(" & Columna & ")", "")
+        Return If(IsDBNull(Suma), 0D, CDec(Suma))
+    End Function
 End Class

@@ -239,9 +239,7 @@ Partial Public Class frmPedidosSinInv
 
                         FrmComSolicitaAutorizacion.txtMovimiento.Text = NetVariables.NumPedido
                         FrmComSolicitaAutorizacion.txtConcepto.Text = Grid.Rows(fila_select).Cells("Comentarios").Value
-                        ' hh is a 12-hour hour with no AM/PM marker, so 13:05:09 and 01:05:09 give
-                        ' the same text.
-                        FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format(Date.Now, "dd/MM/yyyy hh:mm:ss")
+                        FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format(Date.Now, "dd/MM/yyyy HH:mm:ss")
                         FrmComSolicitaAutorizacion.Opacity = 0.9
                         FrmComSolicitaAutorizacion.ShowDialog()
 

@@ -342,7 +342,7 @@ error_handler:
             Dim fila As Integer = 2
 
             appExcel = New Excel.Application()
-            Grid.Rows.Clear()
+            GridArti.DataSource = Nothing
 
             'abrimos el libro
             book = appExcel.Workbooks.Open(Trim(nombre))
@@ -393,20 +393,20 @@ error_handler:
             MessageBox.Show("Error: " & ex.Message, "Error al importar Excel", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If Not sheet Is Nothing Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet)
+                If System.Runtime.InteropServices.Marshal.IsComObject(sheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(sheet)
                 sheet = Nothing
             End If
             If Not book Is Nothing Then
                 ' False closes without saving, so the source workbook is never modified.
                 book.Close(False)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(book)
+                If System.Runtime.InteropServices.Marshal.IsComObject(book) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(book)
                 book = Nothing
             End If
 
             ' Quit and release the application last, after the sheet and book that depend on it.
             If Not appExcel Is Nothing Then
                 appExcel.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
+                If System.Runtime.InteropServices.Marshal.IsComObject(appExcel) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
                 appExcel = Nothing
             End If
 
