@@ -2,7 +2,7 @@
 -- FrmPedComp_InterCias y frmPedidosSinInv.
 USE fenrolix;
 
-CREATE TABLE Pedidos (
+CREATE TABLE IF NOT EXISTS Pedidos (
   Id_Empresa VARCHAR(10) NOT NULL,
   Id_Sucursal VARCHAR(10) NOT NULL,
   Pedido VARCHAR(20) NOT NULL PRIMARY KEY,
@@ -57,7 +57,7 @@ CREATE TABLE Pedidos (
   Id_Usuario VARCHAR(20) DEFAULT ''
 );
 
-CREATE TABLE PedidosDet (
+CREATE TABLE IF NOT EXISTS PedidosDet (
   Id_Empresa VARCHAR(10) NOT NULL,
   Id_Sucursal VARCHAR(10),
   Id_Sucursal1 VARCHAR(10),
@@ -82,14 +82,14 @@ CREATE TABLE PedidosDet (
 
 -- Departamentos de compra por tipo de pedido; UsaSublibroEmpleado: sus gastos se cargan al
 -- sublibro de un empleado; Ctactb_Gastos: cuenta de gastos del departamento.
-CREATE TABLE DeptosCompra (
+CREATE TABLE IF NOT EXISTS DeptosCompra (
   Depto VARCHAR(40) NOT NULL,
   TipoPedido VARCHAR(20) NOT NULL,
   UsaSublibroEmpleado BIT DEFAULT 0,
   Ctactb_Gastos VARCHAR(30) DEFAULT '',
   PRIMARY KEY (Depto, TipoPedido)
 );
-INSERT INTO DeptosCompra (Depto, TipoPedido, UsaSublibroEmpleado, Ctactb_Gastos) VALUES
+INSERT IGNORE INTO DeptosCompra (Depto, TipoPedido, UsaSublibroEmpleado, Ctactb_Gastos) VALUES
   ('ADMINISTRACION', 'SININVENT', 0, '6100-001'),
   ('VIATICOS', 'SININVENT', 1, ''),
   ('ACT. FIJOS', 'ACT. FIJOS', 0, '1200-001'),

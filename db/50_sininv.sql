@@ -2,7 +2,7 @@
 -- pedido, catalogos de sus selectores, polizas contables, relacion con el XML (CFDI).
 USE fenrolix;
 
-CREATE TABLE PedidoServicios (
+CREATE TABLE IF NOT EXISTS PedidoServicios (
   Id_Empresa VARCHAR(10) NOT NULL,
   Pedido VARCHAR(20) NOT NULL,
   Renglon INT NOT NULL,
@@ -22,7 +22,7 @@ CREATE TABLE PedidoServicios (
   PRIMARY KEY (Id_Empresa, Pedido, Renglon)
 );
 
-CREATE TABLE pedidosimpuestos (
+CREATE TABLE IF NOT EXISTS pedidosimpuestos (
   Pedido VARCHAR(20) NOT NULL,
   ctactb_Imp VARCHAR(30) NOT NULL,
   Tipo_Imp VARCHAR(1) NOT NULL,
@@ -31,13 +31,13 @@ CREATE TABLE pedidosimpuestos (
 );
 
 -- Conceptos de gasto con su cuenta contable, por departamento y tipo de pedido.
-CREATE TABLE CtbConceptosGastos (
+CREATE TABLE IF NOT EXISTS CtbConceptosGastos (
   Depto VARCHAR(40) NOT NULL,
   TipoPedido VARCHAR(20) NOT NULL,
   CtaCtb VARCHAR(30) NOT NULL,
   Concepto VARCHAR(200) NOT NULL
 );
-INSERT INTO CtbConceptosGastos (Depto, TipoPedido, CtaCtb, Concepto) VALUES
+INSERT IGNORE INTO CtbConceptosGastos (Depto, TipoPedido, CtaCtb, Concepto) VALUES
   ('ADMINISTRACION', 'SININVENT', '6100-001', 'PAPELERIA Y ARTICULOS DE OFICINA'),
   ('ADMINISTRACION', 'SININVENT', '6100-002', 'MANTENIMIENTO DE OFICINAS'),
   ('ADMINISTRACION', 'SININVENT', '6100-003', 'HONORARIOS'),
@@ -46,25 +46,25 @@ INSERT INTO CtbConceptosGastos (Depto, TipoPedido, CtaCtb, Concepto) VALUES
   ('ACT. FIJOS', 'BDP', '1200-002', 'MOBILIARIO Y EQUIPO');
 
 -- Cuenta del sublibro (deudores) de cada empleado.
-CREATE TABLE CtbSublibroEmpleados (
+CREATE TABLE IF NOT EXISTS CtbSublibroEmpleados (
   Id_Empleado INT NOT NULL PRIMARY KEY,
   CtaCtb VARCHAR(30) NOT NULL
 );
 
 -- Impuestos trasladados (A) y retenciones (R) con su cuenta y porcentaje.
-CREATE TABLE CtbTipoImpuestos (
+CREATE TABLE IF NOT EXISTS CtbTipoImpuestos (
   CtaCtb VARCHAR(30) NOT NULL PRIMARY KEY,
   Concepto VARCHAR(100) NOT NULL,
   Tipo VARCHAR(1) NOT NULL,
   Porcentaje DECIMAL(9,4) NOT NULL
 );
-INSERT INTO CtbTipoImpuestos (CtaCtb, Concepto, Tipo, Porcentaje) VALUES
+INSERT IGNORE INTO CtbTipoImpuestos (CtaCtb, Concepto, Tipo, Porcentaje) VALUES
   ('1180-001', 'IVA ACREDITABLE 16%', 'A', 16),
   ('1180-002', 'IVA ACREDITABLE 8%', 'A', 8),
   ('2160-001', 'RETENCION ISR 10%', 'R', 10),
   ('2160-002', 'RETENCION IVA 10.6667%', 'R', 10.6667);
 
-CREATE TABLE CtbPolizas (
+CREATE TABLE IF NOT EXISTS CtbPolizas (
   Id_Empresa VARCHAR(10) NOT NULL,
   Poliza VARCHAR(20) NOT NULL,
   Folio INT NOT NULL,
@@ -77,7 +77,7 @@ CREATE TABLE CtbPolizas (
   PRIMARY KEY (Id_Empresa, Poliza)
 );
 
-CREATE TABLE CtbPolizasDet (
+CREATE TABLE IF NOT EXISTS CtbPolizasDet (
   Id_Empresa VARCHAR(10) NOT NULL,
   Poliza VARCHAR(20) NOT NULL,
   Renglon INT NOT NULL,
@@ -89,7 +89,7 @@ CREATE TABLE CtbPolizasDet (
 );
 
 -- Archivo (XML del CFDI) relacionado con un pedido y guardado en el almacen de blobs.
-CREATE TABLE rel_pedidos_xml (
+CREATE TABLE IF NOT EXISTS rel_pedidos_xml (
   Id INT AUTO_INCREMENT PRIMARY KEY,
   Pedido VARCHAR(20) NOT NULL,
   Ruta VARCHAR(250) NOT NULL,
@@ -102,7 +102,7 @@ CREATE TABLE rel_pedidos_xml (
 DELIMITER $$
 -- opc 1: relacion del pedido; 2: registra (rechaza un UUID de otro pedido y un pedido que ya
 -- tiene archivo de ese tipo); 3: borra la relacion del pedido (Id 0) o la indicada.
-CREATE PROCEDURE sp_rel_pedidos_xml(IN opc INT, IN Id INT, IN Pedido VARCHAR(20), IN Ruta VARCHAR(250),
+CREATE OR REPLACE PROCEDURE sp_rel_pedidos_xml(IN opc INT, IN Id INT, IN Pedido VARCHAR(20), IN Ruta VARCHAR(250),
   IN NombreArchivo VARCHAR(120), IN TipoArchivo VARCHAR(10), IN UUID VARCHAR(40), INOUT iError INT, INOUT msg VARCHAR(250))
 BEGIN
   SET iError = 0, msg = '';
@@ -128,15 +128,16 @@ DELIMITER ;
 USE Prov;
 
 -- Proveedores que se pagan contra su factura (XML del CFDI).
-CREATE TABLE ProveedoresPrePago (
+CREATE TABLE IF NOT EXISTS ProveedoresPrePago (
   Id_Empresa VARCHAR(10) NOT NULL,
   Proveedor VARCHAR(20) NOT NULL,
   PRIMARY KEY (Id_Empresa, Proveedor)
 );
+INSERT IGNORE INTO ProveedoresPrePago (Id_Empresa, Proveedor) VALUES ('1', '100');
 
 DELIMITER $$
 -- consulta 1: una fila cuya primera columna dice (bit) si el proveedor es de prepago.
-CREATE PROCEDURE esPrePago(IN proveedor INT, IN idEmpresa VARCHAR(10), IN consulta INT, INOUT iError INT, INOUT msg VARCHAR(250))
+CREATE OR REPLACE PROCEDURE esPrePago(IN proveedor INT, IN idEmpresa VARCHAR(10), IN consulta INT, INOUT iError INT, INOUT msg VARCHAR(250))
 BEGIN
   SET iError = 0, msg = '';
   IF consulta = 1 THEN
