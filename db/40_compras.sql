@@ -94,3 +94,10 @@ INSERT IGNORE INTO DeptosCompra (Depto, TipoPedido, UsaSublibroEmpleado, Ctactb_
   ('VIATICOS', 'SININVENT', 1, ''),
   ('ACT. FIJOS', 'ACT. FIJOS', 0, '1200-001'),
   ('ACT. FIJOS', 'BDP', 0, '1200-001');
+
+-- Clave de los usuarios (autorizacion de supervisor) y llaves de supervisor de los pedidos.
+ALTER TABLE Gob_Usuarios ADD COLUMN IF NOT EXISTS Clave VARCHAR(40) NOT NULL DEFAULT '';
+UPDATE Gob_Usuarios SET Clave = 'ADMIN' WHERE Usuario = 'ADMIN' AND Clave = '';
+INSERT IGNORE INTO Gob_Gruposdet (Grupo, Tipo, Elemento) VALUES
+  ('ADMINISTRADORES', 'PERMISO', 'MODIFICA_PEDSININV'),
+  ('ADMINISTRADORES', 'PERMISO', 'REIMP_PEDSININV');

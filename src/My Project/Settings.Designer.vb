@@ -47,6 +47,13 @@ Namespace My
                 Return CType(Me("RutaReportes"), String)
             End Get
         End Property
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("DefaultEndpointsProtocol=http;AccountName=devstoreaccount1;AccountKey=Eby8vdM02xNOcqFlqUwJPLlmEtlCDXJ1OUzFT50uSRZ6IFsuFq2UVErCz4I6tq/K1SZFPTOtr/KBHBeksoGMGw==;BlobEndpoint=http://127.0.0.1:10000/devstoreaccount1;")>
+        Public ReadOnly Property CadenaBlobs() As String
+            Get
+                Return CType(Me("CadenaBlobs"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
