@@ -28,4 +28,735 @@ Public Module Conexiones
         End Select
     End Function
 
+    ' ---------------- Pedidos de combustible y gastos (ActFijos_Pedidos) ----------------
+
+    ' Llena un combo con (valor, texto) de la consulta; Primeros van al inicio con valor 0.
+    Private Sub LlenaComboPedidos(ByVal Cbo As ComboBox, ByVal Sql As String, ByVal Primeros As String(), ByVal ParamArray Parametros() As Object)
+        Dim Dt As New DataTable
+        Dt.Columns.Add("Valor", GetType(Object))
+        Dt.Columns.Add("Texto", GetType(String))
+        For Each P As String In Primeros
+            Dt.Rows.Add(0, P)
+        Next
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand(Sql, Cnn)
+                For i As Integer = 0 To Parametros.Length - 2 Step 2
+                    Cmd.Parameters.AddWithValue(CStr(Parametros(i)), Parametros(i + 1))
+                Next
+                Using Dr As SqlDataReader = Cmd.ExecuteReader()
+                    Do While Dr.Read()
+                        Dt.Rows.Add(Dr(0), Trim(Dr(1).ToString))
+                    Loop
+                End Using
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( Carga " & Cbo.Name & " )")
+        End Try
+        Cbo.DataSource = Nothing
+        Cbo.DisplayMember = "Texto"
+        Cbo.ValueMember = "Valor"
+        Cbo.DataSource = Dt
+    End Sub
+
+    ' Proveedores de la empresa para el tipo de pedido (COMBUSTIBLE, CONSUMOS, GASTOS, SERVICIOS).
+    Public Sub CargaProveedorcombustible(ByVal Cbo As ComboBox, ByVal TipoPedido As String, ByVal Seleccionar As Boolean)
+        LlenaComboPedidos(Cbo, "SELECT Id_Proveedor, nombre FROM ProveedorCombustible WHERE Id_Empresa = @Empresa AND Tipo = @Tipo ORDER BY nombre",
+                          If(Seleccionar, {"SELECCIONAR"}, New String() {}), "@Empresa", Glb_Id_Empresa, "@Tipo", If(TipoPedido, ""))
+    End Sub
+
+    ' Vehiculos de la empresa: el texto empieza con la clave de 4 digitos y sigue el responsable.
+    Public Sub ACT_SP_LISTAR_VEHICULOS(ByVal Cbo As ComboBox)
+        LlenaComboPedidos(Cbo, "SELECT B.id_vehiculo, CONCAT(RIGHT(CONCAT('000', B.id_vehiculo), 4), ' ', COALESCE(RTRIM(CONCAT(C.Nombre, ' ', C.App, ' ', C.Apm)), B.conductor, '')) FROM ActFijos_Vehiculo B LEFT JOIN Nom_Empleados C ON C.Id_Empleado = B.Id_Empleado WHERE B.Id_Empresa = @Empresa ORDER BY B.id_vehiculo",
+                          {"SELECCIONAR", "NO AUTORIZADO"}, "@Empresa", Glb_Id_Empresa)
+    End Sub
+
+    ' Empleados activos de la empresa por nombre; Filtro1 y Filtro2 vacios: todos.
+    Public Sub CargaEmpleadosOrdenAlfabetico(ByVal Cbo As ComboBox, ByVal Seleccionar As Boolean, ByVal Filtro1 As String, ByVal Filtro2 As String)
+        LlenaComboPedidos(Cbo, "SELECT C.Id_Empleado, CONCAT(C.Nombre, ' ', C.App, ' ', C.Apm) FROM Nom_Empleados C INNER JOIN Nom_Rel_Emp_Emp r ON r.id_empleado = C.Id_Empleado AND r.id_empresa = @Empresa AND r.Estatus = 1 ORDER BY C.Nombre, C.App, C.Apm",
+                          If(Seleccionar, {"SELECCIONAR"}, New String() {}), "@Empresa", Glb_Id_Empresa)
+    End Sub
+
+    ' Catalogo generico (p. ej. TASA_IVA): texto y valor son la clave.
+    Public Sub pubRellenarCboCatalogos(ByVal Cbo As ComboBox, ByVal Catalogo As String, ByVal Todas As Boolean)
+        LlenaComboPedidos(Cbo, "SELECT Clave, Clave FROM Gob_Catalogos WHERE Catalogo = @Catalogo ORDER BY Orden",
+                          If(Todas, {"TODAS"}, New String() {}), "@Catalogo", Catalogo)
+    End Sub
+
+    ' Ultimo odometro registrado en los pedidos del vehiculo ("0" si no tiene).
+    Public Function pubRegresaOdometro_vehiculo(ByVal Id_Vehiculo As String) As String
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("SELECT COALESCE(MAX(Kilometraje), 0) FROM ActFijos_Pedidos WHERE Id_Vehiculo = @Vehiculo", Cnn)
+                Cmd.Parameters.AddWithValue("@Vehiculo", Id_Vehiculo)
+                Return CDbl(Cmd.ExecuteScalar()).ToString
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( pubRegresaOdometro_vehiculo )")
+            Return "0"
+        End Try
+    End Function
+
+    ' Imagen del PictureBox como JPG para la base; DBNull si no hay imagen.
+    Public Function DameFoto(ByVal Pic As PictureBox) As Object
+        If Pic Is Nothing OrElse Pic.Image Is Nothing Then Return DBNull.Value
+        Using Ms As New IO.MemoryStream
+            Pic.Image.Save(Ms, Imaging.ImageFormat.Jpeg)
+            Return Ms.ToArray()
+        End Using
+    End Function
+
+    ' Siguiente numero de pedido (tabla de folios), dentro de la transaccion dada.
+    Private Function SiguientePedido(ByVal Cnn As SqlConnection, ByVal Tr As SqlTransaction) As String
+        Dim Cmd As New SqlCommand("UPDATE ActFijos_Folios SET Folio = Folio + 1 WHERE Clave = 'PEDIDOS'", Cnn, Tr)
+        Cmd.ExecuteNonQuery()
+        Cmd.CommandText = "SELECT Folio FROM ActFijos_Folios WHERE Clave = 'PEDIDOS'"
+        Return CStr(Cmd.ExecuteScalar())
+    End Function
+
+    ' Alta de la solicitud (solo encabezado, estatus CAPTURA): sucursal y solicitante salen del
+    ' vehiculo, o del empleado del prestamo cuando lo hay.
+    Public Function PRO_SP_Pedidos_Solicitud(ByVal Pedido As String, ByVal Id_Vehiculo As String, ByVal Tipo As String, ByVal Fecha As String, ByVal Proveedor As Object,
+                                             ByVal Concepto As String, ByVal Odometro As String, ByVal Usuario As String, ByVal CantSolicitada As String, ByVal Id_Empleado As Integer) As Boolean
+        Dim Cnn As SqlConnection = Glb_cnnServer()
+        Dim Tr As SqlTransaction = Cnn.BeginTransaction()
+        Try
+            If Pedido = "" Then Pedido = SiguientePedido(Cnn, Tr)
+            Dim Cmd As New SqlCommand("INSERT INTO ActFijos_Pedidos (Id_Empresa, Pedido, Tipo, Estatus, Fecha, Id_Vehiculo, Id_Sucursal, Proveedor, NombreSolicitante, CantidadSolicitada, CantidadReal, Concepto, Kilometraje, Subtotal, Iva, Retenciones, Total, Usuario, Id_EmpleadoPrestamo) " &
+                                      "SELECT @Empresa, @Pedido, @Tipo, 'CAPTURA', @Fecha, B.id_vehiculo, B.Id_Sucursal, @Proveedor, COALESCE((SELECT RTRIM(CONCAT(Nombre, ' ', App, ' ', Apm)) FROM Nom_Empleados WHERE Id_Empleado = @Empleado), RTRIM(CONCAT(C.Nombre, ' ', C.App, ' ', C.Apm)), B.conductor), @Cantidad, 0, @Concepto, @Odometro, 0, 0, 0, 0, @Usuario, @Empleado " &
+                                      "FROM ActFijos_Vehiculo B LEFT JOIN Nom_Empleados C ON C.Id_Empleado = B.Id_Empleado WHERE B.id_vehiculo = @Vehiculo", Cnn, Tr)
+            Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
+            Cmd.Parameters.AddWithValue("@Pedido", Pedido)
+            Cmd.Parameters.AddWithValue("@Tipo", Tipo)
+            Cmd.Parameters.AddWithValue("@Fecha", Fecha)
+            Cmd.Parameters.AddWithValue("@Proveedor", CInt(Proveedor))
+            Cmd.Parameters.AddWithValue("@Empleado", Id_Empleado)
+            Cmd.Parameters.AddWithValue("@Cantidad", CDbl(CantSolicitada))
+            Cmd.Parameters.AddWithValue("@Concepto", Concepto)
+            Cmd.Parameters.AddWithValue("@Odometro", CDbl(Odometro))
+            Cmd.Parameters.AddWithValue("@Usuario", Usuario)
+            Cmd.Parameters.AddWithValue("@Vehiculo", Id_Vehiculo)
+            If Cmd.ExecuteNonQuery() <> 1 Then Throw New Exception("El vehiculo " & Id_Vehiculo & " no existe.")
+            Tr.Commit()
+            Return True
+        Catch ex As Exception
+            Tr.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_Pedidos_Solicitud )")
+            Return False
+        Finally
+            Cnn.Close()
+        End Try
+    End Function
+
+    ' Altas (1), bajas (2) y cambios (3) del pedido; 1 y 3 escriben sus renglones desde Detalle
+    ' (renglon, articulo, Fecha, concepto, cantidad, Subtotal, impuestos, retenciones, Total, iva,
+    ' ret, Xml, Ticket, FolioTicket).
+    Public Function PRO_SP_ABC_Pedidos(ByVal Sucursal As String, ByVal Id_Vehiculo As String, ByVal Pedido As String, ByVal Tipo As String, ByVal Fecha As String, ByVal Proveedor As Object,
+                                       ByVal Concepto As String, ByVal Subtotal As Double, ByVal Impuestos As Double, ByVal Retenciones As Double, ByVal Total As Double, ByVal Odometro As Double,
+                                       ByVal Usuario As String, ByVal Detalle As DataTable, ByVal ABC As String, ByVal CantSolicitada As Double, ByVal CantReal As Double, ByVal Id_Empleado As Integer) As Boolean
+        Dim Cnn As SqlConnection = Glb_cnnServer()
+        Dim Tr As SqlTransaction = Cnn.BeginTransaction()
+        Try
+            Dim Cmd As New SqlCommand("", Cnn, Tr)
+            Select Case ABC
+                Case "1"
+                    Pedido = SiguientePedido(Cnn, Tr)
+                    Cmd.CommandText = "INSERT INTO ActFijos_Pedidos (Id_Empresa, Pedido, Tipo, Estatus, Fecha, Id_Vehiculo, Id_Sucursal, Proveedor, NombreSolicitante, CantidadSolicitada, CantidadReal, Concepto, Kilometraje, Subtotal, Iva, Retenciones, Total, Usuario, Id_EmpleadoPrestamo) " &
+                                      "SELECT @Empresa, @Pedido, @Tipo, 'CAPTURA', @Fecha, B.id_vehiculo, @Sucursal, @Proveedor, COALESCE((SELECT RTRIM(CONCAT(Nombre, ' ', App, ' ', Apm)) FROM Nom_Empleados WHERE Id_Empleado = @Empleado), RTRIM(CONCAT(C.Nombre, ' ', C.App, ' ', C.Apm)), B.conductor), @Solicitada, @Real, @Concepto, @Odometro, @Subtotal, @Impuestos, @Retenciones, @Total, @Usuario, @Empleado " &
+                                      "FROM ActFijos_Vehiculo B LEFT JOIN Nom_Empleados C ON C.Id_Empleado = B.Id_Empleado WHERE B.id_vehiculo = @Vehiculo"
+                Case "2"
+                    Cmd.CommandText = "DELETE FROM ActFijos_Pedidosdet WHERE Pedido = @Pedido"
+                    Cmd.Parameters.AddWithValue("@Pedido", Pedido)
+                    Cmd.ExecuteNonQuery()
+                    Cmd.CommandText = "DELETE FROM ActFijos_Pedidos WHERE Pedido = @Pedido AND Id_Empresa = @Empresa"
+                    Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
+                    Cmd.ExecuteNonQuery()
+                    Tr.Commit()
+                    Return True
+                Case "3"
+                    Cmd.CommandText = "UPDATE ActFijos_Pedidos SET Fecha = @Fecha, Proveedor = @Proveedor, Concepto = @Concepto, Kilometraje = @Odometro, Subtotal = @Subtotal, Iva = @Impuestos, Retenciones = @Retenciones, Total = @Total, " &
+                                      "CantidadSolicitada = @Solicitada, CantidadReal = @Real, Usuario = @Usuario, Id_EmpleadoPrestamo = CASE WHEN @Empleado = 0 THEN Id_EmpleadoPrestamo ELSE @Empleado END WHERE Pedido = @Pedido AND Id_Empresa = @Empresa"
+                Case Else
+                    Throw New Exception("Accion no valida: " & ABC)
+            End Select
+            Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
+            Cmd.Parameters.AddWithValue("@Pedido", Pedido)
+            Cmd.Parameters.AddWithValue("@Sucursal", If(Sucursal, ""))
+            Cmd.Parameters.AddWithValue("@Vehiculo", If(Id_Vehiculo, ""))
+            Cmd.Parameters.AddWithValue("@Tipo", If(Tipo, ""))
+            Cmd.Parameters.AddWithValue("@Fecha", Fecha)
+            Cmd.Parameters.AddWithValue("@Proveedor", CInt(Proveedor))
+            Cmd.Parameters.AddWithValue("@Concepto", If(Concepto, ""))
+            Cmd.Parameters.AddWithValue("@Subtotal", Subtotal)
+            Cmd.Parameters.AddWithValue("@Impuestos", Impuestos)
+            Cmd.Parameters.AddWithValue("@Retenciones", Retenciones)
+            Cmd.Parameters.AddWithValue("@Total", Total)
+            Cmd.Parameters.AddWithValue("@Odometro", Odometro)
+            Cmd.Parameters.AddWithValue("@Usuario", Usuario)
+            Cmd.Parameters.AddWithValue("@Solicitada", CantSolicitada)
+            Cmd.Parameters.AddWithValue("@Real", CantReal)
+            Cmd.Parameters.AddWithValue("@Empleado", Id_Empleado)
+            If Cmd.ExecuteNonQuery() <> 1 Then Throw New Exception("El pedido " & Pedido & " no existe.")
+
+            Cmd = New SqlCommand("DELETE FROM ActFijos_Pedidosdet WHERE Pedido = @Pedido", Cnn, Tr)
+            Cmd.Parameters.AddWithValue("@Pedido", Pedido)
+            Cmd.ExecuteNonQuery()
+            For Each R As DataRow In Detalle.Rows
+                If R.RowState = DataRowState.Deleted Then Continue For
+                Cmd = New SqlCommand("INSERT INTO ActFijos_Pedidosdet (Pedido, Renglon, Articulo, Descripcion, Cantidad, Importe, impuesto, retencion, Subtotal, Xml, Ticket, Iva, ret, FolioTicket, fechaCarga) " &
+                                     "VALUES (@Pedido, @Renglon, @Articulo, @Descripcion, @Cantidad, @Importe, @Impuesto, @Retencion, @Subtotal, @Xml, @Ticket, @Iva, @Ret, @Folio, @Fecha)", Cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Pedido", Pedido)
+                Cmd.Parameters.AddWithValue("@Renglon", R("renglon"))
+                Cmd.Parameters.AddWithValue("@Articulo", R("articulo"))
+                Cmd.Parameters.AddWithValue("@Descripcion", R("concepto"))
+                Cmd.Parameters.AddWithValue("@Cantidad", R("cantidad"))
+                Cmd.Parameters.AddWithValue("@Importe", R("Subtotal"))
+                Cmd.Parameters.AddWithValue("@Impuesto", R("impuestos"))
+                Cmd.Parameters.AddWithValue("@Retencion", R("retenciones"))
+                Cmd.Parameters.AddWithValue("@Subtotal", R("Total"))
+                Cmd.Parameters.AddWithValue("@Xml", R("Xml"))
+                Cmd.Parameters.Add("@Ticket", SqlDbType.VarBinary, -1).Value = R("Ticket")
+                Cmd.Parameters.AddWithValue("@Iva", R("iva"))
+                Cmd.Parameters.AddWithValue("@Ret", R("ret"))
+                Cmd.Parameters.AddWithValue("@Folio", R("FolioTicket"))
+                Cmd.Parameters.AddWithValue("@Fecha", R("Fecha"))
+                Cmd.ExecuteNonQuery()
+            Next
+            Tr.Commit()
+            Return True
+        Catch ex As Exception
+            Tr.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_ABC_Pedidos )")
+            Return False
+        Finally
+            Cnn.Close()
+        End Try
+    End Function
+
+    ' Cambia a CONFIRMADO el pedido.
+    Public Sub ACT_Confirmar_Pedidos(ByVal Pedido As String)
+        EjecutaPedido("UPDATE ActFijos_Pedidos SET Estatus = 'CONFIRMADO' WHERE Pedido = @Pedido AND Id_Empresa = @Empresa", Pedido, "ACT_Confirmar_Pedidos")
+    End Sub
+
+    ' Termina la solicitud en captura: pasa a ACTUALIZAD y ya no se edita.
+    Public Sub ACT_SP_Finaliza_Solicitud(ByVal Pedido As String)
+        EjecutaPedido("UPDATE ActFijos_Pedidos SET Estatus = 'ACTUALIZAD' WHERE Pedido = @Pedido AND Id_Empresa = @Empresa AND Estatus = 'CAPTURA'", Pedido, "ACT_SP_Finaliza_Solicitud")
+    End Sub
+
+    Private Sub EjecutaPedido(ByVal Sql As String, ByVal Pedido As String, ByVal Rutina As String)
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand(Sql, Cnn)
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
+                Cmd.ExecuteNonQuery()
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( " & Rutina & " )")
+        End Try
+    End Sub
+
+    ' Clave de la sucursal (Gob_Rel_DirEmpSuc) de la empresa actual; "" si no existe.
+    Public Function pubTraerClaveSucursal(ByVal Id_Sucursal As String) As String
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("SELECT Clave FROM Gob_Rel_DirEmpSuc WHERE Id_Empresa = @Empresa AND Id_Sucursal = @Sucursal", Cnn)
+                Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
+                Cmd.Parameters.AddWithValue("@Sucursal", If(Id_Sucursal, ""))
+                Return If(Cmd.ExecuteScalar(), "").ToString.Trim
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( pubTraerClaveSucursal )")
+            Return ""
+        End Try
+    End Function
+
+    ' Numero tolerante: quita "$" y separadores de miles; 0 si el texto no es numerico.
+    Public Function Valor(ByVal Texto As String) As Decimal
+        Dim Limpio As String = Replace(Replace(Trim(Texto), "$", ""), ",", "")
+        If IsNumeric(Limpio) Then Return CDec(Limpio)
+        Return 0
+    End Function
+
+    ' Fecha para mostrar: 0 la fecha, 1 fecha y hora.
+    Public Function Pub_Muestra_Fecha(ByVal Fecha As Date, ByVal Formato As Integer) As String
+        If Formato = 1 Then Return Format(Fecha, "yyyy/MM/dd HH:mm")
+        Return Format(Fecha, "yyyy/MM/dd")
+    End Function
+
+    ' Ejecuta un conteo con los parametros dados (nombre, valor, nombre, valor ...).
+    Private Function Cuenta(ByVal Sql As String, ByVal ParamArray Parametros() As Object) As Integer
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand(Sql, Cnn)
+            For i As Integer = 0 To Parametros.Length - 1 Step 2
+                Cmd.Parameters.AddWithValue(CStr(Parametros(i)), Parametros(i + 1))
+            Next
+            Return CInt(Cmd.ExecuteScalar())
+        End Using
+    End Function
+
+    ' Carga en las variables globales los datos de la empresa.
+    Public Sub DatosEmpresa(ByVal Id_Empresa As String)
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("SELECT Nombre, Domicilio, Ciudad, Estado, Pais, RFC, Telefono FROM Control.dbo.Empresas WHERE Id_Empresa = @Id_Empresa", Cnn)
+                Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(Id_Empresa))
+                Using Dr As SqlDataReader = Cmd.ExecuteReader()
+                    If Dr.Read() Then
+                        GLb_NombreEmpresa = Trim(Dr("Nombre").ToString)
+                        Glb_DomicilioEmpresa = Trim(Dr("Domicilio").ToString)
+                        Glb_CiudadEdoPaisEmpresa = Trim(Dr("Ciudad").ToString) & ", " & Trim(Dr("Estado").ToString) & ", " & Trim(Dr("Pais").ToString)
+                        Glb_Rfc_Empresa = Trim(Dr("RFC").ToString)
+                        Glb_TelefonoEmpresa = Trim(Dr("Telefono").ToString)
+                    End If
+                End Using
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Datos de la Empresa")
+        End Try
+    End Sub
+
+    ' Llena el combo con las sucursales de la empresa (de los tipos dados, o todas si no se dan);
+    ' con Todos pone "TODAS" primero. El texto mostrado es la clave de la sucursal.
+    Public Sub pubRellenarCboSucursales(ByVal Cbo As ComboBox, ByVal Todos As Boolean, ByVal Tipos As String())
+        Try
+            Dim Sql As String = "SELECT R.Id_Sucursal, S.Nombre FROM Gob_Rel_DirEmpSuc R INNER JOIN Gob_Sucursales S ON R.Id_Sucursal = S.Id_Sucursal WHERE R.Id_Empresa = @Id_Empresa"
+            Dim Tabla As New DataTable
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("", Cnn)
+                Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(Glb_Id_Empresa))
+                If Tipos IsNot Nothing AndAlso Tipos.Length > 0 Then
+                    Dim Lista As New List(Of String)
+                    For i As Integer = 0 To Tipos.Length - 1
+                        Lista.Add("@Tipo" & i)
+                        Cmd.Parameters.AddWithValue("@Tipo" & i, Trim(Tipos(i)))
+                    Next
+                    Sql = Sql & " AND S.Cve_Tipo IN (" & String.Join(",", Lista) & ")"
+                End If
+                Cmd.CommandText = Sql & " ORDER BY R.Id_Sucursal"
+                Tabla.Load(Cmd.ExecuteReader())
+            End Using
+            If Todos Then
+                Dim Fila As DataRow = Tabla.NewRow()
+                Fila("Id_Sucursal") = "TODAS"
+                Fila("Nombre") = "TODAS"
+                Tabla.Rows.InsertAt(Fila, 0)
+            End If
+            Cbo.DataSource = Tabla
+            Cbo.DisplayMember = "Id_Sucursal"
+            Cbo.ValueMember = "Id_Sucursal"
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Sucursales")
+        End Try
+    End Sub
+
+    ' Permiso con nombre que el grupo del usuario tiene concedido (Gob_Gruposdet, Tipo PERMISO).
+    Public Function ChecaPermisoDeUsuario(ByVal Usuario As String, ByVal Permiso As String) As Boolean
+        Try
+            Return Cuenta("SELECT COUNT(*) FROM Gob_Usuarios U INNER JOIN Gob_Gruposdet G ON G.Grupo = U.Grupo WHERE U.Usuario = @Usuario AND G.Tipo = 'PERMISO' AND G.Elemento = @Permiso",
+                          "@Usuario", Trim(Usuario), "@Permiso", Trim(Permiso)) > 0
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Permisos")
+            Return False
+        End Try
+    End Function
+
+    ' Permiso del usuario de la sesion.
+    Public Function TienePermiso(ByVal Permiso As String) As Boolean
+        Return ChecaPermisoDeUsuario(Glb_Usuario, Permiso)
+    End Function
+
+    ' Habilita los botones de la forma segun las acciones que el grupo del usuario tiene en ella
+    ' (Gob_Gruposdet, Tipo FORMA); sin registro quedan deshabilitados.
+    Public Sub EvaluarAcciones(ByVal Forma As String, ByVal BtnNuevo As Button, ByVal BtnModificar As Button, ByVal BtnConsultar As Button, ByVal BtnEliminar As Button)
+        Dim Nuevo, Modificar, Consultar, Eliminar As Boolean
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand("SELECT G.Nuevo, G.Modificar, G.Consultar, G.Eliminar FROM Gob_Usuarios U INNER JOIN Gob_Gruposdet G ON G.Grupo = U.Grupo WHERE U.Usuario = @Usuario AND G.Tipo = 'FORMA' AND G.Elemento = @Forma", Cnn)
+            Cmd.Parameters.AddWithValue("@Usuario", Trim(Glb_Usuario))
+            Cmd.Parameters.AddWithValue("@Forma", Trim(Forma))
+            Using Dr As SqlDataReader = Cmd.ExecuteReader()
+                If Dr.Read() Then
+                    Nuevo = CBool(Dr("Nuevo"))
+                    Modificar = CBool(Dr("Modificar"))
+                    Consultar = CBool(Dr("Consultar"))
+                    Eliminar = CBool(Dr("Eliminar"))
+                End If
+            End Using
+        End Using
+        BtnNuevo.Enabled = Nuevo
+        BtnModificar.Enabled = Modificar
+        BtnConsultar.Enabled = Consultar
+        BtnEliminar.Enabled = Eliminar
+    End Sub
+
+    ' Cuantos proveedores de la empresa tienen esa clave.
+    Public Function ExisteProveedor(ByVal Proveedor As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM Proveedores WHERE Id_Empresa = @Id_Empresa AND Proveedor = @Proveedor",
+                      "@Id_Empresa", Trim(Glb_Id_Empresa), "@Proveedor", Trim(Proveedor))
+    End Function
+
+    ' Nombre del proveedor de la empresa (del tipo y estatus dados, si se dan), o "NO LOCALIZADO";
+    ' deja su estatus y sus cuentas en Glb_EstatusProveedor, Glb_CtaPro1 y Glb_CtaPro_dd.
+    Public Function TraeProveedor(ByVal Proveedor As String, ByVal Estatus As String, ByVal Tipo As String) As String
+        TraeProveedor = "NO LOCALIZADO"
+        Glb_EstatusProveedor = ""
+        Glb_CtaPro1 = ""
+        Glb_CtaPro_dd = ""
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand("SELECT Nombre, Estatus, CtaPro1, CtaPro_dd FROM Proveedores WHERE Id_Empresa = @Id_Empresa AND Proveedor = @Proveedor AND (@Tipo = '' OR Tipo = @Tipo) AND (@Estatus = '' OR Estatus = @Estatus)", Cnn)
+            Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(Glb_Id_Empresa))
+            Cmd.Parameters.AddWithValue("@Proveedor", Trim(Proveedor))
+            Cmd.Parameters.AddWithValue("@Tipo", Trim(Tipo))
+            Cmd.Parameters.AddWithValue("@Estatus", Trim(Estatus))
+            Using Dr As SqlDataReader = Cmd.ExecuteReader()
+                If Dr.Read() Then
+                    TraeProveedor = Trim(Dr("Nombre").ToString)
+                    Glb_EstatusProveedor = Trim(Dr("Estatus").ToString)
+                    Glb_CtaPro1 = Trim(Dr("CtaPro1").ToString)
+                    Glb_CtaPro_dd = Trim(Dr("CtaPro_dd").ToString)
+                End If
+            End Using
+        End Using
+    End Function
+
+    ' Cuantos articulos del catalogo tienen esa clave (con ese estatus, si se da); dentro de la
+    ' transaccion dada, si se da.
+    Public Function ExisteArticulo(ByVal Articulo As String, ByVal Estatus As String, ByVal Transaccion As SqlTransaction) As Integer
+        Dim Sql As String = "SELECT COUNT(*) FROM alm.Articulos WHERE Articulo = @Articulo AND (@Estatus = '' OR Estatus = @Estatus)"
+        If Transaccion Is Nothing Then Return Cuenta(Sql, "@Articulo", Trim(Articulo), "@Estatus", Trim(Estatus))
+        Dim Cmd As New SqlCommand(Sql, Transaccion.Connection, Transaccion)
+        Cmd.Parameters.AddWithValue("@Articulo", Trim(Articulo))
+        Cmd.Parameters.AddWithValue("@Estatus", Trim(Estatus))
+        Return CInt(Cmd.ExecuteScalar())
+    End Function
+
+    ' Descripcion del articulo (con ese estatus, si se da), o "NO LOCALIZADO".
+    Public Function TraeArticulo(ByVal Articulo As String, ByVal Estatus As String) As String
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand("SELECT Nombre FROM alm.Articulos WHERE Articulo = @Articulo AND (@Estatus = '' OR Estatus = @Estatus)", Cnn)
+            Cmd.Parameters.AddWithValue("@Articulo", Trim(Articulo))
+            Cmd.Parameters.AddWithValue("@Estatus", Trim(Estatus))
+            Dim Nombre As Object = Cmd.ExecuteScalar()
+            If Nombre Is Nothing OrElse IsDBNull(Nombre) Then Return "NO LOCALIZADO"
+            Return Trim(Nombre.ToString)
+        End Using
+    End Function
+
+    ' Cuantos costos hay de ese proveedor y articulo en la empresa de la sesion.
+    Public Function ExisteRelacionArticuloProveedor(ByVal Proveedor As String, ByVal Articulo As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM Costos WHERE Proveedor = @Proveedor AND Articulo = @Articulo AND Id_Empresa = @Id_Empresa",
+                      "@Proveedor", Trim(Proveedor), "@Articulo", Trim(Articulo), "@Id_Empresa", Trim(Glb_Id_Empresa))
+    End Function
+
+    ' Datos de venta del articulo: (0) la clave ("0" si no existe), (1) nombre, (8) existencia,
+    ' (10) cantidad pedida, (11) costo, (19) costo minimo, (20) costo maximo.
+    Public Function TraeDatosArticuloVta(ByVal Cliente As String, ByVal Articulo As String, ByVal ClaveSucursal As String, ByVal Id_Sucursal As String, ByVal Id_Empresa As String,
+                                         ByVal Lista As String, ByVal Cantidad As Integer, ByVal Moneda As String) As String()
+        Dim Art(20) As String
+        For i As Integer = 0 To 20
+            Art(i) = "0"
+        Next
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand("SELECT Articulo, Nombre, Existencia, Pedida, Costo, CostoMinimo, CostoMaximo FROM alm.Articulos WHERE Articulo = @Articulo", Cnn)
+            Cmd.Parameters.AddWithValue("@Articulo", Trim(Articulo))
+            Using Dr As SqlDataReader = Cmd.ExecuteReader()
+                If Dr.Read() Then
+                    Art(0) = Trim(Dr("Articulo").ToString)
+                    Art(1) = Trim(Dr("Nombre").ToString)
+                    Art(8) = Dr("Existencia").ToString
+                    Art(10) = Dr("Pedida").ToString
+                    Art(11) = Dr("Costo").ToString
+                    Art(19) = Dr("CostoMinimo").ToString
+                    Art(20) = Dr("CostoMaximo").ToString
+                End If
+            End Using
+        End Using
+        Return Art
+    End Function
+
+    ' ---- Pedidos de compra (comunes a FrmPedComp_InterCias y frmPedidosSinInv) ----
+
+    ' Cuantas empresas tienen esa clave (0 = no existe).
+    Public Function ExisteEmpresa(ByVal Empresa As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM Control.dbo.Empresas WHERE Id_Empresa = @p0", "@p0", Trim(Empresa))
+    End Function
+
+    ' Cuantas sucursales de la empresa tienen esa clave.
+    Public Function ExisteSucursal(ByVal Empresa As String, ByVal Sucursal As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM Gob_Rel_DirEmpSuc WHERE Id_Empresa = @p0 AND Id_Sucursal = @p1", "@p0", Trim(Empresa), "@p1", Trim(Sucursal))
+    End Function
+
+    ' Cuantos departamentos de compra tienen ese nombre.
+    Public Function ExisteDeptoCompra(ByVal Depto As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM DeptosCompra WHERE Depto = @p0", "@p0", Trim(Depto))
+    End Function
+
+    ' Selecciona todo el texto de la caja al recibir el foco.
+    Public Sub pubResalta(ByVal Txt As TextBox)
+        Txt.SelectionStart = 0
+        Txt.SelectionLength = Len(Txt.Text)
+    End Sub
+
+    ' Alta del encabezado del pedido. Valores por posicion: 0 empresa, 1 sucursal, 2 tipo, 3 fecha,
+    ' 4 proveedor, 5 cliente, 6 solicita, 7 depto, 8 comprador, 9 concepto gasto, 10 formato,
+    ' 11 observ1, 12 observ2, 13 moneda, 14 tipo de cambio, 15 crea articulo, 16 servicio taller,
+    ' 17 cotizacion, 18 pedimento, 19 guia, 20 referencia, 21 tipo articulo, 22 moneda factura.
+    ' Devuelve (0) pedido, (1) folio, (2) estatus ("0" = bien), (3) mensaje.
+    Public Function PRO_SP_InsertaPedidosCompras(ByVal Valores() As String) As String()
+        Dim V(22) As String
+        For i As Integer = 0 To 22
+            V(i) = If(i < Valores.Length AndAlso Valores(i) IsNot Nothing, Trim(Valores(i)), "")
+        Next
+        Using cnn As SqlConnection = Glb_cnnServer()
+            Dim Tr As SqlTransaction = cnn.BeginTransaction()
+            Try
+                Dim Cmd As New SqlCommand("SELECT COALESCE(MAX(AutoNumSuc),0)+1 FROM Pedidos WHERE Id_Sucursal = @Sucursal", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Sucursal", V(1))
+                Dim Folio As Integer = CInt(Cmd.ExecuteScalar())
+                Dim Pedido As String = V(1) & Format(Folio, "000000")
+                Cmd = New SqlCommand("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Id_Solicita, Depto, Id_Comprador, Concepto_Gasto, Formato, Observ1, Observ2, Moneda, TCambio1, Es_Articulo, ServicioTaller, Cotizacion, Pedimento, GUIA, Referencia, Tipo_Articulo, Moneda_Factura, Pedido, AutoNumSuc, Estatus, EstatusImp, Confirmo, Id_Autorizacion, CentroGastos, Fum, Id_Usuario) " &
+                    "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13, @p14, @p15, @p16, @p17, @p18, @p19, @p20, @p21, @p22, @Pedido, @Folio, 'Captura', 'NO', 'PENDIENTE', 0, @p1, @Fum, @Usuario)", cnn, Tr)
+                For i As Integer = 0 To 22
+                    Cmd.Parameters.AddWithValue("@p" & i, V(i))
+                Next
+                Cmd.Parameters("@p14").Value = Val(V(14))
+                Cmd.Parameters("@p15").Value = Val(V(15))
+                Cmd.Parameters.AddWithValue("@Pedido", Pedido)
+                Cmd.Parameters.AddWithValue("@Folio", Folio)
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                Cmd.ExecuteNonQuery()
+                Tr.Commit()
+                Return New String() {Pedido, CStr(Folio), "0", ""}
+            Catch ex As Exception
+                Tr.Rollback()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_InsertaPedidosCompras )")
+                Return New String() {"", "", "1", ex.Message}
+            End Try
+        End Using
+    End Function
+
+    ' Baja de un pedido en captura: queda con estatus Eliminado (los listados lo excluyen).
+    ' Devuelve (0) estatus ("0" = bien), (1) mensaje.
+    Public Function PRO_SP_EliminaPedidosCompras(ByVal Empresa As String, ByVal Sucursal As String, ByVal Pedido As String) As String()
+        Try
+            Using cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("UPDATE Pedidos SET Estatus = 'Eliminado', Fum = @Fum, Id_Usuario = @Usuario WHERE Id_Empresa = @Empresa AND Id_Sucursal = @Sucursal AND Pedido = @Pedido AND Estatus = 'Captura'", cnn)
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Sucursal", Trim(Sucursal))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                If Cmd.ExecuteNonQuery() = 0 Then Return New String() {"1", "El pedido " & Pedido & " no esta en captura"}
+            End Using
+            Return New String() {"0", ""}
+        Catch ex As Exception
+            Return New String() {"1", ex.Message}
+        End Try
+    End Function
+
+    ' Cancela un pedido que ya no esta en captura. Si el pedido tiene poliza se genera la poliza de
+    ' cancelacion (las mismas partidas con cargos y abonos invertidos) y se guarda en CPoliza.
+    ' Deja en EstatusPedidoNew el estatus nuevo. Devuelve (0) estatus ("0" = bien), (1) mensaje.
+    Public Function PRO_SP_CancelaPedidosCompras(ByVal Empresa As String, ByVal Sucursal As String, ByVal Pedido As String) As String()
+        Using cnn As SqlConnection = Glb_cnnServer()
+            Dim Tr As SqlTransaction = cnn.BeginTransaction()
+            Try
+                Dim Cmd As New SqlCommand("SELECT Estatus, Poliza FROM Pedidos WHERE Id_Empresa = @Empresa AND Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Dim Estatus As String = "", Poliza As String = ""
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    If Not dr.Read() Then Return New String() {"1", "El pedido " & Pedido & " no existe"}
+                    Estatus = UCase(Trim(dr("Estatus").ToString))
+                    Poliza = Trim(dr("Poliza").ToString)
+                End Using
+                If Estatus = "CANCELADO" OrElse Estatus = "ELIMINADO" Then Return New String() {"1", "El pedido " & Pedido & " ya esta " & Estatus}
+                Dim CPoliza As String = ""
+                If Poliza <> "" Then CPoliza = CopiaPoliza(cnn, Tr, Empresa, Poliza, True, "CANCELACION PEDIDO " & Pedido)
+                Cmd = New SqlCommand("UPDATE Pedidos SET Estatus = 'CANCELADO', CPoliza = @CPoliza, Fum = @Fum, Id_Usuario = @Usuario WHERE Id_Empresa = @Empresa AND Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@CPoliza", CPoliza)
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Cmd.ExecuteNonQuery()
+                Tr.Commit()
+                EstatusPedidoNew = "CANCELADO"
+                Return New String() {"0", ""}
+            Catch ex As Exception
+                Tr.Rollback()
+                Return New String() {"1", ex.Message}
+            End Try
+        End Using
+    End Function
+
+    ' Copia una poliza a una nueva (invertida: cargos por abonos) y devuelve el numero nuevo.
+    Private Function CopiaPoliza(ByVal cnn As SqlConnection, ByVal Tr As SqlTransaction, ByVal Empresa As String, ByVal Poliza As String, ByVal Invertida As Boolean, ByVal Concepto As String) As String
+        Dim Partidas As New DataTable
+        Dim Cmd As New SqlCommand("SELECT CtaCtb, Concepto, Cargo, Abono FROM CtbPolizasDet WHERE Id_Empresa = @Empresa AND Poliza = @Poliza ORDER BY Renglon", cnn, Tr)
+        Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+        Cmd.Parameters.AddWithValue("@Poliza", Poliza)
+        Using dr As SqlDataReader = Cmd.ExecuteReader()
+            Partidas.Load(dr)
+        End Using
+        If Invertida Then
+            For Each R As DataRow In Partidas.Rows
+                Dim Cargo As Object = R("Cargo")
+                R("Cargo") = R("Abono")
+                R("Abono") = Cargo
+            Next
+        End If
+        Return InsertaPoliza(cnn, Tr, Empresa, Concepto, Partidas)
+    End Function
+
+    ' Alta de una poliza contable (encabezado y partidas CtaCtb, Concepto, Cargo, Abono) con el
+    ' siguiente numero de la empresa; devuelve el numero.
+    Private Function InsertaPoliza(ByVal cnn As SqlConnection, ByVal Tr As SqlTransaction, ByVal Empresa As String, ByVal Concepto As String, ByVal Partidas As DataTable) As String
+        Dim Cmd As New SqlCommand("SELECT COALESCE(MAX(Folio),0)+1 FROM CtbPolizas WHERE Id_Empresa = @Empresa", cnn, Tr)
+        Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+        Dim Folio As Integer = CInt(Cmd.ExecuteScalar())
+        Dim Poliza As String = "D" & Format(Folio, "000000")
+        Cmd = New SqlCommand("INSERT INTO CtbPolizas (Id_Empresa, Poliza, Folio, Fecha, Tipo, Concepto, Cargos, Abonos, Id_Usuario) VALUES (@Empresa, @Poliza, @Folio, @Fecha, 'DIARIO', @Concepto, @Cargos, @Abonos, @Usuario)", cnn, Tr)
+        Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+        Cmd.Parameters.AddWithValue("@Poliza", Poliza)
+        Cmd.Parameters.AddWithValue("@Folio", Folio)
+        Cmd.Parameters.AddWithValue("@Fecha", Now)
+        Cmd.Parameters.AddWithValue("@Concepto", Concepto)
+        Cmd.Parameters.AddWithValue("@Cargos", If(Partidas.Rows.Count = 0, 0, Partidas.Compute("SUM(Cargo)", "")))
+        Cmd.Parameters.AddWithValue("@Abonos", If(Partidas.Rows.Count = 0, 0, Partidas.Compute("SUM(Abono)", "")))
+        Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+        Cmd.ExecuteNonQuery()
+        Dim Renglon As Integer = 0
+        For Each R As DataRow In Partidas.Rows
+            Renglon += 1
+            Cmd = New SqlCommand("INSERT INTO CtbPolizasDet (Id_Empresa, Poliza, Renglon, CtaCtb, Concepto, Cargo, Abono) VALUES (@Empresa, @Poliza, @Renglon, @CtaCtb, @Concepto, @Cargo, @Abono)", cnn, Tr)
+            Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+            Cmd.Parameters.AddWithValue("@Poliza", Poliza)
+            Cmd.Parameters.AddWithValue("@Renglon", Renglon)
+            Cmd.Parameters.AddWithValue("@CtaCtb", R("CtaCtb"))
+            Cmd.Parameters.AddWithValue("@Concepto", R("Concepto"))
+            Cmd.Parameters.AddWithValue("@Cargo", R("Cargo"))
+            Cmd.Parameters.AddWithValue("@Abono", R("Abono"))
+            Cmd.ExecuteNonQuery()
+        Next
+        Return Poliza
+    End Function
+
+    ' ---- Pedidos sin inventario (frmPedidosSinInv) ----
+
+    ' Departamentos de compra para el tipo de pedido, con TODOS al principio si se pide.
+    Public Sub CargaDeptosPedidos_SinInventariar(ByVal Cbo As ComboBox, ByVal IncluirTodos As Boolean, ByVal TipoPedido As String)
+        Try
+            Dim Tabla As New DataTable
+            Using cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("SELECT Depto FROM DeptosCompra WHERE TipoPedido = @Tipo ORDER BY Depto", cnn)
+                Cmd.Parameters.AddWithValue("@Tipo", Trim(TipoPedido))
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    Tabla.Load(dr)
+                End Using
+            End Using
+            If IncluirTodos Then
+                Dim R As DataRow = Tabla.NewRow
+                R("Depto") = "TODOS"
+                Tabla.Rows.InsertAt(R, 0)
+            End If
+            Cbo.DataSource = Tabla
+            Cbo.DisplayMember = "Depto"
+            Cbo.ValueMember = "Depto"
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( CargaDeptosPedidos_SinInventariar )")
+        End Try
+    End Sub
+
+    ' Si el departamento carga sus gastos al sublibro de un empleado. Deja en Glb_Ctactb_Gastos la
+    ' cuenta de gastos del departamento (con ella se puede elegir concepto sin empleado).
+    Public Function UsarSublibroEmpleado(ByVal Depto As String) As Boolean
+        Try
+            Using cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("SELECT UsaSublibroEmpleado, Ctactb_Gastos FROM DeptosCompra WHERE Depto = @Depto", cnn)
+                Cmd.Parameters.AddWithValue("@Depto", Trim(Depto))
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    If Not dr.Read() Then Return False
+                    Glb_Ctactb_Gastos = Trim(dr("Ctactb_Gastos").ToString)
+                    Return CBool(dr("UsaSublibroEmpleado"))
+                End Using
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( UsarSublibroEmpleado )")
+            Return False
+        End Try
+    End Function
+
+    ' Actualiza (contabiliza) un pedido sin inventario en captura y autorizado: genera su poliza
+    ' (cargo a la cuenta de cada renglon, o a la del sublibro del empleado, cargo a cada impuesto
+    ' trasladado, abono a cada retencion y al proveedor por el total) y lo deja Actualizad.
+    Public Function PRO_SP_ActualizaPedidosComprasSinInv(ByVal Empresa As String, ByVal Sucursal As String, ByVal Pedido As String) As Boolean
+        Using cnn As SqlConnection = Glb_cnnServer()
+            Dim Tr As SqlTransaction = cnn.BeginTransaction()
+            Try
+                Dim Cmd As New SqlCommand("SELECT P.Estatus, P.Confirmo, P.Total, P.Proveedor, PR.CtaPro1 FROM Pedidos P INNER JOIN Proveedores PR ON P.Proveedor = PR.Proveedor AND P.Id_Empresa = PR.Id_Empresa WHERE P.Id_Empresa = @Empresa AND P.Id_Sucursal = @Sucursal AND P.Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Sucursal", Trim(Sucursal))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Dim Total As Decimal, CtaProveedor As String = ""
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    If Not dr.Read() Then Throw New Exception("El pedido " & Pedido & " no existe")
+                    If UCase(Trim(dr("Estatus").ToString)) <> "CAPTURA" Then Throw New Exception("El pedido " & Pedido & " no esta en captura")
+                    If UCase(Trim(dr("Confirmo").ToString)) <> "SI" Then Throw New Exception("El pedido " & Pedido & " no esta autorizado")
+                    Total = CDec(dr("Total"))
+                    CtaProveedor = Trim(dr("CtaPro1").ToString)
+                End Using
+                Dim Lineas As New DataTable
+                Cmd = New SqlCommand("SELECT ctactb_concepto, Sublibro, ctactb_Sublibro, Concepto, Costo, Aplica_Imp, Aplica_Ret FROM PedidoServicios WHERE Id_Empresa = @Empresa AND Pedido = @Pedido ORDER BY Renglon", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    Lineas.Load(dr)
+                End Using
+                If Lineas.Rows.Count = 0 Then Throw New Exception("El pedido " & Pedido & " no tiene renglones")
+                Dim Partidas As New DataTable
+                Partidas.Columns.Add("CtaCtb") : Partidas.Columns.Add("Concepto")
+                Partidas.Columns.Add("Cargo", GetType(Decimal)) : Partidas.Columns.Add("Abono", GetType(Decimal))
+                Dim BaseImp As Decimal = 0, BaseRet As Decimal = 0
+                For Each L As DataRow In Lineas.Rows
+                    Partidas.Rows.Add(If(Trim(L("Sublibro").ToString) <> "", L("ctactb_Sublibro"), L("ctactb_concepto")), L("Concepto"), CDec(L("Costo")), 0D)
+                    If Trim(L("Aplica_Imp").ToString) = "S" Then BaseImp += CDec(L("Costo"))
+                    If Trim(L("Aplica_Ret").ToString) = "S" Then BaseRet += CDec(L("Costo"))
+                Next
+                Cmd = New SqlCommand("SELECT ctactb_Imp, Concepto, Tipo_Imp, Porc_Imp FROM pedidosimpuestos WHERE Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    While dr.Read()
+                        If Trim(dr("Tipo_Imp").ToString) = "R" Then
+                            Partidas.Rows.Add(dr("ctactb_Imp"), dr("Concepto"), 0D, Math.Round(BaseRet * CDec(dr("Porc_Imp")) / 100, 2))
+                        Else
+                            Partidas.Rows.Add(dr("ctactb_Imp"), dr("Concepto"), Math.Round(BaseImp * CDec(dr("Porc_Imp")) / 100, 2), 0D)
+                        End If
+                    End While
+                End Using
+                Partidas.Rows.Add(CtaProveedor, "PROVEEDOR", 0, Total)
+                Dim Poliza As String = InsertaPoliza(cnn, Tr, Empresa, "PEDIDO SIN INVENTARIO " & Pedido, Partidas)
+                Cmd = New SqlCommand("UPDATE Pedidos SET Estatus = 'Actualizad', Formato = 'ORDEN', Poliza = @Poliza, Fum = @Fum, Id_Usuario = @Usuario WHERE Id_Empresa = @Empresa AND Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Poliza", Poliza)
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Cmd.ExecuteNonQuery()
+                Tr.Commit()
+                Return True
+            Catch ex As Exception
+                Tr.Rollback()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_ActualizaPedidosComprasSinInv )")
+                Return False
+            End Try
+        End Using
+    End Function
+
+    ' Muestra el aviso de espera (destino de un hilo: corre su propio ciclo de mensajes).
+    Public Sub MostrarBoxLoading()
+        Application.Run(New Form With {.Text = "Cargando...", .Size = New Size(240, 60), .StartPosition = FormStartPosition.CenterScreen, .ControlBox = False, .TopMost = True})
+    End Sub
+
 End Module
