@@ -83,16 +83,17 @@ Public Class Sesion
         Maria.Open()
     End Sub
 
-    ' RESETCONNECTION: la conexion vuelve del pool del cliente.
+    ' RESETCONNECTION: la conexion vuelve del pool del cliente; MariaDB deshace la transaccion y borra
+    ' las tablas temporales y variables de la sesion.
     Private Sub Reiniciar()
         SinCuenta = False
-        If Transaccion <> 0 Then
-            Transaccion = 0
-            Try
-                Sql("ROLLBACK")
-            Catch
-            End Try
-        End If
+        Transaccion = 0
+        Try
+            If Maria IsNot Nothing AndAlso Maria.State = Data.ConnectionState.Open Then Maria.ResetConnectionAsync().GetAwaiter().GetResult()
+        Catch ex As Exception
+            Anota("RESET " & ex.Message)
+            Maria.Dispose() : Maria = Nothing
+        End Try
     End Sub
 
     Private Sub Sql(texto As String)

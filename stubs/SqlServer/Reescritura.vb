@@ -128,6 +128,8 @@ Public Module Reescritura
         End If
         Nombres(ps)
         Funciones(ps)
+        Stuff(ps)
+        Concatenaciones(ps)
         Top(ps)
         Return Texto(ps)
     End Function
@@ -174,7 +176,14 @@ Public Module Reescritura
         {"GETDATE", "NOW"}, {"ISNULL", "IFNULL"}, {"LEN", "CHAR_LENGTH"}, {"CHARINDEX", "LOCATE"},
         {"SCOPE_IDENTITY", "LAST_INSERT_ID"}, {"GETUTCDATE", "UTC_TIMESTAMP"}, {"NEWID", "UUID"}}
 
+    ' Funciones que MariaDB no reconoce con un espacio antes del parentesis: "Sum (Pedida)", "CoalEsce ((".
+    Private ReadOnly FuncionesPegadas As String() = {"SUM", "MAX", "MIN", "COUNT", "AVG", "COALESCE", "ISNULL", "CAST", "CONVERT",
+        "SUBSTRING", "LTRIM", "RTRIM", "UPPER", "LOWER", "REPLACE", "ROUND", "ABS", "YEAR", "MONTH", "DAY", "LEN", "STUFF", "GETDATE"}
+
     Private Sub Funciones(ps As List(Of Pieza))
+        For i = ps.Count - 2 To 0 Step -1
+            If ps(i).Tipo = "w"c AndAlso ps(i + 1).Tipo = "e"c AndAlso ps(i).Es(FuncionesPegadas) AndAlso EsSig(ps, i, "(") Then ps.RemoveAt(i + 1)
+        Next
         For i = 0 To ps.Count - 1
             Dim p = ps(i)
             If p.Tipo <> "w"c Then Continue For
@@ -184,6 +193,125 @@ Public Module Reescritura
                 p.Texto = "LAST_INSERT_ID()"
             End If
         Next
+    End Sub
+
+    ' Indice del parentesis que cierra el que abre en i (o del que abre el que cierra en i, hacia atras).
+    Private Function Pareja(ps As List(Of Pieza), i As Integer, Optional paso As Integer = 1) As Integer
+        Dim nivel = 0, abre = If(paso > 0, "(", ")"), cierra = If(paso > 0, ")", "(")
+        Do
+            If ps(i).Es(abre) Then nivel += 1
+            If ps(i).Es(cierra) Then nivel -= 1
+            If nivel = 0 Then Return i
+            i += paso
+        Loop
+    End Function
+
+    ' STUFF((SELECT 'sep' + x FROM ... FOR XML PATH('')), 1, n, '') -> (SELECT GROUP_CONCAT(x SEPARATOR 'sep') FROM ...)
+    Private Sub Stuff(ps As List(Of Pieza))
+        For i = 0 To ps.Count - 1
+            If Not ps(i).Es("STUFF") OrElse Not EsSig(ps, i, "(") Then Continue For
+            Dim o1 = Sig(ps, i), o2 = Sig(ps, o1)
+            If Not ps(o2).Es("(") OrElse Not EsSig(ps, o2, "SELECT") Then Continue For
+            Dim c2 = Pareja(ps, o2), c1 = Pareja(ps, o1), sel = Sig(ps, o2)
+            Dim desde = -1, porXml = -1, nivel = 0
+            For k = sel To c2 - 1
+                If ps(k).Es("(") Then nivel += 1
+                If ps(k).Es(")") Then nivel -= 1
+                If nivel = 0 AndAlso desde < 0 AndAlso ps(k).Es("FROM") Then desde = k
+                If nivel = 0 AndAlso ps(k).Es("FOR") AndAlso EsSig(ps, k, "XML") Then porXml = k
+            Next
+            If desde < 0 OrElse porXml < 0 Then Continue For
+            Dim inicio = Sig(ps, sel), separador = ""
+            If ps(inicio).Tipo = "s"c AndAlso EsSig(ps, inicio, "+") Then
+                separador = ps(inicio).Texto : inicio = Sig(ps, Sig(ps, inicio))
+            End If
+            Dim nuevas As New List(Of Pieza) From {New Pieza("p"c, "("), New Pieza("w"c, "SELECT"), New Pieza("l"c, " GROUP_CONCAT(")}
+            nuevas.AddRange(ps.GetRange(inicio, desde - inicio))
+            nuevas.Add(New Pieza("l"c, " SEPARATOR ")) : nuevas.Add(New Pieza("s"c, separador)) : nuevas.Add(New Pieza("l"c, ") "))
+            nuevas.AddRange(ps.GetRange(desde, porXml - desde))
+            nuevas.Add(New Pieza("p"c, ")"))
+            ps.RemoveRange(i, c1 - i + 1)
+            ps.InsertRange(i, nuevas)
+        Next
+    End Sub
+
+    Private ReadOnly FuncionesDeCadena As String() = {"LTRIM", "RTRIM", "UPPER", "LOWER", "LEFT", "RIGHT", "SUBSTRING", "REPLACE", "CONCAT"}
+    Private ReadOnly NoSonFunciones As String() = {"IN", "AS", "ON", "AND", "OR", "NOT", "WHERE", "SELECT", "THEN", "ELSE", "WHEN", "EXISTS", "FROM", "JOIN", "VALUES", "BY", "CASE", "IS", "LIKE"}
+
+    ' Extremo de un operando de "+" que empieza (paso 1) o termina (paso -1) en i.
+    Private Function Operando(ps As List(Of Pieza), i As Integer, paso As Integer) As Integer
+        Dim p = ps(i)
+        If paso > 0 Then
+            If p.Es("(") Then Return Pareja(ps, i)
+            If p.Es("CASE") Then
+                Dim nivel = 0
+                For k = i To ps.Count - 1
+                    If ps(k).Es("CASE") Then nivel += 1
+                    If ps(k).Es("END") Then nivel -= 1 : If nivel = 0 Then Return k
+                Next
+            End If
+            If p.Tipo = "w"c OrElse p.Tipo = "i"c Then
+                Dim k = i
+                While k + 2 < ps.Count AndAlso ps(k + 1).Es(".") AndAlso (ps(k + 2).Tipo = "w"c OrElse ps(k + 2).Tipo = "i"c) : k += 2 : End While
+                If k + 1 < ps.Count AndAlso ps(k + 1).Es("(") Then Return Pareja(ps, k + 1)
+                Return k
+            End If
+            Return i
+        End If
+        If p.Es(")") Then
+            Dim a = Pareja(ps, i, -1), f = Ant(ps, a)
+            If f = a - 1 AndAlso f >= 0 AndAlso ps(f).Tipo = "w"c AndAlso Not ps(f).Es(NoSonFunciones) Then Return f
+            Return a
+        End If
+        If p.Es("END") Then
+            Dim nivel = 0
+            For k = i To 0 Step -1
+                If ps(k).Es("END") Then nivel += 1
+                If ps(k).Es("CASE") Then nivel -= 1 : If nivel = 0 Then Return k
+            Next
+        End If
+        If p.Tipo = "w"c OrElse p.Tipo = "i"c Then
+            Dim k = i
+            While k - 2 >= 0 AndAlso ps(k - 1).Es(".") AndAlso (ps(k - 2).Tipo = "w"c OrElse ps(k - 2).Tipo = "i"c) : k -= 2 : End While
+            Return k
+        End If
+        Return i
+    End Function
+
+    Private Function EsCadena(ps As List(Of Pieza), a As Integer, b As Integer) As Boolean
+        If a = b Then Return ps(a).Tipo = "s"c OrElse ps(a).Tipo = "c"c
+        If ps(a).Es("(") AndAlso ps(b).Es(")") Then
+            Dim k = Sig(ps, a)
+            Return Sig(ps, k) = b AndAlso (ps(k).Tipo = "s"c OrElse ps(k).Tipo = "c"c)
+        End If
+        Return ps(a).Es(FuncionesDeCadena)
+    End Function
+
+    ' a + 'x' + b (alguno de los operandos es cadena) -> CONCAT(a, 'x', b)
+    Private Sub Concatenaciones(ps As List(Of Pieza))
+        Dim i = 0
+        While i < ps.Count
+            If Not ps(i).Es("+") Then i += 1 : Continue While
+            Dim fa = Ant(ps, i)
+            If fa < 0 Then i += 1 : Continue While
+            Dim inicio = Operando(ps, fa, -1)
+            Dim partes As New List(Of Integer()) From {New Integer() {inicio, fa}}
+            Dim signo = i
+            Do
+                Dim a = Sig(ps, signo)
+                If a < 0 Then Exit Do
+                Dim b = Operando(ps, a, 1)
+                partes.Add(New Integer() {a, b})
+                signo = Sig(ps, b)
+                If signo < 0 OrElse Not ps(signo).Es("+") Then Exit Do
+            Loop
+            Dim fin = partes.Last()(1)
+            If partes.Count < 2 OrElse Not partes.Any(Function(x) EsCadena(ps, x(0), x(1))) Then i = fin + 1 : Continue While
+            Dim unido = "CONCAT(" & String.Join(", ", partes.Select(Function(x) Texto(ps.GetRange(x(0), x(1) - x(0) + 1)).Trim())) & ")"
+            ps.RemoveRange(inicio, fin - inicio + 1)
+            ps.Insert(inicio, New Pieza("c"c, unido))
+            i = inicio + 1
+        End While
     End Sub
 
     ' Fin de la consulta que empieza en i: el ")" que cierra su nivel, ";" o la siguiente sentencia.
