@@ -9,10 +9,15 @@
 #   mariadb -S .db/mysqld.sock fenrolix     a SQL shell on the database
 # Stand-in: SQLBatch, sp_executesql with parameters (inlined as literals), procedures by name with
 # OUTPUT parameters (MariaDB CALL; parameters matched by name: @Pedido -> Pedido or p_Pedido),
-# transactions, errors as SqlException (1062 -> 2627, 1451/1452 -> 547). Rewrite (Reescritura.vb):
-# [x] "x" -> `x`, N'..' -> '..', X.dbo.T -> X.T, dbo.T -> T, TOP n -> LIMIT n, GETDATE, ISNULL, LEN,
-# CHARINDEX, SCOPE_IDENTITY/@@IDENTITY, WITH (NOLOCK), SET NOCOUNT/ANSI_* dropped. Traza=1 in
-# stubs/SqlServer/App.config logs every statement; failing statements are always logged.
+# transactions, RESETCONNECTION (MariaDB session reset: temp tables go), errors as SqlException
+# (1062 -> 2627, 1451/1452 -> 547, 1146 -> 208, 1054 -> 207), several result sets per batch.
+# Rewrite (stubs/SqlServer/Reescritura.vb): [x] "x" -> `x`, N'..' -> '..', X.dbo.T -> X.T, dbo.T -> T,
+# TOP n -> LIMIT n, 'a' + b -> CONCAT('a', b), STUFF((SELECT 's' + x ... FOR XML PATH('')),1,n,'')
+# -> GROUP_CONCAT(x SEPARATOR 's'), "Sum (x)" -> "Sum(x)", GETDATE, ISNULL, LEN, CHARINDEX,
+# SCOPE_IDENTITY/@@IDENTITY, WITH (NOLOCK), SET NOCOUNT/ANSI_* dropped. Anything else is passed
+# to MariaDB as written: write new SQL that both accept.
+#   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe reescribe < q.sql    shows the rewrite
+# Traza=1 in stubs/SqlServer/App.config logs every statement; failing statements are always logged.
 set -e
 cd "$(dirname "$0")/.."
 RAIZ=$PWD

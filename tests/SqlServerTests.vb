@@ -12,13 +12,60 @@ Public Class SqlServerTests
         End Using
     End Function
 
-    Private Shared Function Tabla(sql As String) As DataTable
-        Dim dt As New DataTable
-        Using cnn = Conexiones.Glb_cnnServer(), da As New SqlDataAdapter(sql, cnn)
+    Private Shared Function Tabla(sql As String, Optional cnn As SqlConnection = Nothing, Optional valores As Object() = Nothing) As DataTable
+        Dim dt As New DataTable, propia = cnn Is Nothing
+        If propia Then cnn = Conexiones.Glb_cnnServer()
+        Using da As New SqlDataAdapter(sql, cnn)
+            For i = 0 To If(valores Is Nothing, 0, valores.Length) - 1 Step 2
+                da.SelectCommand.Parameters.AddWithValue(CStr(valores(i)), valores(i + 1))
+            Next
             da.Fill(dt)
         End Using
+        If propia Then cnn.Close()
         Return dt
     End Function
+
+    ' Las tablas temporales de MariaDB tapan a las de la base solo en esta conexion (RESETCONNECTION las borra).
+    Private Shared Sub Temporales(cnn As SqlConnection, sql As String)
+        Call New SqlCommand(sql, cnn).ExecuteNonQuery()
+    End Sub
+
+    ' FrmPedComp_InterCias.4.vb: TOP en subconsulta, STUFF((SELECT ', ' + ... FOR XML PATH('')),1,2,''), "Sum (", Prov.
+    <Fact>
+    Public Sub ReglasDeLaListaDePedidos()
+        Using cnn = Conexiones.Glb_cnnServer()
+            Temporales(cnn, "CREATE TEMPORARY TABLE Pedidos (Pedido VARCHAR(10)); CREATE TEMPORARY TABLE Prov.LogisticaPedidos (Pedido VARCHAR(10), Estatus VARCHAR(20));" &
+                "CREATE TEMPORARY TABLE solpago (movimiento INT, formapago VARCHAR(5), folio VARCHAR(10)); CREATE TEMPORARY TABLE RelPedidoPagos (Movimiento INT, PEDIDO VARCHAR(10));" &
+                "CREATE TEMPORARY TABLE PedidosDet (Pedido VARCHAR(10), Pedida DECIMAL(10,2), Recibida DECIMAL(10,2), CostoNeto DECIMAL(10,2), ImpIva DECIMAL(10,2));" &
+                "INSERT INTO Pedidos VALUES ('P1'), ('P2'); INSERT INTO Prov.LogisticaPedidos VALUES ('P1', 'ELIMINADO'), ('P1', 'EN RUTA');" &
+                "INSERT INTO solpago VALUES (1, 'TR', '10'), (2, 'CH', '5'); INSERT INTO RelPedidoPagos VALUES (1, 'P1'), (2, 'P1');" &
+                "INSERT INTO PedidosDet VALUES ('P1', 10, 4, 2.5, 0.4), ('P2', 10, 10, 1, 0)")
+            Dim dt = Tabla(" Select Pe.Pedido, CoalEsce ((Select Top 1 Estatus From Prov.LogisticaPedidos L Where L.Pedido =Pe.Pedido And L.Estatus <>'ELIMINADO'),'') As Logistica, " &
+                " Coalesce((Select STUFF((  SELECT ', ' + S.formapago +'-'+ S.folio  From solpago S INNER Join RelPedidoPagos R ON R.Movimiento =S.movimiento " &
+                " WHERE R.PEDIDO = Pe.Pedido  FOR XML PATH ('')), 1,2,'')),'') RelPago, " &
+                " (Select Case When  Sum (Pedida) = Sum (Recibida) Then 'TOTAL'          When Sum(Pedida)<> Sum (Recibida) And Sum(Recibida) >0 Then 'PARCIAL'  Else 'SIN RECEPCION' End " &
+                "  From  PedidosDet Where Pedido = Pe.Pedido and Pedida>0) As TipoRecepcion From Pedidos Pe Order By Pe.Pedido", cnn)
+            Assert.Equal("EN RUTA", dt.Rows(0)("Logistica")) : Assert.Equal("", dt.Rows(1)("Logistica"))
+            Assert.Equal({"CH-5", "TR-10"}, CStr(dt.Rows(0)("RelPago")).Split({", "}, StringSplitOptions.None).OrderBy(Function(x) x))
+            Assert.Equal("", dt.Rows(1)("RelPago"))
+            Assert.Equal("PARCIAL", dt.Rows(0)("TipoRecepcion")) : Assert.Equal("TOTAL", dt.Rows(1)("TipoRecepcion"))
+            ' FrmPedComp_InterCias.6.vb: + entre numeros sigue siendo suma.
+            Assert.Equal(29D, CDec(Tabla(" Select ((CostoNeto + ImpIva) * Pedida) As Importe From PedidosDet PD Order By Pedido", cnn).Rows(0)(0)))
+        End Using
+    End Sub
+
+    ' FrmPedComp_InterCias.10.vb: + entre cadenas (CONCAT) y Control.dbo.Empresas.
+    <Fact>
+    Public Sub ReglasDelReporteDeTaller()
+        Using cnn = Conexiones.Glb_cnnServer()
+            Temporales(cnn, "CREATE TEMPORARY TABLE RecepcionMaquinaria (id_empleado INT, Id_Empresa INT); CREATE TEMPORARY TABLE Control.Empresas (Id INT, Id_Empresa VARCHAR(10));" &
+                "CREATE TEMPORARY TABLE ACTFEmpleados (Id_Empleado INT, Nombre VARCHAR(20), App VARCHAR(20), Apm VARCHAR(20));" &
+                "INSERT INTO RecepcionMaquinaria VALUES (7, 1); INSERT INTO Control.Empresas VALUES (1, 'EAGLE'); INSERT INTO ACTFEmpleados VALUES (7, 'JUAN', 'PEREZ', 'LOPEZ')")
+            Dim dt = Tabla(" Select E.Id_Empresa, (Select Em.Nombre + ' ' +  Em.App + ' ' + Em.Apm  From ACTFEmpleados Em Where  R.id_empleado=Em.Id_Empleado) as Mecanico" &
+                " From RecepcionMaquinaria R    inner join Control.dbo.Empresas  E on E.Id = R.Id_Empresa    where R.id_empleado = @Empleado", cnn, {"@Empleado", 7})
+            Assert.Equal("EAGLE", dt.Rows(0)("Id_Empresa")) : Assert.Equal("JUAN PEREZ LOPEZ", dt.Rows(0)("Mecanico"))
+        End Using
+    End Sub
 
     <Fact>
     Public Sub TiposDeColumnaYNulos()

@@ -10,7 +10,12 @@ Module Principal
     Public CadenaMariaDB As String
     Public Traza As Boolean
 
-    Sub Main()
+    ' "SqlServer.exe reescribe < sentencia.sql" muestra la sentencia como la recibe MariaDB.
+    Sub Main(args As String())
+        If args.Length > 0 AndAlso args(0) = "reescribe" Then
+            Console.WriteLine(Reescritura.Convertir(Console.In.ReadToEnd(), Nothing, False))
+            Return
+        End If
         CadenaMariaDB = ConfigurationManager.AppSettings("MariaDB")
         Traza = ConfigurationManager.AppSettings("Traza") = "1"
         Dim puerto = CInt(ConfigurationManager.AppSettings("Puerto"))

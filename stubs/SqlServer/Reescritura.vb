@@ -208,10 +208,12 @@ Public Module Reescritura
 
     ' STUFF((SELECT 'sep' + x FROM ... FOR XML PATH('')), 1, n, '') -> (SELECT GROUP_CONCAT(x SEPARATOR 'sep') FROM ...)
     Private Sub Stuff(ps As List(Of Pieza))
-        For i = 0 To ps.Count - 1
-            If Not ps(i).Es("STUFF") OrElse Not EsSig(ps, i, "(") Then Continue For
+        Dim i = -1
+        While i + 1 < ps.Count
+            i += 1
+            If Not ps(i).Es("STUFF") OrElse Not EsSig(ps, i, "(") Then Continue While
             Dim o1 = Sig(ps, i), o2 = Sig(ps, o1)
-            If Not ps(o2).Es("(") OrElse Not EsSig(ps, o2, "SELECT") Then Continue For
+            If Not ps(o2).Es("(") OrElse Not EsSig(ps, o2, "SELECT") Then Continue While
             Dim c2 = Pareja(ps, o2), c1 = Pareja(ps, o1), sel = Sig(ps, o2)
             Dim desde = -1, porXml = -1, nivel = 0
             For k = sel To c2 - 1
@@ -220,7 +222,7 @@ Public Module Reescritura
                 If nivel = 0 AndAlso desde < 0 AndAlso ps(k).Es("FROM") Then desde = k
                 If nivel = 0 AndAlso ps(k).Es("FOR") AndAlso EsSig(ps, k, "XML") Then porXml = k
             Next
-            If desde < 0 OrElse porXml < 0 Then Continue For
+            If desde < 0 OrElse porXml < 0 Then Continue While
             Dim inicio = Sig(ps, sel), separador = ""
             If ps(inicio).Tipo = "s"c AndAlso EsSig(ps, inicio, "+") Then
                 separador = ps(inicio).Texto : inicio = Sig(ps, Sig(ps, inicio))
@@ -232,7 +234,7 @@ Public Module Reescritura
             nuevas.Add(New Pieza("p"c, ")"))
             ps.RemoveRange(i, c1 - i + 1)
             ps.InsertRange(i, nuevas)
-        Next
+        End While
     End Sub
 
     Private ReadOnly FuncionesDeCadena As String() = {"LTRIM", "RTRIM", "UPPER", "LOWER", "LEFT", "RIGHT", "SUBSTRING", "REPLACE", "CONCAT"}
