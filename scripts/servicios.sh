@@ -17,6 +17,10 @@
 # SCOPE_IDENTITY/@@IDENTITY, WITH (NOLOCK), SET NOCOUNT/ANSI_* dropped. Anything else is passed
 # to MariaDB as written: write new SQL that both accept.
 #   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe reescribe < q.sql    shows the rewrite
+# Column types as the forms read them: bit -> BIT or BOOLEAN (TINYINT(1) also reads as Boolean, so
+# not for numbers), int -> INT, money -> DECIMAL(19,4), decimal(p,s) -> DECIMAL(p,s), float -> DOUBLE,
+# datetime -> DATETIME, date -> DATE, nvarchar -> VARCHAR, varbinary -> VARBINARY/LONGBLOB.
+# COUNT(*) comes back as Int64 (bigint) and SUM of INT as Decimal.
 # Traza=1 in stubs/SqlServer/App.config logs every statement; failing statements are always logged.
 set -e
 cd "$(dirname "$0")/.."
@@ -42,6 +46,7 @@ max_connections=1000
 innodb_flush_log_at_trx_commit=0
 innodb_doublewrite=0
 innodb_buffer_pool_size=64M
+innodb_lock_wait_timeout=20
 CNF
 cliente() { mariadb --defaults-file="$DB/my.cnf" -uroot -S "$SOCK" "$@"; }
 

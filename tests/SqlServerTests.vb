@@ -93,6 +93,11 @@ Public Class SqlServerTests
         Assert.Equal("O'Brien \ 1", Ejecuta("SELECT Nombre FROM [PruebaTds] WHERE Id = @Id AND Importe = @Importe", "@Id", 1, "@Importe", 12.5D))
         Dim dt = Tabla("SELECT Id, Activo, Marca FROM PruebaTds WHERE Id = 1")
         Assert.Equal(True, dt.Rows(0)("Activo")) : Assert.Equal(GetType(Integer), dt.Columns("Id").DataType) : Assert.Equal(GetType(Boolean), dt.Columns("Marca").DataType)
+        Dim ds As New DataSet
+        Using cnn = Conexiones.Glb_cnnServer(), da As New SqlDataAdapter("SELECT Id FROM PruebaTds WHERE Id = 1; SELECT Nombre FROM PruebaTds WHERE Id IN (1, 2)", cnn)
+            da.Fill(ds)
+        End Using
+        Assert.Equal(2, ds.Tables.Count) : Assert.Equal(2, ds.Tables(1).Rows.Count)
         Using cnn = Conexiones.Glb_cnnServer(), cmd As New SqlCommand("UPDATE PruebaTds SET Nombre = Nombre WHERE Id IN (1, 2)", cnn)
             Assert.Equal(2, cmd.ExecuteNonQuery())
         End Using

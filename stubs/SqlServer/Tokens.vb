@@ -284,6 +284,9 @@ Public Class Tokens
                 c.Largo = If(m = &HFFFF, -1, If(c.Tipo = &HE7 Or c.Tipo = &HEF, m \ 2, m))
             Case &HA5, &HAD
                 Dim m = l.U16() : c.Largo = If(m = &HFFFF, -1, m)
+            Case &H22, &H23, &H63
+                c.Largo = l.I32()
+                If c.Tipo <> &H22 Then l.Bytes(5)
             Case Else
                 Throw New NotSupportedException("Tipo de parametro TDS no soportado: 0x" & c.Tipo.ToString("X2"))
         End Select
@@ -296,6 +299,11 @@ Public Class Tokens
         Dim n As Integer
         Select Case c.Tipo
             Case &H1F : Return DBNull.Value
+            Case &H22, &H23, &H63
+                n = l.I32()
+                If n = -1 Then Return DBNull.Value
+                Dim t = l.Bytes(n)
+                Return If(c.Tipo = &H22, CObj(t), If(c.Tipo = &H63, Encoding.Unicode.GetString(t), Cp1252.GetString(t)))
             Case &HE7, &HEF, &HA7, &HAF, &HA5, &HAD
                 Dim b As Byte()
                 If c.Largo < 0 Then
