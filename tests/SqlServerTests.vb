@@ -71,11 +71,11 @@ Public Class SqlServerTests
     Public Sub TiposDeColumnaYNulos()
         Dim dt = Tabla("SELECT CAST(7 AS SIGNED) AS i, CAST(1.5 AS DECIMAL(10,2)) AS d, CAST(2.25 AS DECIMAL(19,4)) AS m, " &
                        "CAST(0.5 AS DOUBLE) AS f, CAST('2024-02-29 13:45:10' AS DATETIME) AS dt, 'año' AS s, " &
-                       "NULL AS n, X'0102' AS v UNION ALL SELECT 8, NULL, NULL, NULL, NULL, NULL, NULL, NULL")
+                       "NULL AS n, X'0102' AS v, CAST(50000000.62 AS DECIMAL(14,6)) AS g UNION ALL SELECT 8, NULL, NULL, NULL, NULL, NULL, NULL, NULL, NULL")
         Dim f = dt.Rows(0)
         Assert.Equal(7L, f("i")) : Assert.Equal(1.5D, CDec(f("d"))) : Assert.Equal(2.25D, CDec(f("m"))) : Assert.Equal(0.5, f("f"))
         Assert.Equal(New Date(2024, 2, 29, 13, 45, 10), f("dt")) : Assert.Equal("año", f("s"))
-        Assert.Equal(DBNull.Value, f("n")) : Assert.Equal(New Byte() {1, 2}, f("v"))
+        Assert.Equal(DBNull.Value, f("n")) : Assert.Equal(New Byte() {1, 2}, f("v")) : Assert.Equal(50000000.62D, CDec(f("g")))
         Assert.Equal(DBNull.Value, dt.Rows(1)("d"))
     End Sub
 

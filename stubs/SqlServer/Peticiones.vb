@@ -165,12 +165,18 @@ Public Class Sesion
                             Next
                             filas.Add(v)
                         End While
-                        Dim cols = Columnas(rd, filas)
-                        t.Metadatos(cols)
-                        For Each f In filas
-                            t.Fila(cols, f)
-                        Next
-                        t.Done(tokenDone, &H11, &HC1, filas.Count)
+                        Dim marca = t.Marca
+                        Try
+                            Dim cols = Columnas(rd, filas)
+                            t.Metadatos(cols)
+                            For Each f In filas
+                                t.Fila(cols, f)
+                            Next
+                            t.Done(tokenDone, &H11, &HC1, filas.Count)
+                        Catch
+                            t.Marca = marca
+                            Throw
+                        End Try
                     End If
                 Loop While rd.NextResult()
                 Return rd.RecordsAffected
@@ -200,10 +206,13 @@ Public Class Sesion
                 Case GetType(Decimal)
                     Dim p = If(TypeOf fila("NumericPrecision") Is DBNull, 38, CInt(fila("NumericPrecision")))
                     Dim s = If(TypeOf fila("NumericScale") Is DBNull, 0, CInt(fila("NumericScale")))
+                    ' Si un valor no cabe en la precision declarada (expresiones), va como decimal(38,s).
+                    Dim mayor = filas.Select(Function(f) If(TypeOf f(i) Is Decimal, Math.Abs(CDec(f(i))), 0D)).DefaultIfEmpty(0D).Max()
+                    If mayor >= 1D AndAlso Math.Floor(Math.Log10(CDbl(mayor))) + 1 + s > p Then p = 38
                     If p = 19 AndAlso s = 4 Then
                         c.Tipo = &H6E : c.Largo = 8
                     Else
-                        c.Tipo = &H6A : c.Precision = CByte(Math.Max(1, Math.Min(38, p))) : c.Escala = CByte(Math.Min(s, c.Precision))
+                        c.Tipo = &H6A : c.Precision = CByte(Math.Max(1, Math.Min(38, p))) : c.Escala = CByte(Math.Min(Math.Min(s, 28), c.Precision))
                     End If
                 Case GetType(Date)
                     If rd.GetDataTypeName(i).ToUpperInvariant() = "DATE" Then c.Tipo = &H28 Else c.Tipo = &H6F : c.Largo = 8

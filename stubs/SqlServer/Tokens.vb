@@ -39,6 +39,16 @@ Public Class Tokens
         End Try
     End Function
 
+    ' Posicion para deshacer lo escrito de un resultado que fallo a medias.
+    Public Property Marca As Long
+        Get
+            Return ms.Position
+        End Get
+        Set(value As Long)
+            ms.SetLength(value) : ms.Position = value
+        End Set
+    End Property
+
     Public Function Bytes() As Byte()
         Return ms.ToArray()
     End Function
@@ -237,8 +247,7 @@ Public Class Tokens
                 Dim dec = Decimal.Round(Convert.ToDecimal(v), c.Escala)
                 Dim bits = Decimal.GetBits(dec)
                 Dim escala = (bits(3) >> 16) And 255
-                Dim mag As New BigInteger(CUInt(bits(2)))
-                mag = (mag << 64) + (New BigInteger(CUInt(bits(1))) << 32) + New BigInteger(CUInt(bits(0)))
+                Dim mag = (New BigInteger(bits(2) And &HFFFFFFFFL) << 64) + (New BigInteger(bits(1) And &HFFFFFFFFL) << 32) + New BigInteger(bits(0) And &HFFFFFFFFL)
                 mag *= BigInteger.Pow(10, c.Escala - escala)
                 Dim largo = LargoDecimal(c.Precision)
                 Dim r(largo - 1) As Byte
