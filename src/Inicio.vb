@@ -20,7 +20,9 @@ Public Module Inicio
             Exit Sub
         End If
         If Not IniciaSesion() Then Exit Sub
-        Application.Run(CType(Activator.CreateInstance(Tipo), Form))
+        ' La instancia predeterminada (My.Forms), la misma a la que se refieren las otras formas.
+        Dim Propiedad As Reflection.PropertyInfo = My.Forms.GetType().GetProperty(Tipo.Name)
+        Application.Run(CType(If(Propiedad Is Nothing, Activator.CreateInstance(Tipo), Propiedad.GetValue(My.Forms)), Form))
     End Sub
 
     ' Llena las variables globales de la sesion desde la configuracion y el registro del usuario.

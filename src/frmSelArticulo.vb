@@ -27,7 +27,8 @@ Public Class frmSelArticulo
     End Sub
 
     Private Sub DgvArticulos_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DgvArticulos.CellDoubleClick
-        If e.RowIndex >= 0 Then CmdAceptar.PerformClick()
+        ' Se acepta despues del evento: cerrar la forma dentro de el hace fallar al grid de Mono.
+        If e.RowIndex >= 0 Then BeginInvoke(New MethodInvoker(AddressOf CmdAceptar.PerformClick))
     End Sub
 
 End Class

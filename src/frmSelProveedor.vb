@@ -38,7 +38,8 @@ Public Class frmSelProveedor
     End Sub
 
     Private Sub DgvProveedores_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DgvProveedores.CellDoubleClick
-        If e.RowIndex >= 0 Then CmdAceptar.PerformClick()
+        ' Se acepta despues del evento: cerrar la forma dentro de el hace fallar al grid de Mono.
+        If e.RowIndex >= 0 Then BeginInvoke(New MethodInvoker(AddressOf CmdAceptar.PerformClick))
     End Sub
 
 End Class
