@@ -1,6 +1,7 @@
 Imports fenroLix
 
 Public Class frmAltaCostosTests
+    Implements IDisposable
 
     Private Const Articulo As String = "PRB-COSTO"
     Private Const Proveedor As String = "9101"
@@ -12,6 +13,12 @@ Public Class frmAltaCostosTests
         Sql("DELETE FROM Proveedores WHERE Id_Empresa = @p0 AND Proveedor = @p1", Glb_Id_Empresa, Proveedor)
         Sql("INSERT INTO Proveedores (Id_Empresa, Proveedor, Id_Proveedor, Nombre, Tipo) VALUES (@p0, @p1, @p1, 'PROVEEDOR DE PRUEBA', 'PROVEEDOR')", Glb_Id_Empresa, Proveedor)
         Sql("DELETE FROM Costos WHERE Articulo = @p0", Articulo)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Sql("DELETE FROM Costos WHERE Articulo = @p0", Articulo)
+        Sql("DELETE FROM alm.Articulos WHERE Articulo = @p0", Articulo)
+        Sql("DELETE FROM Proveedores WHERE Id_Empresa = @p0 AND Proveedor = @p1", Glb_Id_Empresa, Proveedor)
     End Sub
 
     ' Llena la forma como el usuario (o el llamador, para la accion), pulsa Aceptar y devuelve
