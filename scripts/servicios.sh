@@ -28,6 +28,8 @@ RAIZ=$PWD
 DB=$RAIZ/.db
 SOCK=$DB/mysqld.sock
 mkdir -p "$DB"
+exec 9>"$DB/servicios.lock"
+flock 9
 cat > "$DB/my.cnf" <<CNF
 [mysqld]
 datadir=$DB/data
@@ -55,7 +57,7 @@ if ! mariadb-admin -uroot -S "$SOCK" ping >/dev/null 2>&1; then
     rm -rf "$DB/data" "$DB/db.hash"
     mariadb-install-db --defaults-file="$DB/my.cnf" --skip-test-db >"$DB/install.log" 2>&1
   fi
-  setsid mariadbd --defaults-file="$DB/my.cnf" >>"$DB/mariadb.log" 2>&1 < /dev/null &
+  setsid mariadbd --defaults-file="$DB/my.cnf" >>"$DB/mariadb.log" 2>&1 < /dev/null 9>&- &
   for i in $(seq 1 100); do
     mariadb-admin -uroot -S "$SOCK" ping >/dev/null 2>&1 && break
     sleep 0.2
@@ -78,9 +80,9 @@ escucha() { (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; }
 SH=$(cat stubs/SqlServer/*.vb stubs/SqlServer/*.vbproj stubs/SqlServer/App.config | sha256sum | cut -d' ' -f1)
 if [ "$(cat "$DB/sqlserver.hash" 2>/dev/null)" != "$SH" ] || ! escucha; then
   if [ -f "$DB/sqlserver.pid" ]; then kill "$(cat "$DB/sqlserver.pid")" 2>/dev/null || true; sleep 0.3; fi
-  dotnet build stubs/SqlServer/SqlServer.vbproj -nologo -v q >"$DB/sqlserver.build.log" 2>&1 ||
+  dotnet build stubs/SqlServer/SqlServer.vbproj -nologo -v q >"$DB/sqlserver.build.log" 2>&1 9>&- ||
     { cat "$DB/sqlserver.build.log" >&2; exit 1; }
-  setsid mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe >>"$DB/sqlserver.log" 2>&1 < /dev/null &
+  setsid mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe >>"$DB/sqlserver.log" 2>&1 < /dev/null 9>&- &
   echo $! > "$DB/sqlserver.pid"
   for i in $(seq 1 100); do escucha && break; sleep 0.1; done
   escucha || { echo "servicios.sh: the stand-in does not answer, see .db/sqlserver.log" >&2; exit 1; }

@@ -280,19 +280,20 @@ Public Class Sesion
         Try
             Dim partes = nombre.Replace("[", "").Replace("]", "").Split("."c).Where(Function(x) x <> "" AndAlso Not x.Equals("dbo", StringComparison.OrdinalIgnoreCase)).ToList()
             Dim bd = If(partes.Count > 1, partes(0), Base), proc = partes.Last()
-            Dim declarados As New List(Of String)
+            Dim declarados As New List(Of String), modos As New List(Of String)
             If Maria Is Nothing OrElse Maria.State <> Data.ConnectionState.Open Then Conectar()
-            Using cmd As New MySqlCommand("SELECT PARAMETER_NAME FROM information_schema.PARAMETERS WHERE SPECIFIC_SCHEMA = @b AND SPECIFIC_NAME = @p AND ROUTINE_TYPE = 'PROCEDURE' AND ORDINAL_POSITION > 0 ORDER BY ORDINAL_POSITION", Maria)
+            Using cmd As New MySqlCommand("SELECT PARAMETER_NAME, PARAMETER_MODE FROM information_schema.PARAMETERS WHERE SPECIFIC_SCHEMA = @b AND SPECIFIC_NAME = @p AND ROUTINE_TYPE = 'PROCEDURE' AND ORDINAL_POSITION > 0 ORDER BY ORDINAL_POSITION", Maria)
                 cmd.Parameters.AddWithValue("@b", bd) : cmd.Parameters.AddWithValue("@p", proc)
                 Using rd = cmd.ExecuteReader()
-                    While rd.Read() : declarados.Add(rd.GetString(0)) : End While
+                    While rd.Read() : declarados.Add(rd.GetString(0)) : modos.Add(rd.GetString(1)) : End While
                 End Using
             End Using
             Dim previos As New List(Of String), args As New List(Of String), salidas As New List(Of Integer)
-            For Each d In declarados
+            For k = 0 To declarados.Count - 1
+                Dim d = declarados(k)
                 Dim i = ps.FindIndex(Function(p) MismoNombre(p.Nombre, d))
                 If i < 0 Then
-                    args.Add("NULL")
+                    args.Add(If(modos(k) = "IN", "NULL", "@_x" & k))
                 ElseIf ps(i).Salida Then
                     previos.Add("SET @_s" & i & " = " & Reescritura.Literal(ps(i).Valor) & ";")
                     args.Add("@_s" & i) : salidas.Add(i)
