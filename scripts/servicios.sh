@@ -11,11 +11,10 @@
 # OUTPUT parameters (MariaDB CALL; parameters matched by name: @Pedido -> Pedido or p_Pedido),
 # transactions, RESETCONNECTION (MariaDB session reset: temp tables go), errors as SqlException
 # (1062 -> 2627, 1451/1452 -> 547, 1146 -> 208, 1054 -> 207), several result sets per batch.
-# Rewrite (stubs/SqlServer/Reescritura.vb): [x] "x" -> `x`, N'..' -> '..', X.dbo.T -> X.T, dbo.T -> T,
-# TOP n -> LIMIT n, 'a' + b -> CONCAT('a', b), STUFF((SELECT 's' + x ... FOR XML PATH('')),1,n,'')
-# -> GROUP_CONCAT(x SEPARATOR 's'), "Sum (x)" -> "Sum(x)", GETDATE, ISNULL, LEN, CHARINDEX,
-# SCOPE_IDENTITY/@@IDENTITY, WITH (NOLOCK), SET NOCOUNT/ANSI_* dropped. Anything else is passed
-# to MariaDB as written: write new SQL that both accept.
+# Rewrite (stubs/SqlServer/Reescritura.vb), only what the project's statements use: [x] "x" -> `x`,
+# N'..' -> '..', X.dbo.T -> X.T, dbo.T -> T, TOP n -> LIMIT n, 'a' + b -> CONCAT('a', b),
+# STUFF((SELECT 's' + x ... FOR XML PATH('')),1,n,'') -> GROUP_CONCAT(x SEPARATOR 's'),
+# "Sum (x)" -> "Sum(x)". Anything else goes to MariaDB as written: write new SQL that both accept.
 #   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe reescribe < q.sql    shows the rewrite
 # Column types as the forms read them: bit -> BIT or BOOLEAN (TINYINT(1) also reads as Boolean, so
 # not for numbers), int -> INT, money -> DECIMAL(19,4), decimal(p,s) -> DECIMAL(p,s), float -> DOUBLE,

@@ -14,7 +14,6 @@ Public Class Sesion
     Private ReadOnly Red As Paquetes
     Private Maria As MySqlConnection
     Private Base As String = ""
-    Private SinCuenta As Boolean           ' SET NOCOUNT ON
     Private Transaccion As Long            ' descriptor de la transaccion abierta, 0 sin transaccion
     Private Shared Descriptores As Long
 
@@ -86,7 +85,6 @@ Public Class Sesion
     ' RESETCONNECTION: la conexion vuelve del pool del cliente; MariaDB deshace la transaccion y borra
     ' las tablas temporales y variables de la sesion.
     Private Sub Reiniciar()
-        SinCuenta = False
         Transaccion = 0
         Try
             If Maria IsNot Nothing AndAlso Maria.State = Data.ConnectionState.Open Then Maria.ResetConnectionAsync().GetAwaiter().GetResult()
@@ -136,9 +134,9 @@ Public Class Sesion
         Dim texto = l.Texto((l.Datos.Length - l.Pos) \ 2)
         Dim mdb As String = ""
         Try
-            mdb = Reescritura.Convertir(texto, Nothing, SinCuenta)
+            mdb = Reescritura.Convertir(texto, Nothing)
             Dim n = Ejecutar(mdb, t, &HFD)
-            If n >= 0 AndAlso Not SinCuenta Then t.Done(&HFD, &H11, &HC3, n)
+            If n >= 0 Then t.Done(&HFD, &H11, &HC3, n)
         Catch ex As Exception
             Fallo(t, ex, texto & " => " & mdb)
         End Try
@@ -263,9 +261,9 @@ Public Class Sesion
             valores(p.Nombre) = p.Valor
         Next
         Try
-            mdb = Reescritura.Convertir(texto, valores, SinCuenta)
+            mdb = Reescritura.Convertir(texto, valores)
             Dim n = Ejecutar(mdb, t, &HFF)
-            If n >= 0 AndAlso Not SinCuenta Then t.Done(&HFF, &H11, &HC3, n)
+            If n >= 0 Then t.Done(&HFF, &H11, &HC3, n)
             t.EstadoRetorno(0)
             t.Done(&HFE, 0, &HE0, 0)
         Catch ex As Exception
@@ -303,7 +301,7 @@ Public Class Sesion
             Next
             texto = String.Join(" ", previos) & " CALL `" & bd & "`.`" & proc & "`(" & String.Join(", ", args) & ")"
             Dim n = Ejecutar(texto, t, &HFF)
-            If n >= 0 AndAlso Not SinCuenta Then t.Done(&HFF, &H11, &HC3, n)
+            If n >= 0 Then t.Done(&HFF, &H11, &HC3, n)
             If salidas.Count > 0 Then
                 Using cmd As New MySqlCommand("SELECT " & String.Join(", ", salidas.Select(Function(i) "@_s" & i)), Maria)
                     Using rd = cmd.ExecuteReader()

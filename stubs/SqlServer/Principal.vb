@@ -13,7 +13,7 @@ Module Principal
     ' "SqlServer.exe reescribe < sentencia.sql" muestra la sentencia como la recibe MariaDB.
     Sub Main(args As String())
         If args.Length > 0 AndAlso args(0) = "reescribe" Then
-            Console.WriteLine(Reescritura.Convertir(Console.In.ReadToEnd(), Nothing, False))
+            Console.WriteLine(Reescritura.Convertir(Console.In.ReadToEnd(), Nothing))
             Return
         End If
         CadenaMariaDB = ConfigurationManager.AppSettings("MariaDB")

@@ -118,9 +118,8 @@ Public Module Reescritura
     End Function
 
     ' T-SQL del cliente -> texto para MariaDB. valores: parametros de sp_executesql por nombre (@x).
-    Public Function Convertir(sql As String, valores As Dictionary(Of String, Object), ByRef sinCuenta As Boolean) As String
+    Public Function Convertir(sql As String, valores As Dictionary(Of String, Object)) As String
         Dim ps = Piezas(sql)
-        Opciones(ps, sinCuenta)
         If valores IsNot Nothing Then
             For Each p In ps
                 If p.Tipo = "v"c AndAlso valores.ContainsKey(p.Texto) Then p.Tipo = "l"c : p.Texto = Literal(valores(p.Texto))
@@ -134,28 +133,7 @@ Public Module Reescritura
         Return Texto(ps)
     End Function
 
-    ' SET NOCOUNT ON/OFF cambia la sesion; las demas opciones SET de T-SQL se quitan.
-    Private Sub Opciones(ps As List(Of Pieza), ByRef sinCuenta As Boolean)
-        Dim i = 0
-        While i < ps.Count
-            Dim k = Sig(ps, i - 1 + If(i = 0, 0, 0))
-            If ps(i).Es("SET") Then
-                Dim o = Sig(ps, i)
-                If o >= 0 AndAlso ps(o).Es("NOCOUNT", "ANSI_NULLS", "ANSI_WARNINGS", "ARITHABORT", "QUOTED_IDENTIFIER", "XACT_ABORT", "ANSI_PADDING", "CONCAT_NULL_YIELDS_NULL", "FMTONLY", "NO_BROWSETABLE", "DATEFORMAT", "LANGUAGE", "ANSI_NULL_DFLT_ON", "IMPLICIT_TRANSACTIONS") Then
-                    Dim v = Sig(ps, o)
-                    If ps(o).Es("NOCOUNT") Then sinCuenta = ps(v).Es("ON")
-                    Dim fin = v
-                    Dim pc = Sig(ps, v)
-                    If pc >= 0 AndAlso ps(pc).Es(";") Then fin = pc
-                    ps.RemoveRange(i, fin - i + 1)
-                    Continue While
-                End If
-            End If
-            i += 1
-        End While
-    End Sub
-
-    ' [x] y "x" ya salen como `x`; se quita el esquema dbo (X.dbo.T -> X.T, dbo.T -> T, X..T -> X.T) y WITH (NOLOCK).
+    ' [x] y "x" ya salen como `x`; se quita el esquema dbo (X.dbo.T -> X.T, dbo.T -> T, X..T -> X.T).
     Private Sub Nombres(ps As List(Of Pieza))
         Dim i = 0
         While i < ps.Count
@@ -164,34 +142,16 @@ Public Module Reescritura
                 ps.RemoveRange(i, 2) : Continue While
             End If
             If p.Es(".") AndAlso i + 1 < ps.Count AndAlso ps(i + 1).Es(".") Then ps.RemoveAt(i) : Continue While
-            If p.Es("WITH") Then
-                Dim a = Sig(ps, i), b = If(a >= 0, Sig(ps, a), -1), c = If(b >= 0, Sig(ps, b), -1)
-                If c >= 0 AndAlso ps(a).Es("(") AndAlso ps(b).Es("NOLOCK") AndAlso ps(c).Es(")") Then ps.RemoveRange(i, c - i + 1) : Continue While
-            End If
             i += 1
         End While
     End Sub
 
-    Private ReadOnly NombresFunciones As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
-        {"GETDATE", "NOW"}, {"ISNULL", "IFNULL"}, {"LEN", "CHAR_LENGTH"}, {"CHARINDEX", "LOCATE"},
-        {"SCOPE_IDENTITY", "LAST_INSERT_ID"}, {"GETUTCDATE", "UTC_TIMESTAMP"}, {"NEWID", "UUID"}}
-
     ' Funciones que MariaDB no reconoce con un espacio antes del parentesis: "Sum (Pedida)", "CoalEsce ((".
-    Private ReadOnly FuncionesPegadas As String() = {"SUM", "MAX", "MIN", "COUNT", "AVG", "COALESCE", "ISNULL", "CAST", "CONVERT",
-        "SUBSTRING", "LTRIM", "RTRIM", "UPPER", "LOWER", "REPLACE", "ROUND", "ABS", "YEAR", "MONTH", "DAY", "LEN", "STUFF", "GETDATE"}
+    Private ReadOnly FuncionesPegadas As String() = {"SUM", "MAX", "MIN", "COUNT", "AVG", "COALESCE"}
 
     Private Sub Funciones(ps As List(Of Pieza))
         For i = ps.Count - 2 To 0 Step -1
             If ps(i).Tipo = "w"c AndAlso ps(i + 1).Tipo = "e"c AndAlso ps(i).Es(FuncionesPegadas) AndAlso EsSig(ps, i, "(") Then ps.RemoveAt(i + 1)
-        Next
-        For i = 0 To ps.Count - 1
-            Dim p = ps(i)
-            If p.Tipo <> "w"c Then Continue For
-            If NombresFunciones.ContainsKey(p.Texto) AndAlso EsSig(ps, i, "(") Then
-                p.Texto = NombresFunciones(p.Texto)
-            ElseIf p.Es("@@IDENTITY") Then
-                p.Texto = "LAST_INSERT_ID()"
-            End If
         Next
     End Sub
 
@@ -237,7 +197,6 @@ Public Module Reescritura
         End While
     End Sub
 
-    Private ReadOnly FuncionesDeCadena As String() = {"LTRIM", "RTRIM", "UPPER", "LOWER", "LEFT", "RIGHT", "SUBSTRING", "REPLACE", "CONCAT"}
     Private ReadOnly NoSonFunciones As String() = {"IN", "AS", "ON", "AND", "OR", "NOT", "WHERE", "SELECT", "THEN", "ELSE", "WHEN", "EXISTS", "FROM", "JOIN", "VALUES", "BY", "CASE", "IS", "LIKE"}
 
     ' Extremo de un operando de "+" que empieza (paso 1) o termina (paso -1) en i.
@@ -286,7 +245,7 @@ Public Module Reescritura
             Dim k = Sig(ps, a)
             Return Sig(ps, k) = b AndAlso (ps(k).Tipo = "s"c OrElse ps(k).Tipo = "c"c)
         End If
-        Return ps(a).Es(FuncionesDeCadena)
+        Return False
     End Function
 
     ' a + 'x' + b (alguno de los operandos es cadena) -> CONCAT(a, 'x', b)
