@@ -286,6 +286,10 @@ Public Module Conexiones
     Public Sub ACT_SP_LISTAR_VEHICULOS(ByVal Cbo As ComboBox)
         LlenaComboPedidos(Cbo, "SELECT B.id_vehiculo, CONCAT(RIGHT(CONCAT('000', B.id_vehiculo), 4), ' ', COALESCE(RTRIM(CONCAT(C.Nombre, ' ', C.App, ' ', C.Apm)), B.conductor, '')) FROM ActFijos_Vehiculo B LEFT JOIN Nom_Empleados C ON C.Id_Empleado = B.Id_Empleado WHERE B.Id_Empresa = @Empresa ORDER BY B.id_vehiculo",
                           {"SELECCIONAR", "NO AUTORIZADO"}, "@Empresa", Glb_Id_Empresa)
+        ' El valor va como texto: FrmLibraConciliaCombustible lo compara con "0" y con "TODOS".
+        For Each R As DataRow In CType(Cbo.DataSource, DataTable).Rows
+            R("Valor") = CStr(R("Valor"))
+        Next
     End Sub
 
     ' Empleados activos de la empresa por nombre; Filtro1 y Filtro2 vacios: todos.

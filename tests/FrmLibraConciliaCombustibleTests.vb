@@ -69,13 +69,13 @@ Public Class FrmLibraConciliaCombustibleTests
         Datos(9102, {40, 12.5}, {52.5})
         Using D As New Dialogos()
             Dim F As FrmLibraConciliaCombustible = Abre(9102)
+            Assert.Empty(D.Mensajes)
             Assert.Equal(2, F.GridPedidos.Rows.Count)
             Assert.Equal(1, F.GridPortal.Rows.Count)
             Assert.Equal("MOV91021", F.GridPortal.Rows(0).Cells("Col_Registroc").Value)
             Assert.Equal("52.5", F.lblTotalLtsPedidos.Text)
             Assert.Equal("1150", F.lblTotalPortal.Text)
             Assert.Equal("2", F.lblNumRegPedidos.Text)
-            Assert.Empty(D.Mensajes)
             F.Close()
         End Using
     End Sub
