@@ -10,7 +10,7 @@
 # Stand-in: SQLBatch, sp_executesql with parameters (inlined as literals), procedures by name with
 # OUTPUT parameters (MariaDB CALL; parameters matched by name: @Pedido -> Pedido or p_Pedido),
 # transactions, RESETCONNECTION (MariaDB session reset: temp tables go), errors as SqlException
-# (1062 -> 2627, 1451/1452 -> 547, 1146 -> 208, 1054 -> 207), several result sets per batch.
+# (1062 -> 2627, 1451/1452 -> 547, 1146 -> 208, 1054 -> 207, 1305 -> 2812), several result sets per batch.
 # Rewrite (stubs/SqlServer/Reescritura.vb), only what the project's statements use: [x] "x" -> `x`,
 # N'..' -> '..', X.dbo.T -> X.T, dbo.T -> T, TOP n -> LIMIT n, 'a' + b -> CONCAT('a', b),
 # STUFF((SELECT 's' + x ... FOR XML PATH('')),1,n,'') -> GROUP_CONCAT(x SEPARATOR 's'),

@@ -119,6 +119,7 @@ Public Class Sesion
             Case 1451, 1452 : Return 547 ' llave foranea
             Case 1146 : Return 208       ' objeto inexistente
             Case 1054 : Return 207       ' columna inexistente
+            Case 1305 : Return 2812      ' procedimiento inexistente
             Case Else : Return my.Number
         End Select
     End Function
