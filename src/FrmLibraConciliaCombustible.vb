@@ -366,6 +366,8 @@ L0:
             Exit Sub
         End If
 
+        dtPedidosTempC.Rows.Clear()
+        dtPortalTempC.Rows.Clear()
         RellenaGrid()
         MostrarTotales()
         Me.Cursor = Cursors.Default

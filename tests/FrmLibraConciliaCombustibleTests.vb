@@ -117,6 +117,7 @@ Public Class FrmLibraConciliaCombustibleTests
             Assert.True(IsDBNull(FolioPortal(91041)))
             Assert.Equal(0, F.GridPedidos.Rows.Count)
             Assert.Equal(1, F.GridPortal.Rows.Count)
+            Assert.Equal("0", F.Txt_LtsPedidos.Text)
             F.Close()
         End Using
     End Sub
