@@ -70,7 +70,7 @@ Public Class FrmLibraReporteRendimiento
         End If
     End Sub
 
-    Private Sub cmbEmpleado_MouseClick(sender As Object, e As MouseEventArgs) Handles cmbEmpleado.MouseClick
+    Private Sub cmbEmpleado_MouseClick(sender As Object, e As MouseEventArgs) Handles cmbEmpleado.MouseClick, cmbEmpleado.MouseDown
         accion = True
     End Sub
 

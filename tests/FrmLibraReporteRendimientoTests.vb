@@ -26,14 +26,14 @@ Public Class FrmLibraReporteRendimientoTests
         Return F
     End Function
 
-    ' Elegir al empleado con el raton selecciona su vehiculo.
+    ' Elegir al empleado con el raton (Mono da MouseDown, no MouseClick, en la lista) selecciona su vehiculo.
     <Fact>
     Public Sub AbrirLlenaVehiculosYEmpleadoEligeSuVehiculo()
         Datos()
         Dim F As FrmLibraReporteRendimiento = Abre()
         Assert.Equal("SELECCIONAR", F.cmbVehiculo.Text)
         Assert.True(F.cmbVehiculo.FindStringExact("RND-9201") > 0)
-        F.GetType().GetMethod("cmbEmpleado_MouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {F.cmbEmpleado, Nothing})
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.cmbEmpleado, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
         VOficina.SeleccionarValorconTexto(F.cmbEmpleado, "RAUL RENDON RIOS")
         Assert.Equal("RND-9201", F.cmbVehiculo.Text)
         F.Close()
