@@ -28,6 +28,296 @@ Public Module Conexiones
         End Select
     End Function
 
+    ' ---------------- Pedidos de compra inter compañias (FrmPedComp_InterCias) ----------------
+
+    ' Muestra y habilita el boton.
+    Public Sub btnMostrar(ByVal Btn As Button)
+        Btn.Visible = True
+        Btn.Enabled = True
+    End Sub
+
+    ' Proveedores de la empresa que son compañias hermanas (Proveedores.Intercia).
+    Public Sub CargaProveedorInterCias(ByVal Cbo As ComboBox, ByVal Seleccionar As Boolean)
+        LlenaComboPedidos(Cbo, "SELECT Proveedor, Nombre FROM Proveedores WHERE Id_Empresa = @Empresa AND Intercia = 1 ORDER BY Nombre",
+                          If(Seleccionar, {"SELECCIONAR"}, New String() {}), "@Empresa", Trim(Glb_Id_Empresa))
+    End Sub
+
+    ' Empleados (valor Id_Empleado); con Todos pone "TODOS" (valor 0) primero.
+    Public Sub CargaEmpleados(ByVal Cbo As ComboBox, ByVal Todos As Boolean, ByVal Filtro1 As String, ByVal Filtro2 As String)
+        LlenaComboPedidos(Cbo, "SELECT Id_Empleado, CONCAT(Nombre, ' ', App, ' ', Apm) FROM Nom_Empleados ORDER BY Nombre, App, Apm",
+                          If(Todos, {"TODOS"}, New String() {}))
+    End Sub
+
+    ' Compradores: los empleados que son usuarios del sistema; con Todos pone "TODOS" primero.
+    Public Sub pubRellenarCboCompradores(ByVal Cbo As ComboBox, ByVal Todos As Boolean)
+        LlenaComboPedidos(Cbo, "SELECT E.Id_Empleado, CONCAT(E.Nombre, ' ', E.App, ' ', E.Apm) FROM Nom_Empleados E INNER JOIN Gob_Usuarios U ON U.Id_Empleado = E.Id_Empleado ORDER BY E.Nombre",
+                          If(Todos, {"TODOS"}, New String() {}))
+    End Sub
+
+    ' Departamentos de compra de los pedidos de resurtido (DeptosCompra, TipoPedido RESURTIDO).
+    Public Sub CargaDeptosPedidos_Resurtido(ByVal Cbo As ComboBox, ByVal Todos As Boolean)
+        LlenaComboPedidos(Cbo, "SELECT Depto, Depto FROM DeptosCompra WHERE TipoPedido = 'RESURTIDO' ORDER BY Depto",
+                          If(Todos, {"TODOS"}, New String() {}))
+    End Sub
+
+    ' Limites de compra de la sucursal; con Todos pone "TODOS" primero.
+    Public Sub pubRellenarCboLimiteCompras(ByVal Cbo As ComboBox, ByVal Empresa As String, ByVal Sucursal As String, ByVal Todos As Boolean)
+        LlenaComboPedidos(Cbo, "SELECT LimiteCompras, LimiteCompras FROM LimitesCompras WHERE Id_Empresa = @Empresa AND Id_Sucursal = @Sucursal ORDER BY LimiteCompras",
+                          If(Todos, {"TODOS"}, New String() {}), "@Empresa", Trim(Empresa), "@Sucursal", Trim(Sucursal))
+    End Sub
+
+    ' Conceptos de gasto del departamento.
+    Public Sub pubRellenarCboConceptosGastos(ByVal Cbo As ComboBox, ByVal Empresa As String, ByVal Depto As String)
+        LlenaComboPedidos(Cbo, "SELECT Concepto, Concepto FROM ConceptosGastos WHERE Id_Empresa = @Empresa AND Depto = @Depto ORDER BY Concepto",
+                          New String() {}, "@Empresa", Trim(Empresa), "@Depto", Trim(Depto))
+    End Sub
+
+    ' Servicios de taller (recepciones de maquinaria) del cliente; deja elegido el dado.
+    Public Sub CargaServiciosTallerxCliente(ByVal Cbo As ComboBox, ByVal Cliente As String, ByVal Servicio As String)
+        LlenaComboPedidos(Cbo, "SELECT Movimiento, CONCAT(Movimiento, ' - ', Concepto) FROM RecepcionMaquinaria WHERE Id_Cliente = @Cliente ORDER BY Movimiento",
+                          New String() {}, "@Cliente", Trim(Cliente))
+        If Trim(Servicio) <> "" Then Cbo.SelectedValue = Trim(Servicio)
+    End Sub
+
+    ' Cotizaciones del cliente; deja elegida la dada.
+    Public Sub CargaCotizacionrxClienteSPedido(ByVal Cbo As ComboBox, ByVal Cliente As String, ByVal Cotizacion As String)
+        LlenaComboPedidos(Cbo, "SELECT Cotizacion, CONCAT(Cotizacion, ' - ', Concepto) FROM Cotizaciones WHERE Id_Cliente = @Cliente ORDER BY Cotizacion",
+                          New String() {}, "@Cliente", Trim(Cliente))
+        If Trim(Cotizacion) <> "" Then Cbo.SelectedValue = Trim(Cotizacion)
+    End Sub
+
+    ' Nombre del cliente, o "NO LOCALIZADO".
+    Public Function TraeCliente(ByVal Cliente As String) As String
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand("SELECT Nombre FROM Clientes WHERE Id_Cliente = @Cliente", Cnn)
+            Cmd.Parameters.AddWithValue("@Cliente", Trim(Cliente))
+            Dim Nombre As Object = Cmd.ExecuteScalar()
+            If Nombre Is Nothing OrElse IsDBNull(Nombre) Then Return "NO LOCALIZADO"
+            Return Trim(Nombre.ToString)
+        End Using
+    End Function
+
+    ' Carga en Glb_IdCliente y Glb_NombreCliente los datos del cliente ("" si no existe).
+    Public Sub CLI_SP_TraerDatosxCliente(ByVal Cliente As String)
+        Glb_IdCliente = Trim(Cliente)
+        Glb_NombreCliente = ""
+        If ExisteCliente(Cliente, "", "") > 0 Then Glb_NombreCliente = TraeCliente(Cliente)
+    End Sub
+
+    ' Cuantos clientes tienen esa clave.
+    Public Function ExisteCliente(ByVal Cliente As String, ByVal Estatus As String, ByVal Tipo As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM Clientes WHERE Id_Cliente = @Cliente", "@Cliente", Trim(Cliente))
+    End Function
+
+    ' Cuantas series de folio hay de la operacion en la empresa y sucursal.
+    Public Function ExisteOperacion(ByVal Empresa As String, ByVal Sucursal As String, ByVal Operacion As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM Operaciones WHERE Id_Empresa = @Empresa AND Id_Sucursal = @Sucursal AND Operacion = @Operacion",
+                      "@Empresa", Trim(Empresa), "@Sucursal", Trim(Sucursal), "@Operacion", Trim(Operacion))
+    End Function
+
+    ' Crea la serie de folios de la operacion para la empresa y sucursal.
+    Public Function InsertaOperacionOfi(ByVal Empresa As String, ByVal Sucursal As String, ByVal Operacion As String) As Boolean
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("INSERT INTO Operaciones (Id_Empresa, Id_Sucursal, Operacion, Folio) VALUES (@Empresa, @Sucursal, @Operacion, 0)", Cnn)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Sucursal", Trim(Sucursal))
+                Cmd.Parameters.AddWithValue("@Operacion", Trim(Operacion))
+                Cmd.ExecuteNonQuery()
+            End Using
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( InsertaOperacionOfi )")
+            Return False
+        End Try
+    End Function
+
+    ' Un dato del pedido: ESTATUS, ESTATUSIMP, AUTORIZADO (Confirmo) o PEDIDOTALLER (ServicioTaller);
+    ' "" si el pedido no existe.
+    Public Function DameValorPedido(ByVal Pedido As String, ByVal Campo As String) As String
+        Dim Columna As String
+        Select Case UCase(Trim(Campo))
+            Case "ESTATUSIMP" : Columna = "EstatusImp"
+            Case "AUTORIZADO" : Columna = "Confirmo"
+            Case "PEDIDOTALLER" : Columna = "ServicioTaller"
+            Case Else : Columna = "Estatus"
+        End Select
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand("SELECT " & Columna & " FROM Pedidos WHERE Pedido = @Pedido", Cnn)
+            Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+            Dim Dato As Object = Cmd.ExecuteScalar()
+            If Dato Is Nothing OrElse IsDBNull(Dato) Then Return ""
+            Return Trim(Dato.ToString)
+        End Using
+    End Function
+
+    ' Fecha del pedido (Date.MinValue si no existe).
+    Public Function DameFechaPedido(ByVal Pedido As String) As Date
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand("SELECT Fecha FROM Pedidos WHERE Pedido = @Pedido", Cnn)
+            Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+            Dim Dato As Object = Cmd.ExecuteScalar()
+            If Dato Is Nothing OrElse IsDBNull(Dato) Then Return Date.MinValue
+            Return CDate(Dato)
+        End Using
+    End Function
+
+    ' True si algun renglon del pedido ya tiene cantidad recibida.
+    Public Function PedidoRecibido(ByVal Pedido As String) As Boolean
+        Return Cuenta("SELECT COUNT(*) FROM PedidosDet WHERE Pedido = @Pedido AND Recibida > 0", "@Pedido", Trim(Pedido)) > 0
+    End Function
+
+    ' Marca el pedido como impreso.
+    Public Function ActualizaEstatusImpresionPedido(ByVal Pedido As String) As Boolean
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("UPDATE Pedidos SET EstatusImp = 'SI' WHERE Pedido = @Pedido", Cnn)
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Return Cmd.ExecuteNonQuery() > 0
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( ActualizaEstatusImpresionPedido )")
+            Return False
+        End Try
+    End Function
+
+    ' Actualiza (coloca) el pedido: estatus Actualizad y documento ORDEN.
+    Public Function PRO_SP_ActualizaPedidosCompras(ByVal Empresa As String, ByVal Sucursal As String, ByVal Pedido As String) As Boolean
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("UPDATE Pedidos SET Estatus = 'Actualizad', Formato = 'ORDEN', Fum = @Fum, Id_Usuario = @Usuario WHERE Id_Empresa = @Empresa AND Pedido = @Pedido AND Estatus = 'Captura'", Cnn)
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Return Cmd.ExecuteNonQuery() > 0
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_ActualizaPedidosCompras )")
+            Return False
+        End Try
+    End Function
+
+    ' Guarda los cambios del pedido: encabezado, gastos (PedidosGastos), IVA y los proveedores
+    ' intermediarios. Datos por posicion (ver FrmPedComp_InterCias.ModificaPedido). Devuelve
+    ' (0) estatus ("0" = bien), (1) mensaje.
+    Public Function PRO_SP_ModificaPedidosCompras(ByVal Datos() As String) As String()
+        Dim D(42) As String
+        For i As Integer = 0 To 42
+            D(i) = If(i < Datos.Length AndAlso Datos(i) IsNot Nothing, Trim(Datos(i)), "")
+        Next
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Tr As SqlTransaction = Cnn.BeginTransaction()
+            Try
+                Dim Cmd As New SqlCommand("UPDATE Pedidos SET Proveedor = @p2, Id_Cliente = @p3, Fecha = @p4, Depto = @p5, Id_Comprador = @p6, Concepto_Gasto = @p7, Solicita = @p8, Id_Solicita = @p8, Observ1 = @p9, Observ2 = @p10, Pedimento = @p11, GUIA = @p12, Referencia = @p13, Moneda = @p14, TCambio1 = @p15, " &
+                    "Es_T1 = @p30, IVA_Pedimento = @p31, IVA_Aduanal = @p32, IVA_DHL = @p33, IVA_NoDeducible = @p34, IVA_Compras = @p35, IVA_Retenido = @p36, IVA_Fletes = @p37, Proveedor_aa = @p38, Proveedor_dd = @p39, Gastos = @p28, VOR = @p27, Fum = @Fum, Id_Usuario = @Usuario " &
+                    "WHERE Id_Empresa = @p0 AND Pedido = @p29", Cnn, Tr)
+                For i As Integer = 0 To 41
+                    Cmd.Parameters.AddWithValue("@p" & i, If(i >= 15 AndAlso i <> 29 AndAlso i <> 38 AndAlso i <> 39, CObj(Val(D(i))), D(i)))
+                Next
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                If Cmd.ExecuteNonQuery() = 0 Then
+                    Tr.Rollback()
+                    Return New String() {"1", "El pedido " & D(29) & " no existe"}
+                End If
+                Cmd.CommandText = "DELETE FROM PedidosGastos WHERE Id_Empresa = @p0 AND Pedido = @p29"
+                Cmd.ExecuteNonQuery()
+                Cmd.CommandText = "INSERT INTO PedidosGastos (Id_Empresa, Pedido, DTA, PREV, HONS, FLETE, CTAA, DSCN, MAOB, Paqueteria, IGI, SEGUROS, OTGA, VOR, TOTAL, TotalPagoIntImp, TotalPagoProvFletes) " &
+                    "VALUES (@p0, @p29, @p16, @p17, @p18, @p19, @p20, @p21, @p22, @p23, @p24, @p25, @p26, @p27, @p28, @p40, @p41)"
+                Cmd.ExecuteNonQuery()
+                Tr.Commit()
+                Return New String() {"0", ""}
+            Catch ex As Exception
+                Tr.Rollback()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_ModificaPedidosCompras )")
+                Return New String() {"1", ex.Message}
+            End Try
+        End Using
+    End Function
+
+    ' Facturas relacionadas con el pedido (lector que cierra su conexion).
+    Private Function LeeRelacionPedidoFacturas(ByVal Empresa As String, ByVal Pedido As String) As SqlDataReader
+        Dim Cmd As New SqlCommand("SELECT Pedido, Fecha, Factura, Iva, SubTotal_Factura, Impuestos_Factura, Total_Factura, SubTotal_Pedido, Impuestos_Pedido, Total_Pedido, TC FROM PedidosRelFact WHERE Id_Empresa = @Empresa AND Pedido = @Pedido ORDER BY Fecha, Factura", Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+        Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
+    End Function
+
+    ' Relaciona una factura del proveedor con el pedido; devuelve las facturas del pedido.
+    Public Function COM_SP_InsertaRelacionPedidoFactura(ByVal Empresa As String, ByVal Sucursal As String, ByVal Pedido As String, ByVal Factura As String, ByVal Fecha As String, ByVal Iva As Double, ByVal SubTotal_Factura As Double, ByVal Impuestos_Factura As Double, ByVal Total_Factura As Double, ByVal SubTotal_Pedido As Double, ByVal Impuestos_Pedido As Double, ByVal Total_Pedido As Double, ByVal TC As Double) As SqlDataReader
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("INSERT INTO PedidosRelFact (Id_Empresa, Id_Sucursal, Pedido, Factura, Fecha, Iva, SubTotal_Factura, Impuestos_Factura, Total_Factura, SubTotal_Pedido, Impuestos_Pedido, Total_Pedido, TC) " &
+                    "VALUES (@Empresa, @Sucursal, @Pedido, @Factura, @Fecha, @Iva, @SF, @IF, @TF, @SP, @IP, @TP, @TC)", Cnn)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Sucursal", Trim(Sucursal))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Cmd.Parameters.AddWithValue("@Factura", Trim(Factura))
+                Cmd.Parameters.AddWithValue("@Fecha", Fecha)
+                Cmd.Parameters.AddWithValue("@Iva", Iva)
+                Cmd.Parameters.AddWithValue("@SF", SubTotal_Factura)
+                Cmd.Parameters.AddWithValue("@IF", Impuestos_Factura)
+                Cmd.Parameters.AddWithValue("@TF", Total_Factura)
+                Cmd.Parameters.AddWithValue("@SP", SubTotal_Pedido)
+                Cmd.Parameters.AddWithValue("@IP", Impuestos_Pedido)
+                Cmd.Parameters.AddWithValue("@TP", Total_Pedido)
+                Cmd.Parameters.AddWithValue("@TC", TC)
+                Cmd.ExecuteNonQuery()
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( COM_SP_InsertaRelacionPedidoFactura )")
+        End Try
+        Return LeeRelacionPedidoFacturas(Empresa, Pedido)
+    End Function
+
+    ' Quita la relacion de la factura con el pedido; devuelve las facturas que le quedan.
+    Public Function COM_SP_EliminaRelacionPedidoFactura(ByVal Empresa As String, ByVal Sucursal As String, ByVal Pedido As String, ByVal Factura As String) As SqlDataReader
+        Try
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("DELETE FROM PedidosRelFact WHERE Id_Empresa = @Empresa AND Pedido = @Pedido AND Factura = @Factura", Cnn)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Cmd.Parameters.AddWithValue("@Factura", Trim(Factura))
+                Cmd.ExecuteNonQuery()
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( COM_SP_EliminaRelacionPedidoFactura )")
+        End Try
+        Return LeeRelacionPedidoFacturas(Empresa, Pedido)
+    End Function
+
+    ' True si hay una solicitud de autorizacion pendiente para el documento.
+    Public Function ExisteComSolicitudAutorizacion(ByVal Movimiento As String, ByVal Tabla As String, ByVal TipoAutorizacion As String) As Boolean
+        Return Cuenta("SELECT COUNT(*) FROM Com_SolicitudesAutorizacion WHERE Movimiento = @Movimiento AND Tabla = @Tabla AND TipoAutorizacion = @Tipo AND Estatus = 'PENDIENTE'",
+                      "@Movimiento", Trim(Movimiento), "@Tabla", Trim(Tabla), "@Tipo", Trim(TipoAutorizacion)) > 0
+    End Function
+
+    ' Asunto de la solicitud de autorizacion con ese codigo ("" si no existe).
+    Public Function DameAsuntoAutorizacionCompras(ByVal Codigo As String) As String
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand("SELECT Concepto FROM Com_SolicitudesAutorizacion WHERE Id = @Codigo", Cnn)
+            Cmd.Parameters.AddWithValue("@Codigo", Val(Codigo))
+            Dim Dato As Object = Cmd.ExecuteScalar()
+            If Dato Is Nothing OrElse IsDBNull(Dato) Then Return ""
+            Return Trim(Dato.ToString)
+        End Using
+    End Function
+
+    ' Recalcula los totales del pedido con sus renglones (dentro de la transaccion dada).
+    Public Sub ActualizaTotalesPedido(ByVal Pedido As String, ByVal Tr As SqlTransaction)
+        Dim Cmd As New SqlCommand("UPDATE Pedidos SET Articulos = (SELECT COUNT(*) FROM PedidosDet D WHERE D.Pedido = @Pedido), " &
+            "Cantidad = COALESCE((SELECT SUM(Pedida) FROM PedidosDet D WHERE D.Pedido = @Pedido), 0), " &
+            "Subtotal = COALESCE((SELECT SUM(CostoNeto * Pedida) FROM PedidosDet D WHERE D.Pedido = @Pedido), 0), " &
+            "Impuestos = COALESCE((SELECT SUM(ImpIva * Pedida) FROM PedidosDet D WHERE D.Pedido = @Pedido), 0), " &
+            "Costo_SinGastos = COALESCE((SELECT SUM(CostoNeto * Pedida) FROM PedidosDet D WHERE D.Pedido = @Pedido), 0) " &
+            "WHERE Pedido = @Pedido", Tr.Connection, Tr)
+        Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+        Cmd.ExecuteNonQuery()
+        Cmd.CommandText = "UPDATE Pedidos SET Total = Subtotal + Impuestos, Costo_ConGastos = Costo_SinGastos + Gastos WHERE Pedido = @Pedido"
+        Cmd.ExecuteNonQuery()
+    End Sub
+
     ' ---------------- Pedidos de combustible y gastos (ActFijos_Pedidos) ----------------
 
     ' Llena un combo con (valor, texto) de la consulta; Primeros van al inicio con valor 0.

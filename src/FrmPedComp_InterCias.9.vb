@@ -214,4 +214,17 @@ Partial Public Class FrmPedComp_InterCias
         txtOTGA.Text = "0"
         txtTOTALGTOS.Text = "0"
     End Sub
+
+    ''' <summary>
+    ''' Detail lines of one inventory movement, for the warehouse movement print (RptMovtosAlmacen).
+    ''' </summary>
+    Private Function EstableceSqlReporteMovtosAlmacenDetalle(ByVal Movimiento As String) As String
+        Dim Sql As String = ""
+        Sql += " Select M.Tipo, D.Movimiento, D.Articulo, A.Division, A.Depto, A.Familia, A.Nombre, "
+        Sql += " D.Cantidad, D.Costo, D.SubTotal, D.Descuento, D.Impuesto, D.Importe, D.Iva, D.PorcDscto "
+        Sql += " From MovtosInventDet D Inner Join Movtosinvent M On D.Movimiento = M.Movimiento "
+        Sql += " Inner Join alm.Articulos A On D.Articulo = A.Articulo "
+        Sql += " Where D.Movimiento = '" & Replace(Trim(Movimiento), "'", "''") & "' Order By D.Renglon "
+        Return Sql
+    End Function
 End Class

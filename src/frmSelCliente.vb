@@ -1,0 +1,44 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Data.SqlClient
+
+' Selector de clientes: deja la clave y el nombre elegidos en Glb_IdCliente y Glb_NombreCliente
+' y se cierra.
+Public Class frmSelCliente
+
+    Private Sub LlenaGrid()
+        Try
+            Dim Tabla As New DataTable
+            Using Cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("SELECT Id_Cliente, Nombre, RFC FROM Clientes WHERE Nombre LIKE @Buscar OR Id_Cliente LIKE @Buscar ORDER BY Nombre", Cnn)
+                Cmd.Parameters.AddWithValue("@Buscar", "%" & Trim(TxtBuscar.Text) & "%")
+                Tabla.Load(Cmd.ExecuteReader())
+            End Using
+            DgvClientes.DataSource = Tabla
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Clientes")
+        End Try
+    End Sub
+
+    Private Sub frmSelCliente_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then LlenaGrid()
+    End Sub
+
+    Private Sub TxtBuscar_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtBuscar.TextChanged
+        If Me.Visible Then LlenaGrid()
+    End Sub
+
+    Private Sub CmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAceptar.Click
+        If DgvClientes.CurrentRow Is Nothing Then Exit Sub
+        Glb_IdCliente = Trim(DgvClientes.CurrentRow.Cells("Id_Cliente").Value.ToString)
+        Glb_NombreCliente = Trim(DgvClientes.CurrentRow.Cells("Nombre").Value.ToString)
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub DgvClientes_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DgvClientes.CellDoubleClick
+        If e.RowIndex >= 0 Then CmdAceptar.PerformClick()
+    End Sub
+
+End Class
