@@ -1,0 +1,182 @@
+-- Pedidos de compra inter compañias (FrmPedComp_InterCias): lo que agregan a Pedidos y
+-- Proveedores, gastos, facturas, logistica, casos, pagos, clientes y sus servicios y cotizaciones,
+-- series de folios, limites y conceptos de compra, solicitudes de autorizacion, recepciones.
+USE fenrolix;
+
+ALTER TABLE Pedidos
+  ADD COLUMN IF NOT EXISTS Costo_SinGastos DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS Costo_ConGastos DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS ImpIvaCostoGastos DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS Gastos DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS ImpIvaVOR DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS VOR DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS Proveedor_aa VARCHAR(20) DEFAULT '',
+  ADD COLUMN IF NOT EXISTS Proveedor_dd VARCHAR(20) DEFAULT '',
+  ADD COLUMN IF NOT EXISTS Es_T1 INT DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS IVA_Pedimento DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS IVA_Aduanal DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS IVA_DHL DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS IVA_NoDeducible DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS IVA_Compras DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS IVA_Retenido DECIMAL(18,4) DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS IVA_Fletes DECIMAL(18,4) DEFAULT 0;
+
+-- Proveedores que son compañias hermanas.
+ALTER TABLE Proveedores ADD COLUMN IF NOT EXISTS Intercia INT NOT NULL DEFAULT 0;
+
+CREATE TABLE IF NOT EXISTS PedidosGastos (
+  Id_Empresa VARCHAR(10) NOT NULL,
+  Pedido VARCHAR(20) NOT NULL,
+  DTA DECIMAL(18,4) DEFAULT 0, PREV DECIMAL(18,4) DEFAULT 0, HONS DECIMAL(18,4) DEFAULT 0,
+  FLETE DECIMAL(18,4) DEFAULT 0, CTAA DECIMAL(18,4) DEFAULT 0, DSCN DECIMAL(18,4) DEFAULT 0,
+  MAOB DECIMAL(18,4) DEFAULT 0, Paqueteria DECIMAL(18,4) DEFAULT 0, IGI DECIMAL(18,4) DEFAULT 0,
+  SEGUROS DECIMAL(18,4) DEFAULT 0, OTGA DECIMAL(18,4) DEFAULT 0, VOR DECIMAL(18,4) DEFAULT 0,
+  TOTAL DECIMAL(18,4) DEFAULT 0, TotalPagoIntImp DECIMAL(18,4) DEFAULT 0,
+  TotalPagoProvFletes DECIMAL(18,4) DEFAULT 0,
+  PRIMARY KEY (Id_Empresa, Pedido)
+);
+
+-- Facturas del proveedor relacionadas con el pedido.
+CREATE TABLE IF NOT EXISTS PedidosRelFact (
+  Id_Empresa VARCHAR(10) NOT NULL,
+  Id_Sucursal VARCHAR(10) NOT NULL DEFAULT '',
+  Pedido VARCHAR(20) NOT NULL,
+  Factura VARCHAR(40) NOT NULL,
+  Fecha DATETIME NOT NULL,
+  Iva DECIMAL(18,4) DEFAULT 0,
+  SubTotal_Factura DECIMAL(18,4) DEFAULT 0, Impuestos_Factura DECIMAL(18,4) DEFAULT 0,
+  Total_Factura DECIMAL(18,4) DEFAULT 0, SubTotal_Pedido DECIMAL(18,4) DEFAULT 0,
+  Impuestos_Pedido DECIMAL(18,4) DEFAULT 0, Total_Pedido DECIMAL(18,4) DEFAULT 0,
+  TC DECIMAL(18,4) DEFAULT 1,
+  PRIMARY KEY (Id_Empresa, Pedido, Factura)
+);
+
+CREATE TABLE IF NOT EXISTS Prov.LogisticaPedidos (
+  Id INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  Pedido VARCHAR(20) NOT NULL,
+  Fecha DATETIME NOT NULL,
+  Estatus VARCHAR(20) NOT NULL,
+  Comentarios VARCHAR(250) NOT NULL DEFAULT '',
+  Id_Usuario VARCHAR(20) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS Clientes (
+  Id_Cliente VARCHAR(20) NOT NULL PRIMARY KEY,
+  Nombre VARCHAR(100) NOT NULL DEFAULT '',
+  RFC VARCHAR(15) NOT NULL DEFAULT '',
+  Direccion VARCHAR(150) NOT NULL DEFAULT '',
+  EntreCalles VARCHAR(150) NOT NULL DEFAULT '',
+  Colonia VARCHAR(60) NOT NULL DEFAULT '',
+  Ciudad VARCHAR(60) NOT NULL DEFAULT '',
+  CPostal VARCHAR(10) NOT NULL DEFAULT ''
+);
+
+-- Servicios de taller (recepcion de maquinaria del cliente) y sus casos.
+CREATE TABLE IF NOT EXISTS RecepcionMaquinaria (
+  Movimiento VARCHAR(20) NOT NULL PRIMARY KEY,
+  Folio INT NOT NULL DEFAULT 0,
+  Id_Cliente VARCHAR(20) NOT NULL,
+  Id_Maquinaria VARCHAR(20) NOT NULL DEFAULT '',
+  FechaRecepcion DATETIME,
+  Concepto VARCHAR(150) NOT NULL DEFAULT '',
+  Comentarios VARCHAR(250) NOT NULL DEFAULT '',
+  Id_Empresa VARCHAR(10) NOT NULL DEFAULT '',
+  Id_Sucursal_Taller VARCHAR(10) NOT NULL DEFAULT '',
+  Id_Sucursal_Proveedor VARCHAR(10) NOT NULL DEFAULT '',
+  Id_Usuario_Recibio VARCHAR(20) NOT NULL DEFAULT '',
+  Id_Empleado INT NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS Casos (
+  Caso INT NOT NULL PRIMARY KEY,
+  ServicioTaller VARCHAR(20) NOT NULL DEFAULT '',
+  Id_FolioServicio INT NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS Cotizaciones (
+  Cotizacion VARCHAR(20) NOT NULL PRIMARY KEY,
+  Id_Cliente VARCHAR(20) NOT NULL,
+  Fecha DATETIME,
+  Concepto VARCHAR(150) NOT NULL DEFAULT ''
+);
+
+-- Solicitudes de pago y su relacion con los pedidos.
+CREATE TABLE IF NOT EXISTS solpago (
+  Movimiento VARCHAR(20) NOT NULL PRIMARY KEY,
+  FormaPago VARCHAR(10) NOT NULL DEFAULT '',
+  Folio VARCHAR(20) NOT NULL DEFAULT ''
+);
+CREATE TABLE IF NOT EXISTS RelPedidoPagos (
+  Movimiento VARCHAR(20) NOT NULL,
+  Pedido VARCHAR(20) NOT NULL,
+  PRIMARY KEY (Movimiento, Pedido)
+);
+
+-- Series de folios por empresa, sucursal y operacion.
+CREATE TABLE IF NOT EXISTS Operaciones (
+  Id_Empresa VARCHAR(10) NOT NULL,
+  Id_Sucursal VARCHAR(10) NOT NULL,
+  Operacion VARCHAR(20) NOT NULL,
+  Folio INT NOT NULL DEFAULT 0,
+  PRIMARY KEY (Id_Empresa, Id_Sucursal, Operacion)
+);
+
+CREATE TABLE IF NOT EXISTS LimitesCompras (
+  Id_Empresa VARCHAR(10) NOT NULL,
+  Id_Sucursal VARCHAR(10) NOT NULL,
+  LimiteCompras VARCHAR(40) NOT NULL,
+  PRIMARY KEY (Id_Empresa, Id_Sucursal, LimiteCompras)
+);
+CREATE TABLE IF NOT EXISTS ConceptosGastos (
+  Id_Empresa VARCHAR(10) NOT NULL,
+  Depto VARCHAR(40) NOT NULL,
+  Concepto VARCHAR(60) NOT NULL,
+  PRIMARY KEY (Id_Empresa, Depto, Concepto)
+);
+
+CREATE TABLE IF NOT EXISTS Com_SolicitudesAutorizacion (
+  Id INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  TipoAutorizacion VARCHAR(20) NOT NULL,
+  Tabla VARCHAR(40) NOT NULL,
+  Movimiento VARCHAR(20) NOT NULL,
+  Documento VARCHAR(20) NOT NULL DEFAULT '',
+  Id_Sucursal VARCHAR(10) NOT NULL DEFAULT '',
+  Proveedor VARCHAR(20) NOT NULL DEFAULT '',
+  NomProveedor VARCHAR(100) NOT NULL DEFAULT '',
+  Total DECIMAL(18,4) DEFAULT 0,
+  DeptoAutoriza VARCHAR(40) NOT NULL DEFAULT '',
+  FechaSolicitud DATETIME,
+  Concepto VARCHAR(250) NOT NULL DEFAULT '',
+  Comentarios VARCHAR(250) NOT NULL DEFAULT '',
+  Estatus VARCHAR(12) NOT NULL DEFAULT 'PENDIENTE',
+  Id_Usuario VARCHAR(20) NOT NULL DEFAULT ''
+);
+
+-- Movimientos de inventario (recepciones de pedidos).
+CREATE TABLE IF NOT EXISTS Movtosinvent (
+  Movimiento VARCHAR(20) NOT NULL PRIMARY KEY,
+  Id_Empresa VARCHAR(10) NOT NULL,
+  Id_Sucursal VARCHAR(10) NOT NULL DEFAULT '',
+  Tipo VARCHAR(10) NOT NULL DEFAULT '',
+  Estatus VARCHAR(12) NOT NULL DEFAULT 'Captura',
+  Pedido1 VARCHAR(20) NOT NULL DEFAULT ''
+);
+CREATE TABLE IF NOT EXISTS MovtosInventDet (
+  Movimiento VARCHAR(20) NOT NULL,
+  Renglon INT NOT NULL,
+  Pedido VARCHAR(20) NOT NULL DEFAULT '',
+  Articulo VARCHAR(20) NOT NULL DEFAULT '',
+  Cantidad DECIMAL(18,4) DEFAULT 0,
+  PRIMARY KEY (Movimiento, Renglon)
+);
+
+INSERT IGNORE INTO DeptosCompra (Depto, TipoPedido) VALUES ('REFACCIONES', 'RESURTIDO'), ('TALLER', 'RESURTIDO');
+INSERT IGNORE INTO ConceptosGastos (Id_Empresa, Depto, Concepto) VALUES
+  ('1', 'REFACCIONES', 'REFACCIONES TALLER'), ('1', 'TALLER', 'TRABAJOS EXTERNOS');
+INSERT IGNORE INTO LimitesCompras (Id_Empresa, Id_Sucursal, LimiteCompras) VALUES ('1', 'MATRIZ', 'GENERAL');
+INSERT IGNORE INTO Operaciones (Id_Empresa, Id_Sucursal, Operacion, Folio) VALUES ('1', 'MATRIZ', 'UNICO', 0), ('1', 'MATRIZ', 'RESURTIDO', 0);
+INSERT IGNORE INTO Proveedores (Id_Empresa, Proveedor, Id_Proveedor, Nombre, Tipo, Estatus, RFC, CtaPro1, CtaPro_dd, Intercia)
+VALUES ('1', 300, 300, 'MAQUINARIA HERMANA SA DE CV', 'PROVEEDOR', 'NORMAL', 'MHE010101AAA', '2101-0300', '1107-0300', 1);
+INSERT IGNORE INTO Clientes (Id_Cliente, Nombre, RFC) VALUES ('C00001', 'CONSTRUCTORA DEL VALLE SA', 'CVA010101AAA');
+INSERT IGNORE INTO RecepcionMaquinaria (Movimiento, Folio, Id_Cliente, Concepto, FechaRecepcion, Id_Empresa) VALUES ('SRV0000001', 1, 'C00001', 'REPARACION DE MOTOR', '2024-01-10', '1');
+INSERT IGNORE INTO Cotizaciones (Cotizacion, Id_Cliente, Fecha, Concepto) VALUES ('COT000000001', 'C00001', '2024-01-12', 'COTIZACION DE REFACCIONES');
+INSERT IGNORE INTO Gob_Gruposdet (Grupo, Tipo, Elemento) VALUES
+  ('ADMINISTRADORES', 'PERMISO', 'MODIFICA_PEDINV'), ('ADMINISTRADORES', 'PERMISO', 'REIMP_PEDINV');
