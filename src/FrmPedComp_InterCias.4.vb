@@ -242,7 +242,7 @@ ControlEstatus:
                     ' ForeColor matches BackColor, which hides the cell text so only the colour
                     ' shows.
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColEstatusImp").Style.BackColor = Color.Red
-                    Grid.Rows(Grid.Rows.Count - 1).Cells("colEstatusImp").Style.ForeColor = Color.Red
+                    Grid.Rows(Grid.Rows.Count - 1).Cells("ColEstatusImp").Style.ForeColor = Color.Red
                 Else
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColEstatusImp").Style.BackColor = Color.LightYellow
                     Grid.Rows(Grid.Rows.Count - 1).Cells("ColEstatusImp").Style.ForeColor = Color.LightYellow

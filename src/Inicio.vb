@@ -25,6 +25,9 @@ Public Module Inicio
 
     ' Llena las variables globales de la sesion desde la configuracion y el registro del usuario.
     Public Function IniciaSesion() As Boolean
+        ' Las formas escriben y leen fechas como dd/MM/yyyy (cultura de Mexico).
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("es-MX")
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
         Glb_Usuario = My.Settings.Usuario
         Glb_Id_Empresa = My.Settings.Empresa
         GlbRutaAccesoReportes = My.Settings.RutaReportes

@@ -91,4 +91,20 @@ Public Class SqlServerTests
             Assert.Equal("pedido A1", cmd.Parameters("@msg").Value)
         End Using
     End Sub
+    ' STUFF((SELECT ', ' + a + '-' + b ... FOR XML PATH('')), 1, 2, '') y + entre cadenas, como en la
+    ' lista de FrmPedComp_InterCias (sus pagos) y en la impresion del pedido de taller.
+    <Fact>
+    Public Sub StuffForXmlPathYMasEntreCadenas()
+        Ejecuta("DELETE FROM RelPedidoPagos WHERE Pedido = 'TDSPAG'")
+        Ejecuta("INSERT IGNORE INTO solpago (Movimiento, FormaPago, Folio) VALUES ('TDS1', 'TR', '10'), ('TDS2', 'CH', '5')")
+        Ejecuta("INSERT INTO RelPedidoPagos (Movimiento, Pedido) VALUES ('TDS1', 'TDSPAG'), ('TDS2', 'TDSPAG')")
+        Dim Sql = " Coalesce((Select STUFF(( SELECT ', ' + S.formapago +'-'+ S.folio  From solpago S INNER Join RelPedidoPagos R ON R.Movimiento =S.movimiento " &
+                  " WHERE R.PEDIDO = @Pedido  FOR XML PATH ('')), 1,2,'')),'') "
+        Assert.Equal("TR-10, CH-5", Ejecuta("Select" & Sql, "@Pedido", "TDSPAG"))
+        Assert.Equal("", Ejecuta("Select" & Sql, "@Pedido", "NINGUNO"))
+        Assert.Equal("TR-10, CH-5|TR-10, CH-5", Ejecuta("Select CONCAT(" & Sql & ", '|', " & Sql & ")", "@Pedido", "TDSPAG"))
+        Assert.Equal(7L, Ejecuta("Select (2 + 1) * 2 + 1"))
+        Assert.Equal(2L, Ejecuta("Select Count (*) From RelPedidoPagos Where Pedido = 'TDSPAG'"))
+    End Sub
+
 End Class

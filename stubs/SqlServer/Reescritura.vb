@@ -129,6 +129,8 @@ Public Module Reescritura
         Nombres(ps)
         Funciones(ps)
         Top(ps)
+        Stuff(ps)
+        Concatena(ps)
         Return Texto(ps)
     End Function
 
@@ -178,6 +180,8 @@ Public Module Reescritura
         For i = 0 To ps.Count - 1
             Dim p = ps(i)
             If p.Tipo <> "w"c Then Continue For
+            ' "Sum (x)": MariaDB no admite espacio entre una funcion de agregado y su "(".
+            If p.Es("SUM", "COUNT", "MAX", "MIN", "AVG") AndAlso EsSig(ps, i, "(") AndAlso i + 1 < ps.Count AndAlso ps(i + 1).Tipo = "e"c Then ps(i + 1).Texto = ""
             If NombresFunciones.ContainsKey(p.Texto) AndAlso EsSig(ps, i, "(") Then
                 p.Texto = NombresFunciones(p.Texto)
             ElseIf p.Es("@@IDENTITY") Then
@@ -222,6 +226,104 @@ Public Module Reescritura
                     ps.RemoveRange(i, fin - i + 1)
                     Dim f = FinConsulta(ps, i)
                     ps.Insert(f, New Pieza("l"c, " LIMIT " & n & " "))
+                End If
+            End If
+            i += 1
+        End While
+    End Sub
+    ' Indice del parentesis que cierra el que abre en i.
+    Private Function Cierra(ps As List(Of Pieza), i As Integer) As Integer
+        Dim nivel = 0
+        For k = i To ps.Count - 1
+            If ps(k).Es("(") Then nivel += 1
+            If ps(k).Es(")") Then nivel -= 1 : If nivel = 0 Then Return k
+        Next
+        Return ps.Count - 1
+    End Function
+
+    ' STUFF((SELECT 'sep' + expr FROM ... FOR XML PATH('')), 1, n, '') ->
+    ' (SELECT GROUP_CONCAT(expr SEPARATOR 'sep') FROM ...)
+    Private Sub Stuff(ps As List(Of Pieza))
+        Dim i = -1
+        While i + 1 < ps.Count
+            i += 1
+            If Not ps(i).Es("STUFF") Then Continue While
+            Dim a = Sig(ps, i), b = If(a >= 0, Sig(ps, a), -1), s = If(b >= 0, Sig(ps, b), -1)
+            If s < 0 OrElse Not (ps(a).Es("(") AndAlso ps(b).Es("(") AndAlso ps(s).Es("SELECT")) Then Continue While
+            Dim fin = Cierra(ps, a), finSub = Cierra(ps, b)
+            ' FOR XML PATH('') al final de la subconsulta
+            Dim f = finSub - 1
+            While f > b AndAlso Not ps(f).Es("FOR") : f -= 1 : End While
+            ps.RemoveRange(f, finSub - f)
+            finSub = f
+            fin = Cierra(ps, a)
+            Dim sep = Sig(ps, s), mas = Sig(ps, sep)
+            Dim desde = s
+            While desde < finSub AndAlso Not ps(desde).Es("FROM") : desde += 1 : End While
+            ps.Insert(desde, New Pieza("l"c, " SEPARATOR '" & ps(sep).Texto.Replace("'", "''") & "') "))
+            ps.RemoveRange(sep, mas - sep + 1)
+            ps.Insert(sep, New Pieza("l"c, "GROUP_CONCAT("))
+            ' quita STUFF( y , 1, n, '') dejando (SELECT ...)
+            fin = Cierra(ps, a)
+            finSub = Cierra(ps, b)
+            ps.RemoveRange(finSub + 1, fin - finSub)
+            ps.RemoveRange(i, a - i + 1)
+        End While
+    End Sub
+
+    ' Inicio del operando que termina en j (hacia atras) y fin del que empieza en j (hacia adelante).
+    Private Function InicioOperando(ps As List(Of Pieza), j As Integer) As Integer
+        If ps(j).Es(")") Then
+            Dim nivel = 0, k = j
+            While k >= 0
+                If ps(k).Es(")") Then nivel += 1
+                If ps(k).Es("(") Then nivel -= 1 : If nivel = 0 Then Exit While
+                k -= 1
+            End While
+            Dim w = Ant(ps, k)
+            If w >= 0 AndAlso ps(w).Tipo = "w"c AndAlso Not ps(w).Es("SELECT", "AND", "OR", "WHEN", "THEN", "ELSE", "ON", "WHERE", "AS", "IN", "NOT") Then k = w
+            Return k
+        End If
+        Dim i = j
+        While True
+            Dim p = Ant(ps, i)
+            If p >= 0 AndAlso ps(p).Es(".") Then i = Ant(ps, p) Else Exit While
+        End While
+        Return i
+    End Function
+    Private Function FinOperando(ps As List(Of Pieza), j As Integer) As Integer
+        If ps(j).Es("(") Then Return Cierra(ps, j)
+        Dim i = j
+        While True
+            Dim p = Sig(ps, i)
+            If p >= 0 AndAlso ps(p).Es("(") AndAlso ps(i).Tipo = "w"c Then Return Cierra(ps, p)
+            If p >= 0 AndAlso ps(p).Es(".") Then i = Sig(ps, p) Else Exit While
+        End While
+        Return i
+    End Function
+
+    ' a + 'x' + b (una cadena entre los operandos) -> CONCAT(a, 'x', b)
+    Private Sub Concatena(ps As List(Of Pieza))
+        Dim i = 0
+        While i < ps.Count
+            If ps(i).Es("+") Then
+                Dim izq = Ant(ps, i)
+                Dim ops As New List(Of Tuple(Of Integer, Integer))
+                ops.Add(Tuple.Create(InicioOperando(ps, izq), izq))
+                Dim k = i, hayCadena = (ps(izq).Tipo = "s"c)
+                While k >= 0 AndAlso k < ps.Count AndAlso ps(k).Es("+")
+                    Dim ini = Sig(ps, k), fin = FinOperando(ps, ini)
+                    If ps(ini).Tipo = "s"c Then hayCadena = True
+                    ops.Add(Tuple.Create(ini, fin))
+                    k = Sig(ps, fin)
+                End While
+                If hayCadena Then
+                    Dim partes As New List(Of String)
+                    For Each o In ops : partes.Add(Texto(ps.GetRange(o.Item1, o.Item2 - o.Item1 + 1))) : Next
+                    Dim desde = ops(0).Item1, hasta = ops(ops.Count - 1).Item2
+                    ps.RemoveRange(desde, hasta - desde + 1)
+                    ps.Insert(desde, New Pieza("l"c, "CONCAT(" & String.Join(", ", partes) & ")"))
+                    i = desde
                 End If
             End If
             i += 1
