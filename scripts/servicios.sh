@@ -9,16 +9,26 @@
 #   mariadb -S .db/mysqld.sock fenrolix     a SQL shell on the database
 # Stand-in: SQLBatch, sp_executesql with parameters (inlined as literals), procedures by name with
 # OUTPUT parameters (MariaDB CALL; parameters matched by name: @Pedido -> Pedido or p_Pedido),
-# transactions, errors as SqlException (1062 -> 2627, 1451/1452 -> 547). Rewrite (Reescritura.vb):
-# [x] "x" -> `x`, N'..' -> '..', X.dbo.T -> X.T, dbo.T -> T, TOP n -> LIMIT n, GETDATE, ISNULL, LEN,
-# CHARINDEX, SCOPE_IDENTITY/@@IDENTITY, WITH (NOLOCK), SET NOCOUNT/ANSI_* dropped. Traza=1 in
-# stubs/SqlServer/App.config logs every statement; failing statements are always logged.
+# transactions, RESETCONNECTION (MariaDB session reset: temp tables go), errors as SqlException
+# (1062 -> 2627, 1451/1452 -> 547, 1146 -> 208, 1054 -> 207, 1305 -> 2812), several result sets per batch.
+# Rewrite (stubs/SqlServer/Reescritura.vb), only what the project's statements use: [x] "x" -> `x`,
+# N'..' -> '..', X.dbo.T -> X.T, dbo.T -> T, TOP n -> LIMIT n, 'a' + b -> CONCAT('a', b),
+# STUFF((SELECT 's' + x ... FOR XML PATH('')),1,n,'') -> GROUP_CONCAT(x SEPARATOR 's'),
+# "Sum (x)" -> "Sum(x)". Anything else goes to MariaDB as written: write new SQL that both accept.
+#   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe reescribe < q.sql    shows the rewrite
+# Column types as the forms read them: bit -> BIT or BOOLEAN (TINYINT(1) also reads as Boolean, so
+# not for numbers), int -> INT, money -> DECIMAL(19,4), decimal(p,s) -> DECIMAL(p,s), float -> DOUBLE,
+# datetime -> DATETIME, date -> DATE, nvarchar -> VARCHAR, varbinary -> VARBINARY/LONGBLOB.
+# COUNT(*) comes back as Int64 (bigint) and SUM of INT as Decimal.
+# Traza=1 in stubs/SqlServer/App.config logs every statement; failing statements are always logged.
 set -e
 cd "$(dirname "$0")/.."
 RAIZ=$PWD
 DB=$RAIZ/.db
 SOCK=$DB/mysqld.sock
 mkdir -p "$DB"
+exec 9>"$DB/servicios.lock"
+flock 9
 cat > "$DB/my.cnf" <<CNF
 [mysqld]
 datadir=$DB/data
@@ -37,6 +47,7 @@ max_connections=1000
 innodb_flush_log_at_trx_commit=0
 innodb_doublewrite=0
 innodb_buffer_pool_size=64M
+innodb_lock_wait_timeout=20
 CNF
 cliente() { mariadb --defaults-file="$DB/my.cnf" -uroot -S "$SOCK" "$@"; }
 
@@ -45,7 +56,7 @@ if ! mariadb-admin -uroot -S "$SOCK" ping >/dev/null 2>&1; then
     rm -rf "$DB/data" "$DB/db.hash"
     mariadb-install-db --defaults-file="$DB/my.cnf" --skip-test-db >"$DB/install.log" 2>&1
   fi
-  setsid mariadbd --defaults-file="$DB/my.cnf" >>"$DB/mariadb.log" 2>&1 < /dev/null &
+  setsid mariadbd --defaults-file="$DB/my.cnf" >>"$DB/mariadb.log" 2>&1 < /dev/null 9>&- &
   for i in $(seq 1 100); do
     mariadb-admin -uroot -S "$SOCK" ping >/dev/null 2>&1 && break
     sleep 0.2
@@ -68,9 +79,9 @@ escucha() { (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; }
 SH=$(cat stubs/SqlServer/*.vb stubs/SqlServer/*.vbproj stubs/SqlServer/App.config | sha256sum | cut -d' ' -f1)
 if [ "$(cat "$DB/sqlserver.hash" 2>/dev/null)" != "$SH" ] || ! escucha; then
   if [ -f "$DB/sqlserver.pid" ]; then kill "$(cat "$DB/sqlserver.pid")" 2>/dev/null || true; sleep 0.3; fi
-  dotnet build stubs/SqlServer/SqlServer.vbproj -nologo -v q >"$DB/sqlserver.build.log" 2>&1 ||
+  dotnet build stubs/SqlServer/SqlServer.vbproj -nologo -v q >"$DB/sqlserver.build.log" 2>&1 9>&- ||
     { cat "$DB/sqlserver.build.log" >&2; exit 1; }
-  setsid mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe >>"$DB/sqlserver.log" 2>&1 < /dev/null &
+  setsid mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe >>"$DB/sqlserver.log" 2>&1 < /dev/null 9>&- &
   echo $! > "$DB/sqlserver.pid"
   for i in $(seq 1 100); do escucha && break; sleep 0.1; done
   escucha || { echo "servicios.sh: the stand-in does not answer, see .db/sqlserver.log" >&2; exit 1; }

@@ -14,7 +14,6 @@ Public Class Sesion
     Private ReadOnly Red As Paquetes
     Private Maria As MySqlConnection
     Private Base As String = ""
-    Private SinCuenta As Boolean           ' SET NOCOUNT ON
     Private Transaccion As Long            ' descriptor de la transaccion abierta, 0 sin transaccion
     Private Shared Descriptores As Long
 
@@ -83,16 +82,16 @@ Public Class Sesion
         Maria.Open()
     End Sub
 
-    ' RESETCONNECTION: la conexion vuelve del pool del cliente.
+    ' RESETCONNECTION: la conexion vuelve del pool del cliente; MariaDB deshace la transaccion y borra
+    ' las tablas temporales y variables de la sesion.
     Private Sub Reiniciar()
-        SinCuenta = False
-        If Transaccion <> 0 Then
-            Transaccion = 0
-            Try
-                Sql("ROLLBACK")
-            Catch
-            End Try
-        End If
+        Transaccion = 0
+        Try
+            If Maria IsNot Nothing AndAlso Maria.State = Data.ConnectionState.Open Then Maria.ResetConnectionAsync().GetAwaiter().GetResult()
+        Catch ex As Exception
+            Anota("RESET " & ex.Message)
+            Maria.Dispose() : Maria = Nothing
+        End Try
     End Sub
 
     Private Sub Sql(texto As String)
@@ -120,6 +119,7 @@ Public Class Sesion
             Case 1451, 1452 : Return 547 ' llave foranea
             Case 1146 : Return 208       ' objeto inexistente
             Case 1054 : Return 207       ' columna inexistente
+            Case 1305 : Return 2812      ' procedimiento inexistente
             Case Else : Return my.Number
         End Select
     End Function
@@ -135,9 +135,9 @@ Public Class Sesion
         Dim texto = l.Texto((l.Datos.Length - l.Pos) \ 2)
         Dim mdb As String = ""
         Try
-            mdb = Reescritura.Convertir(texto, Nothing, SinCuenta)
+            mdb = Reescritura.Convertir(texto, Nothing)
             Dim n = Ejecutar(mdb, t, &HFD)
-            If n >= 0 AndAlso Not SinCuenta Then t.Done(&HFD, &H11, &HC3, n)
+            If n >= 0 Then t.Done(&HFD, &H11, &HC3, n)
         Catch ex As Exception
             Fallo(t, ex, texto & " => " & mdb)
         End Try
@@ -164,12 +164,18 @@ Public Class Sesion
                             Next
                             filas.Add(v)
                         End While
-                        Dim cols = Columnas(rd, filas)
-                        t.Metadatos(cols)
-                        For Each f In filas
-                            t.Fila(cols, f)
-                        Next
-                        t.Done(tokenDone, &H11, &HC1, filas.Count)
+                        Dim marca = t.Marca
+                        Try
+                            Dim cols = Columnas(rd, filas)
+                            t.Metadatos(cols)
+                            For Each f In filas
+                                t.Fila(cols, f)
+                            Next
+                            t.Done(tokenDone, &H11, &HC1, filas.Count)
+                        Catch
+                            t.Marca = marca
+                            Throw
+                        End Try
                     End If
                 Loop While rd.NextResult()
                 Return rd.RecordsAffected
@@ -199,10 +205,13 @@ Public Class Sesion
                 Case GetType(Decimal)
                     Dim p = If(TypeOf fila("NumericPrecision") Is DBNull, 38, CInt(fila("NumericPrecision")))
                     Dim s = If(TypeOf fila("NumericScale") Is DBNull, 0, CInt(fila("NumericScale")))
+                    ' Si un valor no cabe en la precision declarada (expresiones), va como decimal(38,s).
+                    Dim mayor = filas.Select(Function(f) If(TypeOf f(i) Is Decimal, Math.Abs(CDec(f(i))), 0D)).DefaultIfEmpty(0D).Max()
+                    If mayor >= 1D AndAlso Math.Floor(Math.Log10(CDbl(mayor))) + 1 + s > p Then p = 38
                     If p = 19 AndAlso s = 4 Then
                         c.Tipo = &H6E : c.Largo = 8
                     Else
-                        c.Tipo = &H6A : c.Precision = CByte(Math.Max(1, Math.Min(38, p))) : c.Escala = CByte(Math.Min(s, c.Precision))
+                        c.Tipo = &H6A : c.Precision = CByte(Math.Max(1, Math.Min(38, p))) : c.Escala = CByte(Math.Min(Math.Min(s, 28), c.Precision))
                     End If
                 Case GetType(Date)
                     If rd.GetDataTypeName(i).ToUpperInvariant() = "DATE" Then c.Tipo = &H28 Else c.Tipo = &H6F : c.Largo = 8
@@ -253,9 +262,9 @@ Public Class Sesion
             valores(p.Nombre) = p.Valor
         Next
         Try
-            mdb = Reescritura.Convertir(texto, valores, SinCuenta)
+            mdb = Reescritura.Convertir(texto, valores)
             Dim n = Ejecutar(mdb, t, &HFF)
-            If n >= 0 AndAlso Not SinCuenta Then t.Done(&HFF, &H11, &HC3, n)
+            If n >= 0 Then t.Done(&HFF, &H11, &HC3, n)
             t.EstadoRetorno(0)
             t.Done(&HFE, 0, &HE0, 0)
         Catch ex As Exception
@@ -270,19 +279,20 @@ Public Class Sesion
         Try
             Dim partes = nombre.Replace("[", "").Replace("]", "").Split("."c).Where(Function(x) x <> "" AndAlso Not x.Equals("dbo", StringComparison.OrdinalIgnoreCase)).ToList()
             Dim bd = If(partes.Count > 1, partes(0), Base), proc = partes.Last()
-            Dim declarados As New List(Of String)
+            Dim declarados As New List(Of String), modos As New List(Of String)
             If Maria Is Nothing OrElse Maria.State <> Data.ConnectionState.Open Then Conectar()
-            Using cmd As New MySqlCommand("SELECT PARAMETER_NAME FROM information_schema.PARAMETERS WHERE SPECIFIC_SCHEMA = @b AND SPECIFIC_NAME = @p AND ROUTINE_TYPE = 'PROCEDURE' AND ORDINAL_POSITION > 0 ORDER BY ORDINAL_POSITION", Maria)
+            Using cmd As New MySqlCommand("SELECT PARAMETER_NAME, PARAMETER_MODE FROM information_schema.PARAMETERS WHERE SPECIFIC_SCHEMA = @b AND SPECIFIC_NAME = @p AND ROUTINE_TYPE = 'PROCEDURE' AND ORDINAL_POSITION > 0 ORDER BY ORDINAL_POSITION", Maria)
                 cmd.Parameters.AddWithValue("@b", bd) : cmd.Parameters.AddWithValue("@p", proc)
                 Using rd = cmd.ExecuteReader()
-                    While rd.Read() : declarados.Add(rd.GetString(0)) : End While
+                    While rd.Read() : declarados.Add(rd.GetString(0)) : modos.Add(rd.GetString(1)) : End While
                 End Using
             End Using
             Dim previos As New List(Of String), args As New List(Of String), salidas As New List(Of Integer)
-            For Each d In declarados
+            For k = 0 To declarados.Count - 1
+                Dim d = declarados(k)
                 Dim i = ps.FindIndex(Function(p) MismoNombre(p.Nombre, d))
                 If i < 0 Then
-                    args.Add("NULL")
+                    args.Add(If(modos(k) = "IN", "NULL", "@_x" & k))
                 ElseIf ps(i).Salida Then
                     previos.Add("SET @_s" & i & " = " & Reescritura.Literal(ps(i).Valor) & ";")
                     args.Add("@_s" & i) : salidas.Add(i)
@@ -292,7 +302,7 @@ Public Class Sesion
             Next
             texto = String.Join(" ", previos) & " CALL `" & bd & "`.`" & proc & "`(" & String.Join(", ", args) & ")"
             Dim n = Ejecutar(texto, t, &HFF)
-            If n >= 0 AndAlso Not SinCuenta Then t.Done(&HFF, &H11, &HC3, n)
+            If n >= 0 Then t.Done(&HFF, &H11, &HC3, n)
             If salidas.Count > 0 Then
                 Using cmd As New MySqlCommand("SELECT " & String.Join(", ", salidas.Select(Function(i) "@_s" & i)), Maria)
                     Using rd = cmd.ExecuteReader()

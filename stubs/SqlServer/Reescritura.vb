@@ -118,9 +118,8 @@ Public Module Reescritura
     End Function
 
     ' T-SQL del cliente -> texto para MariaDB. valores: parametros de sp_executesql por nombre (@x).
-    Public Function Convertir(sql As String, valores As Dictionary(Of String, Object), ByRef sinCuenta As Boolean) As String
+    Public Function Convertir(sql As String, valores As Dictionary(Of String, Object)) As String
         Dim ps = Piezas(sql)
-        Opciones(ps, sinCuenta)
         If valores IsNot Nothing Then
             For Each p In ps
                 If p.Tipo = "v"c AndAlso valores.ContainsKey(p.Texto) Then p.Tipo = "l"c : p.Texto = Literal(valores(p.Texto))
@@ -128,34 +127,13 @@ Public Module Reescritura
         End If
         Nombres(ps)
         Funciones(ps)
-        Top(ps)
         Stuff(ps)
-        Concatena(ps)
+        Concatenaciones(ps)
+        Top(ps)
         Return Texto(ps)
     End Function
 
-    ' SET NOCOUNT ON/OFF cambia la sesion; las demas opciones SET de T-SQL se quitan.
-    Private Sub Opciones(ps As List(Of Pieza), ByRef sinCuenta As Boolean)
-        Dim i = 0
-        While i < ps.Count
-            Dim k = Sig(ps, i - 1 + If(i = 0, 0, 0))
-            If ps(i).Es("SET") Then
-                Dim o = Sig(ps, i)
-                If o >= 0 AndAlso ps(o).Es("NOCOUNT", "ANSI_NULLS", "ANSI_WARNINGS", "ARITHABORT", "QUOTED_IDENTIFIER", "XACT_ABORT", "ANSI_PADDING", "CONCAT_NULL_YIELDS_NULL", "FMTONLY", "NO_BROWSETABLE", "DATEFORMAT", "LANGUAGE", "ANSI_NULL_DFLT_ON", "IMPLICIT_TRANSACTIONS") Then
-                    Dim v = Sig(ps, o)
-                    If ps(o).Es("NOCOUNT") Then sinCuenta = ps(v).Es("ON")
-                    Dim fin = v
-                    Dim pc = Sig(ps, v)
-                    If pc >= 0 AndAlso ps(pc).Es(";") Then fin = pc
-                    ps.RemoveRange(i, fin - i + 1)
-                    Continue While
-                End If
-            End If
-            i += 1
-        End While
-    End Sub
-
-    ' [x] y "x" ya salen como `x`; se quita el esquema dbo (X.dbo.T -> X.T, dbo.T -> T, X..T -> X.T) y WITH (NOLOCK).
+    ' [x] y "x" ya salen como `x`; se quita el esquema dbo (X.dbo.T -> X.T, dbo.T -> T, X..T -> X.T).
     Private Sub Nombres(ps As List(Of Pieza))
         Dim i = 0
         While i < ps.Count
@@ -164,30 +142,137 @@ Public Module Reescritura
                 ps.RemoveRange(i, 2) : Continue While
             End If
             If p.Es(".") AndAlso i + 1 < ps.Count AndAlso ps(i + 1).Es(".") Then ps.RemoveAt(i) : Continue While
-            If p.Es("WITH") Then
-                Dim a = Sig(ps, i), b = If(a >= 0, Sig(ps, a), -1), c = If(b >= 0, Sig(ps, b), -1)
-                If c >= 0 AndAlso ps(a).Es("(") AndAlso ps(b).Es("NOLOCK") AndAlso ps(c).Es(")") Then ps.RemoveRange(i, c - i + 1) : Continue While
-            End If
             i += 1
         End While
     End Sub
 
-    Private ReadOnly NombresFunciones As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
-        {"GETDATE", "NOW"}, {"ISNULL", "IFNULL"}, {"LEN", "CHAR_LENGTH"}, {"CHARINDEX", "LOCATE"},
-        {"SCOPE_IDENTITY", "LAST_INSERT_ID"}, {"GETUTCDATE", "UTC_TIMESTAMP"}, {"NEWID", "UUID"}}
+    ' Funciones que MariaDB no reconoce con un espacio antes del parentesis: "Sum (Pedida)", "CoalEsce ((".
+    Private ReadOnly FuncionesPegadas As String() = {"SUM", "MAX", "MIN", "COUNT", "AVG", "COALESCE"}
 
     Private Sub Funciones(ps As List(Of Pieza))
-        For i = 0 To ps.Count - 1
-            Dim p = ps(i)
-            If p.Tipo <> "w"c Then Continue For
-            ' "Sum (x)": MariaDB no admite espacio entre una funcion de agregado y su "(".
-            If p.Es("SUM", "COUNT", "MAX", "MIN", "AVG") AndAlso EsSig(ps, i, "(") AndAlso i + 1 < ps.Count AndAlso ps(i + 1).Tipo = "e"c Then ps(i + 1).Texto = ""
-            If NombresFunciones.ContainsKey(p.Texto) AndAlso EsSig(ps, i, "(") Then
-                p.Texto = NombresFunciones(p.Texto)
-            ElseIf p.Es("@@IDENTITY") Then
-                p.Texto = "LAST_INSERT_ID()"
-            End If
+        For i = ps.Count - 2 To 0 Step -1
+            If ps(i).Tipo = "w"c AndAlso ps(i + 1).Tipo = "e"c AndAlso ps(i).Es(FuncionesPegadas) AndAlso EsSig(ps, i, "(") Then ps.RemoveAt(i + 1)
         Next
+    End Sub
+
+    ' Indice del parentesis que cierra el que abre en i (o del que abre el que cierra en i, hacia atras).
+    Private Function Pareja(ps As List(Of Pieza), i As Integer, Optional paso As Integer = 1) As Integer
+        Dim nivel = 0, abre = If(paso > 0, "(", ")"), cierra = If(paso > 0, ")", "(")
+        Do
+            If ps(i).Es(abre) Then nivel += 1
+            If ps(i).Es(cierra) Then nivel -= 1
+            If nivel = 0 Then Return i
+            i += paso
+        Loop
+    End Function
+
+    ' STUFF((SELECT 'sep' + x FROM ... FOR XML PATH('')), 1, n, '') -> (SELECT GROUP_CONCAT(x SEPARATOR 'sep') FROM ...)
+    Private Sub Stuff(ps As List(Of Pieza))
+        Dim i = -1
+        While i + 1 < ps.Count
+            i += 1
+            If Not ps(i).Es("STUFF") OrElse Not EsSig(ps, i, "(") Then Continue While
+            Dim o1 = Sig(ps, i), o2 = Sig(ps, o1)
+            If Not ps(o2).Es("(") OrElse Not EsSig(ps, o2, "SELECT") Then Continue While
+            Dim c2 = Pareja(ps, o2), c1 = Pareja(ps, o1), sel = Sig(ps, o2)
+            Dim desde = -1, porXml = -1, nivel = 0
+            For k = sel To c2 - 1
+                If ps(k).Es("(") Then nivel += 1
+                If ps(k).Es(")") Then nivel -= 1
+                If nivel = 0 AndAlso desde < 0 AndAlso ps(k).Es("FROM") Then desde = k
+                If nivel = 0 AndAlso ps(k).Es("FOR") AndAlso EsSig(ps, k, "XML") Then porXml = k
+            Next
+            If desde < 0 OrElse porXml < 0 Then Continue While
+            Dim inicio = Sig(ps, sel), separador = ""
+            If ps(inicio).Tipo = "s"c AndAlso EsSig(ps, inicio, "+") Then
+                separador = ps(inicio).Texto : inicio = Sig(ps, Sig(ps, inicio))
+            End If
+            Dim nuevas As New List(Of Pieza) From {New Pieza("p"c, "("), New Pieza("w"c, "SELECT"), New Pieza("l"c, " GROUP_CONCAT(")}
+            nuevas.AddRange(ps.GetRange(inicio, desde - inicio))
+            nuevas.Add(New Pieza("l"c, " SEPARATOR ")) : nuevas.Add(New Pieza("s"c, separador)) : nuevas.Add(New Pieza("l"c, ") "))
+            nuevas.AddRange(ps.GetRange(desde, porXml - desde))
+            nuevas.Add(New Pieza("p"c, ")"))
+            ps.RemoveRange(i, c1 - i + 1)
+            ps.InsertRange(i, nuevas)
+        End While
+    End Sub
+
+    Private ReadOnly NoSonFunciones As String() = {"IN", "AS", "ON", "AND", "OR", "NOT", "WHERE", "SELECT", "THEN", "ELSE", "WHEN", "EXISTS", "FROM", "JOIN", "VALUES", "BY", "CASE", "IS", "LIKE"}
+
+    ' Extremo de un operando de "+" que empieza (paso 1) o termina (paso -1) en i.
+    Private Function Operando(ps As List(Of Pieza), i As Integer, paso As Integer) As Integer
+        Dim p = ps(i)
+        If paso > 0 Then
+            If p.Es("(") Then Return Pareja(ps, i)
+            If p.Es("CASE") Then
+                Dim nivel = 0
+                For k = i To ps.Count - 1
+                    If ps(k).Es("CASE") Then nivel += 1
+                    If ps(k).Es("END") Then nivel -= 1 : If nivel = 0 Then Return k
+                Next
+            End If
+            If p.Tipo = "w"c OrElse p.Tipo = "i"c Then
+                Dim k = i
+                While k + 2 < ps.Count AndAlso ps(k + 1).Es(".") AndAlso (ps(k + 2).Tipo = "w"c OrElse ps(k + 2).Tipo = "i"c) : k += 2 : End While
+                If k + 1 < ps.Count AndAlso ps(k + 1).Es("(") Then Return Pareja(ps, k + 1)
+                Return k
+            End If
+            Return i
+        End If
+        If p.Es(")") Then
+            Dim a = Pareja(ps, i, -1), f = Ant(ps, a)
+            If f = a - 1 AndAlso f >= 0 AndAlso ps(f).Tipo = "w"c AndAlso Not ps(f).Es(NoSonFunciones) Then Return f
+            Return a
+        End If
+        If p.Es("END") Then
+            Dim nivel = 0
+            For k = i To 0 Step -1
+                If ps(k).Es("END") Then nivel += 1
+                If ps(k).Es("CASE") Then nivel -= 1 : If nivel = 0 Then Return k
+            Next
+        End If
+        If p.Tipo = "w"c OrElse p.Tipo = "i"c Then
+            Dim k = i
+            While k - 2 >= 0 AndAlso ps(k - 1).Es(".") AndAlso (ps(k - 2).Tipo = "w"c OrElse ps(k - 2).Tipo = "i"c) : k -= 2 : End While
+            Return k
+        End If
+        Return i
+    End Function
+
+    Private Function EsCadena(ps As List(Of Pieza), a As Integer, b As Integer) As Boolean
+        If a = b Then Return ps(a).Tipo = "s"c OrElse ps(a).Tipo = "c"c
+        If ps(a).Es("(") AndAlso ps(b).Es(")") Then
+            Dim k = Sig(ps, a)
+            Return Sig(ps, k) = b AndAlso (ps(k).Tipo = "s"c OrElse ps(k).Tipo = "c"c)
+        End If
+        Return False
+    End Function
+
+    ' a + 'x' + b (alguno de los operandos es cadena) -> CONCAT(a, 'x', b)
+    Private Sub Concatenaciones(ps As List(Of Pieza))
+        Dim i = 0
+        While i < ps.Count
+            If Not ps(i).Es("+") Then i += 1 : Continue While
+            Dim fa = Ant(ps, i)
+            If fa < 0 Then i += 1 : Continue While
+            Dim inicio = Operando(ps, fa, -1)
+            Dim partes As New List(Of Integer()) From {New Integer() {inicio, fa}}
+            Dim signo = i
+            Do
+                Dim a = Sig(ps, signo)
+                If a < 0 Then Exit Do
+                Dim b = Operando(ps, a, 1)
+                partes.Add(New Integer() {a, b})
+                signo = Sig(ps, b)
+                If signo < 0 OrElse Not ps(signo).Es("+") Then Exit Do
+            Loop
+            Dim fin = partes.Last()(1)
+            If partes.Count < 2 OrElse Not partes.Any(Function(x) EsCadena(ps, x(0), x(1))) Then i = fin + 1 : Continue While
+            Dim unido = "CONCAT(" & String.Join(", ", partes.Select(Function(x) Texto(ps.GetRange(x(0), x(1) - x(0) + 1)).Trim())) & ")"
+            ps.RemoveRange(inicio, fin - inicio + 1)
+            ps.Insert(inicio, New Pieza("c"c, unido))
+            i = inicio + 1
+        End While
     End Sub
 
     ' Fin de la consulta que empieza en i: el ")" que cierra su nivel, ";" o la siguiente sentencia.
@@ -226,104 +311,6 @@ Public Module Reescritura
                     ps.RemoveRange(i, fin - i + 1)
                     Dim f = FinConsulta(ps, i)
                     ps.Insert(f, New Pieza("l"c, " LIMIT " & n & " "))
-                End If
-            End If
-            i += 1
-        End While
-    End Sub
-    ' Indice del parentesis que cierra el que abre en i.
-    Private Function Cierra(ps As List(Of Pieza), i As Integer) As Integer
-        Dim nivel = 0
-        For k = i To ps.Count - 1
-            If ps(k).Es("(") Then nivel += 1
-            If ps(k).Es(")") Then nivel -= 1 : If nivel = 0 Then Return k
-        Next
-        Return ps.Count - 1
-    End Function
-
-    ' STUFF((SELECT 'sep' + expr FROM ... FOR XML PATH('')), 1, n, '') ->
-    ' (SELECT GROUP_CONCAT(expr SEPARATOR 'sep') FROM ...)
-    Private Sub Stuff(ps As List(Of Pieza))
-        Dim i = -1
-        While i + 1 < ps.Count
-            i += 1
-            If Not ps(i).Es("STUFF") Then Continue While
-            Dim a = Sig(ps, i), b = If(a >= 0, Sig(ps, a), -1), s = If(b >= 0, Sig(ps, b), -1)
-            If s < 0 OrElse Not (ps(a).Es("(") AndAlso ps(b).Es("(") AndAlso ps(s).Es("SELECT")) Then Continue While
-            Dim fin = Cierra(ps, a), finSub = Cierra(ps, b)
-            ' FOR XML PATH('') al final de la subconsulta
-            Dim f = finSub - 1
-            While f > b AndAlso Not ps(f).Es("FOR") : f -= 1 : End While
-            ps.RemoveRange(f, finSub - f)
-            finSub = f
-            fin = Cierra(ps, a)
-            Dim sep = Sig(ps, s), mas = Sig(ps, sep)
-            Dim desde = s
-            While desde < finSub AndAlso Not ps(desde).Es("FROM") : desde += 1 : End While
-            ps.Insert(desde, New Pieza("l"c, " SEPARATOR '" & ps(sep).Texto.Replace("'", "''") & "') "))
-            ps.RemoveRange(sep, mas - sep + 1)
-            ps.Insert(sep, New Pieza("l"c, "GROUP_CONCAT("))
-            ' quita STUFF( y , 1, n, '') dejando (SELECT ...)
-            fin = Cierra(ps, a)
-            finSub = Cierra(ps, b)
-            ps.RemoveRange(finSub + 1, fin - finSub)
-            ps.RemoveRange(i, a - i + 1)
-        End While
-    End Sub
-
-    ' Inicio del operando que termina en j (hacia atras) y fin del que empieza en j (hacia adelante).
-    Private Function InicioOperando(ps As List(Of Pieza), j As Integer) As Integer
-        If ps(j).Es(")") Then
-            Dim nivel = 0, k = j
-            While k >= 0
-                If ps(k).Es(")") Then nivel += 1
-                If ps(k).Es("(") Then nivel -= 1 : If nivel = 0 Then Exit While
-                k -= 1
-            End While
-            Dim w = Ant(ps, k)
-            If w >= 0 AndAlso ps(w).Tipo = "w"c AndAlso Not ps(w).Es("SELECT", "AND", "OR", "WHEN", "THEN", "ELSE", "ON", "WHERE", "AS", "IN", "NOT") Then k = w
-            Return k
-        End If
-        Dim i = j
-        While True
-            Dim p = Ant(ps, i)
-            If p >= 0 AndAlso ps(p).Es(".") Then i = Ant(ps, p) Else Exit While
-        End While
-        Return i
-    End Function
-    Private Function FinOperando(ps As List(Of Pieza), j As Integer) As Integer
-        If ps(j).Es("(") Then Return Cierra(ps, j)
-        Dim i = j
-        While True
-            Dim p = Sig(ps, i)
-            If p >= 0 AndAlso ps(p).Es("(") AndAlso ps(i).Tipo = "w"c Then Return Cierra(ps, p)
-            If p >= 0 AndAlso ps(p).Es(".") Then i = Sig(ps, p) Else Exit While
-        End While
-        Return i
-    End Function
-
-    ' a + 'x' + b (una cadena entre los operandos) -> CONCAT(a, 'x', b)
-    Private Sub Concatena(ps As List(Of Pieza))
-        Dim i = 0
-        While i < ps.Count
-            If ps(i).Es("+") Then
-                Dim izq = Ant(ps, i)
-                Dim ops As New List(Of Tuple(Of Integer, Integer))
-                ops.Add(Tuple.Create(InicioOperando(ps, izq), izq))
-                Dim k = i, hayCadena = (ps(izq).Tipo = "s"c)
-                While k >= 0 AndAlso k < ps.Count AndAlso ps(k).Es("+")
-                    Dim ini = Sig(ps, k), fin = FinOperando(ps, ini)
-                    If ps(ini).Tipo = "s"c Then hayCadena = True
-                    ops.Add(Tuple.Create(ini, fin))
-                    k = Sig(ps, fin)
-                End While
-                If hayCadena Then
-                    Dim partes As New List(Of String)
-                    For Each o In ops : partes.Add(Texto(ps.GetRange(o.Item1, o.Item2 - o.Item1 + 1))) : Next
-                    Dim desde = ops(0).Item1, hasta = ops(ops.Count - 1).Item2
-                    ps.RemoveRange(desde, hasta - desde + 1)
-                    ps.Insert(desde, New Pieza("l"c, "CONCAT(" & String.Join(", ", partes) & ")"))
-                    i = desde
                 End If
             End If
             i += 1

@@ -39,6 +39,16 @@ Public Class Tokens
         End Try
     End Function
 
+    ' Posicion para deshacer lo escrito de un resultado que fallo a medias.
+    Public Property Marca As Long
+        Get
+            Return ms.Position
+        End Get
+        Set(value As Long)
+            ms.SetLength(value) : ms.Position = value
+        End Set
+    End Property
+
     Public Function Bytes() As Byte()
         Return ms.ToArray()
     End Function
@@ -237,8 +247,7 @@ Public Class Tokens
                 Dim dec = Decimal.Round(Convert.ToDecimal(v), c.Escala)
                 Dim bits = Decimal.GetBits(dec)
                 Dim escala = (bits(3) >> 16) And 255
-                Dim mag As New BigInteger(CUInt(bits(2)))
-                mag = (mag << 64) + (New BigInteger(CUInt(bits(1))) << 32) + New BigInteger(CUInt(bits(0)))
+                Dim mag = (New BigInteger(bits(2) And &HFFFFFFFFL) << 64) + (New BigInteger(bits(1) And &HFFFFFFFFL) << 32) + New BigInteger(bits(0) And &HFFFFFFFFL)
                 mag *= BigInteger.Pow(10, c.Escala - escala)
                 Dim largo = LargoDecimal(c.Precision)
                 Dim r(largo - 1) As Byte
@@ -284,6 +293,9 @@ Public Class Tokens
                 c.Largo = If(m = &HFFFF, -1, If(c.Tipo = &HE7 Or c.Tipo = &HEF, m \ 2, m))
             Case &HA5, &HAD
                 Dim m = l.U16() : c.Largo = If(m = &HFFFF, -1, m)
+            Case &H22, &H23, &H63
+                c.Largo = l.I32()
+                If c.Tipo <> &H22 Then l.Bytes(5)
             Case Else
                 Throw New NotSupportedException("Tipo de parametro TDS no soportado: 0x" & c.Tipo.ToString("X2"))
         End Select
@@ -296,6 +308,11 @@ Public Class Tokens
         Dim n As Integer
         Select Case c.Tipo
             Case &H1F : Return DBNull.Value
+            Case &H22, &H23, &H63
+                n = l.I32()
+                If n = -1 Then Return DBNull.Value
+                Dim t = l.Bytes(n)
+                Return If(c.Tipo = &H22, CObj(t), If(c.Tipo = &H63, Encoding.Unicode.GetString(t), Cp1252.GetString(t)))
             Case &HE7, &HEF, &HA7, &HAF, &HA5, &HAD
                 Dim b As Byte()
                 If c.Largo < 0 Then
