@@ -38,7 +38,7 @@ Public Module Conexiones
 
     ' Proveedores de la empresa que son compañias hermanas (Proveedores.Intercia).
     Public Sub CargaProveedorInterCias(ByVal Cbo As ComboBox, ByVal Seleccionar As Boolean)
-        LlenaComboPedidos(Cbo, "SELECT Proveedor, Nombre FROM Proveedores WHERE Id_Empresa = @Empresa AND Intercia = 1 ORDER BY Nombre",
+        LlenaComboPedidos(Cbo, "SELECT CONCAT(Proveedor, ''), Nombre FROM Proveedores WHERE Id_Empresa = @Empresa AND Intercia = 1 ORDER BY Nombre",
                           If(Seleccionar, {"SELECCIONAR"}, New String() {}), "@Empresa", Trim(Glb_Id_Empresa))
     End Sub
 
@@ -747,7 +747,7 @@ Public Module Conexiones
             Art(i) = "0"
         Next
         Using Cnn As SqlConnection = Glb_cnnServer()
-            Dim Cmd As New SqlCommand("SELECT Articulo, Nombre, Existencia, Pedida, Costo, CostoMinimo, CostoMaximo FROM alm.Articulos WHERE Articulo = @Articulo", Cnn)
+            Dim Cmd As New SqlCommand("SELECT Articulo, Nombre, Existencia, CantidadPedida AS Pedida, CostoPromedio AS Costo, CostoMinimo, CostoMaximo FROM alm.Articulos WHERE Articulo = @Articulo", Cnn)
             Cmd.Parameters.AddWithValue("@Articulo", Trim(Articulo))
             Using Dr As SqlDataReader = Cmd.ExecuteReader()
                 If Dr.Read() Then

@@ -306,7 +306,7 @@ RutErr:
         Me.Cursor = Cursors.Default
         ' The totals row is added after the loop as the last grid row, which the yellow highlight
         ' below depends on.
-        GridArti.Rows.Add("", "", "", "", "", "", "", "", "", "", "", "", "", Acum_Costo, "", "", FormatNumber(Acumulador, 4, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault), "")
+        GridArti.Rows.Add("", "", "", "", "", "", "", "", "", "", "", "", Acum_Costo, "", "", FormatNumber(Acumulador, 4, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault))
 
         ' Costo is the unit cost without expenses and Neto the unit cost with them, so the
         ' difference is the expense share. Example: Costo 8, Neto 10, Pedida 5 gives 40 without,

@@ -143,5 +143,4 @@ Public Class SqlServerTests
             Assert.Equal("pedido A1", cmd.Parameters("@msg").Value)
         End Using
     End Sub
-
 End Class
