@@ -200,7 +200,7 @@ Partial Public Class FrmLibraPedidos
         ' the common columns.
         dgvGeneral.Columns("ColProveedor").Visible = False
         dgvGeneral.Columns("ColTipoServicio").Visible = False
-        dgvGeneral.Columns("ColKm").Visible = False
+        dgvGeneral.Columns("ColKM").Visible = False
         dgvGeneral.Columns("ColConcepto").Visible = False
         dgvGeneral.Columns("ColNumArt").Visible = False
         dgvGeneral.Columns("ColLTS").Visible = False
@@ -208,19 +208,19 @@ Partial Public Class FrmLibraPedidos
         Select Case varTipoPedido
             Case "COMBUSTIBLE"
                 dgvGeneral.Columns("ColProveedor").Visible = True
-                dgvGeneral.Columns("ColKm").Visible = True
+                dgvGeneral.Columns("ColKM").Visible = True
                 dgvGeneral.Columns("ColLTS").Visible = True
             Case "CONSUMOS"
                 dgvGeneral.Columns("ColConcepto").Visible = True
                 dgvGeneral.Columns("ColNumArt").Visible = True
             Case "GASTOS"
                 dgvGeneral.Columns("ColProveedor").Visible = True
-                dgvGeneral.Columns("ColKm").Visible = True
+                dgvGeneral.Columns("ColKM").Visible = True
                 dgvGeneral.Columns("ColConcepto").Visible = True
             Case "SERVICIOS"
                 dgvGeneral.Columns("ColProveedor").Visible = True
                 dgvGeneral.Columns("ColTipoServicio").Visible = True
-                dgvGeneral.Columns("ColKm").Visible = True
+                dgvGeneral.Columns("ColKM").Visible = True
         End Select
     End Sub
     Private Sub reset()

@@ -117,7 +117,7 @@ L0:
         For Each row_Diminuto As DataGridViewRow In GridArti.Rows
             ' Value.ToString needs ColXML to be non-null. Load coalesces it and import always sets
             ' it.
-            strTexto = row_Diminuto.Cells("ColXML").Value.ToString()
+            strTexto = row_Diminuto.Cells("ColXml").Value.ToString()
             If strTexto = "" Then
                 row_Diminuto.Cells("ColVerXML").Value = "....."
             Else
@@ -353,7 +353,7 @@ L0:
                 ' "Ver" is the marker set by Formatearboton. Any other text means there is nothing
                 ' to open.
                 If GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColVerXML").Value.ToString = "Ver" Then
-                    Dim Xml As String = GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColXML").Value.ToString
+                    Dim Xml As String = GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColXml").Value.ToString
 
                     ' The same file in Documents is reused on every click. Deleting it first means
                     ' the append write starts from an empty file.

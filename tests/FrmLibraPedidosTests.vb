@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.IO
 Imports System.Reflection
 Imports fenroLix
@@ -11,6 +12,7 @@ Public Class FrmLibraPedidosTests
 
     Private Host As frmLibraPedidosPorEmpleado
     Private F As FrmLibraPedidos
+    Private ReadOnly D As New Dialogos()
 
     Public Sub New()
         Inicia()
@@ -39,6 +41,7 @@ Public Class FrmLibraPedidosTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Host IsNot Nothing Then Host.Close() : Host.Dispose()
+        D.Dispose()
         Glb_Usuario = "ADMIN"
         Glb_TipoPerfil = "ADMINISTRADOR"
     End Sub
@@ -136,27 +139,25 @@ Public Class FrmLibraPedidosTests
         Host.BtnCrear.PerformClick()
         Assert.True(Host.btnvehiculoGuardar.Visible)
         Assert.Equal("1000", F.txtOdometroAnterior.Text)
-        Using D As New Dialogos()
-            F.txtVehiculoOdometro.Text = ""
-            Host.btnvehiculoGuardar.PerformClick()
-            Assert.Contains("odometro", D.Mensajes.Last())
-            F.txtVehiculoOdometro.Text = "900"
-            F.TxtConcepto.Text = ""
-            Host.btnvehiculoGuardar.PerformClick()
-            Assert.Contains("concepto", D.Mensajes.Last())
-            F.TxtConcepto.Text = "CARGA SEMANAL"
-            Host.btnvehiculoGuardar.PerformClick()
-            Assert.Contains("cantidad solicitada", D.Mensajes.Last())
-            F.txtCantSolicitada.Text = "40"
-            Host.btnvehiculoGuardar.PerformClick()
-            Assert.Contains("Proveedor", D.Mensajes.Last())
-            VOficina.SeleccionarValorconTexto(F.cmbCombustibleProveedor, "GAS PRUEBA")
-            Host.btnvehiculoGuardar.PerformClick()
-            Assert.Contains("odómetro actual", D.Mensajes.Last())
-            Assert.Empty(Sql("SELECT * FROM ActFijos_Pedidos WHERE Id_Vehiculo = 9401 AND Pedido <> 'TP1'").Rows)
-            F.txtVehiculoOdometro.Text = "1200"
-            Host.btnvehiculoGuardar.PerformClick()
-        End Using
+        F.txtVehiculoOdometro.Text = ""
+        Host.btnvehiculoGuardar.PerformClick()
+        Assert.Contains("odometro", D.Mensajes.Last())
+        F.txtVehiculoOdometro.Text = "900"
+        F.TxtConcepto.Text = ""
+        Host.btnvehiculoGuardar.PerformClick()
+        Assert.Contains("concepto", D.Mensajes.Last())
+        F.TxtConcepto.Text = "CARGA SEMANAL"
+        Host.btnvehiculoGuardar.PerformClick()
+        Assert.Contains("cantidad solicitada", D.Mensajes.Last())
+        F.txtCantSolicitada.Text = "40"
+        Host.btnvehiculoGuardar.PerformClick()
+        Assert.Contains("Proveedor", D.Mensajes.Last())
+        VOficina.SeleccionarValorconTexto(F.cmbCombustibleProveedor, "GAS PRUEBA")
+        Host.btnvehiculoGuardar.PerformClick()
+        Assert.Contains("odómetro actual", D.Mensajes.Last())
+        Assert.Empty(Sql("SELECT * FROM ActFijos_Pedidos WHERE Id_Vehiculo = 9401 AND Pedido <> 'TP1'").Rows)
+        F.txtVehiculoOdometro.Text = "1200"
+        Host.btnvehiculoGuardar.PerformClick()
         Dim P As DataRow = Sql("SELECT * FROM ActFijos_Pedidos WHERE Id_Vehiculo = 9401 AND Pedido <> 'TP1'").Rows(0)
         Assert.Equal("CAPTURA", P("Estatus"))
         Assert.Equal(1200, CDbl(P("Kilometraje")))
@@ -238,6 +239,7 @@ Public Class FrmLibraPedidosTests
             Clic("cmdAgregarDet")
         Next
         Assert.Equal("1,000.00", F.TxtTotal.Text)
+        F.GridArti.CurrentCell = F.GridArti.Rows(1).Cells("ColArticulo")
         Clic("cmdQuitarDet")
         Assert.Equal("500.00", F.TxtTotal.Text)
         Host.btnvehiculoGuardar.PerformClick()
@@ -259,10 +261,8 @@ Public Class FrmLibraPedidosTests
         Fila("TP1")
         Host.btnVehiculoEditar.PerformClick()
         Sql("DELETE FROM ActFijos_Pedidos WHERE Pedido = 'TP1'")
-        Using D As New Dialogos()
-            Host.btnvehiculoGuardar.PerformClick()
-            Assert.Contains("no existe", D.Mensajes.Last())
-        End Using
+        Host.btnvehiculoGuardar.PerformClick()
+        Assert.Contains("no existe", D.Mensajes.Last())
         Assert.True(Host.btnvehiculoGuardar.Visible)
         Assert.True(F.PanelDetalle.Visible)
     End Sub
@@ -277,19 +277,17 @@ Public Class FrmLibraPedidosTests
         Abre()
         Muestra()
         Fila("TP1")
-        Using New Dialogos()
-            Host.BtnConsultar.PerformClick()
-            Assert.False(F.gbdatosPedido.Enabled)
-            Assert.Equal("500.00", F.TxtTotal.Text)
-            Dim Docs As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-            Dim Abrir As MethodInfo = GetType(FrmLibraPedidos).GetMethod("GridArti_CellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-            F.GridArti.CurrentCell = F.GridArti.Rows(0).Cells("ColVerXML")
-            Abrir.Invoke(F, {F.GridArti, New DataGridViewCellEventArgs(F.GridArti.CurrentCell.ColumnIndex, 0)})
-            Assert.Equal("<cfdi/>", File.ReadAllText(Docs & "\XML.XML"))
-            F.GridArti.CurrentCell = F.GridArti.Rows(0).Cells("ColVerTicket")
-            Abrir.Invoke(F, {F.GridArti, New DataGridViewCellEventArgs(F.GridArti.CurrentCell.ColumnIndex, 0)})
-            Assert.Equal(Imagen, File.ReadAllBytes(Docs & "\Ticket.JPG"))
-        End Using
+        Host.BtnConsultar.PerformClick()
+        Assert.False(F.gbdatosPedido.Enabled)
+        Assert.Equal("500.00", F.TxtTotal.Text)
+        Dim Docs As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Dim Abrir As MethodInfo = GetType(FrmLibraPedidos).GetMethod("GridArti_CellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+        F.GridArti.CurrentCell = F.GridArti.Rows(0).Cells("ColVerXML")
+        Abrir.Invoke(F, {F.GridArti, New DataGridViewCellEventArgs(F.GridArti.CurrentCell.ColumnIndex, 0)})
+        Assert.Equal("<cfdi/>", File.ReadAllText(Docs & "\XML.XML"))
+        F.GridArti.CurrentCell = F.GridArti.Rows(0).Cells("ColVerTicket")
+        Abrir.Invoke(F, {F.GridArti, New DataGridViewCellEventArgs(F.GridArti.CurrentCell.ColumnIndex, 0)})
+        Assert.Equal(Imagen, File.ReadAllBytes(Docs & "\Ticket.JPG"))
     End Sub
 
     ' Eliminar borra; Finalizar Solicitud pasa a ACTUALIZAD; doble clic (con permiso) confirma.
@@ -300,16 +298,14 @@ Public Class FrmLibraPedidosTests
         Pedido("TP3", 9401, 0)
         Abre()
         Muestra()
-        Using D As New Dialogos()
-            Fila("TP1")
-            Host.BtnFlotaEliminar.PerformClick()
-            Assert.Empty(Sql("SELECT * FROM ActFijos_Pedidos WHERE Pedido = 'TP1'").Rows)
-            Assert.Null(Fila("TP1"))
-            Fila("TP2")
-            F.BtnFinalizarSolicitud.PerformClick()
-            Fila("TP3")
-            GetType(FrmLibraPedidos).GetMethod("dgvGeneral_CellContentDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F.dgvGeneral, New DataGridViewCellEventArgs(0, F.dgvGeneral.CurrentCell.RowIndex)})
-        End Using
+        Fila("TP1")
+        Host.BtnFlotaEliminar.PerformClick()
+        Assert.Empty(Sql("SELECT * FROM ActFijos_Pedidos WHERE Pedido = 'TP1'").Rows)
+        Assert.Null(Fila("TP1"))
+        Fila("TP2")
+        F.BtnFinalizarSolicitud.PerformClick()
+        Fila("TP3")
+        GetType(FrmLibraPedidos).GetMethod("dgvGeneral_CellContentDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F.dgvGeneral, New DataGridViewCellEventArgs(0, F.dgvGeneral.CurrentCell.RowIndex)})
         Assert.Equal("ACTUALIZAD", Sql("SELECT Estatus FROM ActFijos_Pedidos WHERE Pedido = 'TP2'").Rows(0)(0))
         Assert.Equal("CONFIRMADO", Sql("SELECT Estatus FROM ActFijos_Pedidos WHERE Pedido = 'TP3'").Rows(0)(0))
     End Sub
@@ -319,24 +315,22 @@ Public Class FrmLibraPedidosTests
     Public Sub BuscarArticuloLlenaSusDatosYRevisaElCostoMaximo()
         Sql("INSERT INTO alm.Articulos (Articulo, Nombre, Existencia, Pedida, Costo, CostoMinimo, CostoMaximo) VALUES ('ART-PED', 'ACEITE MOTOR', 50, 12, 100, 80, 0)")
         Abre()
-        Using D As New Dialogos()
-            D.OtraForma = Sub(Sel)
-                              Dim S As frmSelArticulo = CType(Sel, frmSelArticulo)
-                              For Each R As DataGridViewRow In S.DgvArticulos.Rows
-                                  If R.Cells("Articulo").Value.ToString = "ART-PED" Then S.DgvArticulos.CurrentCell = R.Cells("Articulo")
-                              Next
-                              S.CmdAceptar.PerformClick()
-                          End Sub
-            Evento(F.Controls.Find("BtnBuscarArticulo", True)(0), "OnClick")
-            Assert.Equal("ART-PED", F.TxtCodigoArticulo.Text)
-            Assert.Equal("ACEITE MOTOR", F.TxtNombreArticulo.Text)
-            Assert.Equal("38", F.txtDisponible.Text)
-            Assert.Equal("100", F.txtImporte.Text)
-            Assert.Contains("Costo Maximo", D.Mensajes.Last())
-            F.TxtNombreArticulo.Text = ""
-            Evento(F.TxtCodigoArticulo, "OnLeave")
-            Assert.Equal("ACEITE MOTOR", F.TxtNombreArticulo.Text)
-        End Using
+        D.OtraForma = Sub(Sel)
+                          Dim S As frmSelArticulo = CType(Sel, frmSelArticulo)
+                          For Each R As DataGridViewRow In S.DgvArticulos.Rows
+                              If R.Cells("Articulo").Value.ToString = "ART-PED" Then S.DgvArticulos.CurrentCell = R.Cells("Articulo")
+                          Next
+                          S.CmdAceptar.PerformClick()
+                      End Sub
+        Evento(F.Controls.Find("BtnBuscarArticulo", True)(0), "OnClick")
+        Assert.Equal("ART-PED", F.TxtCodigoArticulo.Text)
+        Assert.Equal("ACEITE MOTOR", F.TxtNombreArticulo.Text)
+        Assert.Equal("38", F.txtDisponible.Text)
+        Assert.Equal("100", F.txtImporte.Text)
+        Assert.Contains("Costo Maximo", D.Mensajes.Last())
+        F.TxtNombreArticulo.Text = ""
+        Evento(F.TxtCodigoArticulo, "OnLeave")
+        Assert.Equal("ACEITE MOTOR", F.TxtNombreArticulo.Text)
     End Sub
 
     <Fact>
