@@ -28,6 +28,223 @@ Public Module Conexiones
         End Select
     End Function
 
+    ' Valor de un parametro del sistema (tabla Parametros) para la clave de sucursal dada; "" si no existe.
+    Public Function PubParametro(ByVal Parametro As String, ByVal Trans As Object, ByVal Sucursal As String, ByVal p4 As String, ByVal p5 As String, ByVal p6 As String) As String
+        Using cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand("SELECT Valor FROM Parametros WHERE Parametro = @Parametro AND Sucursal = @Sucursal", cnn)
+            Cmd.Parameters.AddWithValue("@Parametro", Parametro)
+            Cmd.Parameters.AddWithValue("@Sucursal", Sucursal)
+            Dim Valor As Object = Cmd.ExecuteScalar()
+            If Valor Is Nothing OrElse IsDBNull(Valor) Then Return ""
+            Return Trim(Valor.ToString)
+        End Using
+    End Function
+
+    ' Partidas de pedidos de combustible (Resultado 1) o movimientos del portal (Resultado 2) de la
+    ' empresa en el rango, pendientes de conciliar; el proveedor 0 / SELECCIONAR son todos.
+    Public Function ACT_SP_CombustiblePedidosPortal(ByVal Proveedor As Object, ByVal FechaInicio As String, ByVal FechaFin As String, ByVal Resultado As Integer) As SqlDataReader
+        Return CombustiblePedidosPortal(Proveedor, FechaInicio, FechaFin, Resultado, False)
+    End Function
+
+    ' Igual que ACT_SP_CombustiblePedidosPortal, pero las ya conciliadas, con su Folio_conc.
+    Public Function ACT_SP_CombustiblePedidosPortalConc(ByVal Proveedor As Object, ByVal FechaInicio As String, ByVal FechaFin As String, ByVal Resultado As Integer) As SqlDataReader
+        Return CombustiblePedidosPortal(Proveedor, FechaInicio, FechaFin, Resultado, True)
+    End Function
+
+    Private Function CombustiblePedidosPortal(ByVal Proveedor As Object, ByVal FechaInicio As String, ByVal FechaFin As String, ByVal Resultado As Integer, ByVal Conciliados As Boolean) As SqlDataReader
+        Dim Sql As String
+        If Resultado = 1 Then
+            Sql = "SELECT D.FolioTicket AS Folio, P.Pedido, COALESCE(D.fechaCarga, P.Fecha) AS fecha, P.Proveedor, PC.nombre AS [Nom Proveedor], D.Cantidad, D.Subtotal, COALESCE(D.Folio_conc, 0) AS Folio_conc" &
+                  " FROM ActFijos_Pedidos P INNER JOIN ActFijos_Pedidosdet D ON D.Pedido = P.Pedido" &
+                  " LEFT JOIN ProveedorCombustible PC ON PC.id_empresa = P.Id_Empresa AND PC.Id_Proveedor = P.Proveedor" &
+                  " WHERE P.Id_Empresa = @Empresa AND P.Tipo = 'COMBUSTIBLE' AND COALESCE(D.fechaCarga, P.Fecha) BETWEEN @FechaInicio AND @FechaFin" &
+                  " AND (@Proveedor = '0' OR P.Proveedor = @Proveedor) AND COALESCE(D.Folio_conc, 0) " & If(Conciliados, "<> 0", "= 0") &
+                  " ORDER BY P.Pedido, D.FolioTicket"
+        Else
+            Sql = "SELECT M.Folio, M.Movimiento, M.Fecha, M.Id_Proveedor AS id_Proveedor, PC.nombre AS [Nom Proveedor], M.Litros, M.Total, COALESCE(M.Folio_conc, 0) AS Folio_conc" &
+                  " FROM ActFijos_PortalCombustible M" &
+                  " LEFT JOIN ProveedorCombustible PC ON PC.id_empresa = M.Id_Empresa AND PC.Id_Proveedor = M.Id_Proveedor" &
+                  " WHERE M.Id_Empresa = @Empresa AND M.Fecha BETWEEN @FechaInicio AND @FechaFin" &
+                  " AND (@Proveedor = '0' OR M.Id_Proveedor = @Proveedor) AND COALESCE(M.Folio_conc, 0) " & If(Conciliados, "<> 0", "= 0") &
+                  " ORDER BY M.Fecha, M.Folio"
+        End If
+        If Proveedor Is Nothing OrElse IsDBNull(Proveedor) OrElse Not IsNumeric(Proveedor) Then Proveedor = 0
+        Dim Cmd As New SqlCommand(Sql, Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@FechaInicio", FechaInicio)
+        Cmd.Parameters.AddWithValue("@FechaFin", FechaFin)
+        Cmd.Parameters.AddWithValue("@Proveedor", CStr(Proveedor))
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
+    End Function
+
+    ' Concilia las partidas de pedidos y los movimientos del portal marcados bajo un folio nuevo, en
+    ' una transaccion. Un renglon ya conciliado rechaza todo (False); un error de la base se
+    ' deshace y se propaga.
+    Public Function ACT_SP_ConciliacionCombustible(ByVal dtPedidos As DataTable, ByVal dtPortal As DataTable) As Boolean
+        Using cnn As SqlConnection = Glb_cnnServer()
+            Dim Trans As SqlTransaction = cnn.BeginTransaction()
+            Try
+                Dim Folio As Integer = NuevoFolioConciliacion(Trans)
+                For Each Renglon As DataRow In dtPedidos.Rows
+                    If Not MarcaConciliado(Trans, Folio, 1, Renglon("Pedido"), Renglon("Folio")) Then
+                        Trans.Rollback()
+                        MsgBox("El pedido " & Renglon("Pedido") & " folio " & Renglon("Folio") & " ya esta conciliado.", MsgBoxStyle.Exclamation, "Conciliacion")
+                        Return False
+                    End If
+                Next
+                For Each Renglon As DataRow In dtPortal.Rows
+                    If Not MarcaConciliado(Trans, Folio, 2, Renglon("Movimiento"), Renglon("Folio")) Then
+                        Trans.Rollback()
+                        MsgBox("El movimiento " & Renglon("Movimiento") & " ya esta conciliado.", MsgBoxStyle.Exclamation, "Conciliacion")
+                        Return False
+                    End If
+                Next
+                Trans.Commit()
+                MsgBox("Conciliacion realizada con el folio " & Folio, MsgBoxStyle.Information, "Conciliacion")
+                Return True
+            Catch
+                Trans.Rollback()
+                Throw
+            End Try
+        End Using
+    End Function
+
+    ' Empareja las partidas de pedidos pendientes de la empresa con movimientos pendientes del portal
+    ' del mismo proveedor y los mismos litros, y concilia cada par con su propio folio.
+    Public Function ACT_SP_ConciliacionAutomaticaCombustible() As Boolean
+        Dim Pedidos As New DataTable, Portal As New DataTable
+        Dim Pares As Integer
+        Try
+            Using cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("SELECT D.Pedido, D.FolioTicket AS Folio, P.Proveedor, D.Cantidad FROM ActFijos_Pedidos P INNER JOIN ActFijos_Pedidosdet D ON D.Pedido = P.Pedido" &
+                                          " WHERE P.Id_Empresa = @Empresa AND P.Tipo = 'COMBUSTIBLE' AND COALESCE(D.Folio_conc, 0) = 0 ORDER BY COALESCE(D.fechaCarga, P.Fecha), D.Pedido", cnn)
+                Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+                Pedidos.Load(Cmd.ExecuteReader())
+                Cmd = New SqlCommand("SELECT Movimiento, Folio, Id_Proveedor, Litros FROM ActFijos_PortalCombustible WHERE Id_Empresa = @Empresa AND COALESCE(Folio_conc, 0) = 0 ORDER BY Fecha, Folio", cnn)
+                Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+                Portal.Load(Cmd.ExecuteReader())
+                Dim Trans As SqlTransaction = cnn.BeginTransaction()
+                Try
+                    For Each Ped As DataRow In Pedidos.Rows
+                        For Each Mov As DataRow In Portal.Rows
+                            If Mov.RowState <> DataRowState.Deleted AndAlso CStr(Mov("Id_Proveedor")) = CStr(Ped("Proveedor")) AndAlso Math.Round(CDbl(Mov("Litros")), 2) = Math.Round(CDbl(Ped("Cantidad")), 2) Then
+                                Dim Folio As Integer = NuevoFolioConciliacion(Trans)
+                                MarcaConciliado(Trans, Folio, 1, Ped("Pedido"), Ped("Folio"))
+                                MarcaConciliado(Trans, Folio, 2, Mov("Movimiento"), Mov("Folio"))
+                                Mov.Delete()
+                                Pares += 1
+                                Exit For
+                            End If
+                        Next
+                    Next
+                    Trans.Commit()
+                Catch
+                    Trans.Rollback()
+                    Throw
+                End Try
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( Conciliacion automatica )")
+            Return False
+        End Try
+        MsgBox("Se conciliaron " & Pares & " partidas.", MsgBoxStyle.Information, "Conciliacion automatica")
+        Return True
+    End Function
+
+    ' Folio de conciliacion nuevo (encabezado con empresa, usuario y fecha) dentro de la transaccion.
+    Private Function NuevoFolioConciliacion(ByVal Trans As SqlTransaction) As Integer
+        Dim Cmd As New SqlCommand("INSERT INTO ActFijos_ConciliacionCombustible (Folio_conc, Id_Empresa, Usuario, Fecha) SELECT COALESCE(MAX(Folio_conc), 0) + 1, @Empresa, @Usuario, @Fecha FROM ActFijos_ConciliacionCombustible", Trans.Connection, Trans)
+        Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Usuario", CStr(Glb_Usuario))
+        Cmd.Parameters.AddWithValue("@Fecha", Pub_FechayHora_Str(Date.Now, Union.EnteroHora))
+        Cmd.ExecuteNonQuery()
+        Cmd = New SqlCommand("SELECT MAX(Folio_conc) FROM ActFijos_ConciliacionCombustible", Trans.Connection, Trans)
+        Return CInt(Cmd.ExecuteScalar())
+    End Function
+
+    ' Pone el folio de conciliacion a una partida de pedido (Lado 1: pedido y folio de ticket) o a un
+    ' movimiento del portal (Lado 2: movimiento y folio) aun sin conciliar; False si no habia tal renglon.
+    Private Function MarcaConciliado(ByVal Trans As SqlTransaction, ByVal Folio As Integer, ByVal Lado As Integer, ByVal Registro As Object, ByVal FolioRegistro As Object) As Boolean
+        Dim Sql As String
+        If Lado = 1 Then
+            Sql = "UPDATE ActFijos_Pedidosdet SET Folio_conc = @Folio WHERE Pedido = @Registro AND FolioTicket = @FolioRegistro AND COALESCE(Folio_conc, 0) = 0"
+        Else
+            Sql = "UPDATE ActFijos_PortalCombustible SET Folio_conc = @Folio WHERE Id_Empresa = @Empresa AND Movimiento = @Registro AND Folio = @FolioRegistro AND COALESCE(Folio_conc, 0) = 0"
+        End If
+        Dim Cmd As New SqlCommand(Sql, Trans.Connection, Trans)
+        Cmd.Parameters.AddWithValue("@Folio", Folio)
+        Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Registro", CStr(Registro))
+        Cmd.Parameters.AddWithValue("@FolioRegistro", CInt(FolioRegistro))
+        Return Cmd.ExecuteNonQuery() > 0
+    End Function
+
+    ' Corrige un pedido por error: Opcion 1 los datos de la solicitud (proveedor, litros, odometro,
+    ' fecha y concepto); Opcion 2 regresa la comprobacion a captura. Guarda la correccion y su razon.
+    Public Sub ACT_SP_Modificacion_Pedido_X_Error(ByVal Opcion As Integer, ByVal Pedido As String, ByVal Proveedor As Integer, ByVal Litros As Double, ByVal Odometro As Double, ByVal Fecha As String, ByVal Concepto As String, ByVal Razon As String)
+        Using cnn As SqlConnection = Glb_cnnServer()
+            Dim Trans As SqlTransaction = cnn.BeginTransaction()
+            Try
+                Dim Cmd As SqlCommand
+                If Opcion = 1 Then
+                    Cmd = New SqlCommand("UPDATE ActFijos_Pedidos SET Proveedor = @Proveedor, CantidadSolicitada = @Litros, Kilometraje = @Odometro, Fecha = @Fecha, Concepto = @Concepto WHERE Pedido = @Pedido AND Id_Empresa = @Empresa", cnn, Trans)
+                Else
+                    Cmd = New SqlCommand("UPDATE ActFijos_Pedidos SET Estatus = 'CAPTURA' WHERE Pedido = @Pedido AND Id_Empresa = @Empresa", cnn, Trans)
+                End If
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+                Cmd.Parameters.AddWithValue("@Proveedor", Proveedor)
+                Cmd.Parameters.AddWithValue("@Litros", Litros)
+                Cmd.Parameters.AddWithValue("@Odometro", Odometro)
+                Cmd.Parameters.AddWithValue("@Fecha", Fecha)
+                Cmd.Parameters.AddWithValue("@Concepto", Concepto)
+                Cmd.ExecuteNonQuery()
+                Cmd.CommandText = "INSERT INTO ActFijos_PedidosModificacion (Pedido, Opcion, Proveedor, Litros, Kilometraje, Fecha, Concepto, Razon, Usuario, Fum) VALUES (@Pedido, @Opcion, @Proveedor, @Litros, @Odometro, @Fecha, @Concepto, @Razon, @Usuario, @Fum)"
+                Cmd.Parameters.AddWithValue("@Opcion", Opcion)
+                Cmd.Parameters.AddWithValue("@Razon", Razon)
+                Cmd.Parameters.AddWithValue("@Usuario", CStr(Glb_Usuario))
+                Cmd.Parameters.AddWithValue("@Fum", Pub_FechayHora_Str(Date.Now, Union.EnteroHora))
+                Cmd.ExecuteNonQuery()
+                Trans.Commit()
+                MsgBox("El pedido " & Trim(Pedido) & " se modifico correctamente.", MsgBoxStyle.Information, "Modificacion de Pedido")
+            Catch ex As Exception
+                Trans.Rollback()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( Modificacion de Pedido )")
+            End Try
+        End Using
+    End Sub
+
+    ' Vehiculos de la empresa, con "SELECCIONAR" (valor 0) primero; el valor es el Id_Vehiculo.
+    Public Sub CargaVehiculos(ByVal Cbo As ComboBox)
+        LlenaComboPedidos(Cbo, "SELECT id_vehiculo, RTRIM(CONCAT(matricula, ' ', Descripcion)) FROM ActFijos_Vehiculo WHERE Id_Empresa = @Empresa ORDER BY matricula",
+                          {"SELECCIONAR"}, "@Empresa", Glb_Id_Empresa)
+    End Sub
+
+    ' Empleados que tienen vehiculo en la empresa, con "SELECCIONAR" (valor 0) primero; el valor es el Id_Vehiculo del empleado.
+    Public Sub CargaEmpleadosConIdVehiculo(ByVal Cbo As ComboBox)
+        LlenaComboPedidos(Cbo, "SELECT B.id_vehiculo, RTRIM(CONCAT(C.Nombre, ' ', C.App, ' ', C.Apm)) AS Nombre FROM ActFijos_Vehiculo B INNER JOIN Nom_Empleados C ON C.Id_Empleado = B.Id_Empleado WHERE B.Id_Empresa = @Empresa ORDER BY Nombre",
+                          {"SELECCIONAR"}, "@Empresa", Glb_Id_Empresa)
+    End Sub
+
+    ' Rendimiento por pedido de combustible del vehiculo (0: todos) en el rango: lectura del odometro,
+    ' la lectura anterior del vehiculo, distancia, litros cargados y kilometros por litro.
+    Public Function ACT_SP_Rpt_Rendimiento(ByVal FechaInicio As String, ByVal FechaFin As String, ByVal Id_Vehiculo As String) As SqlDataReader
+        Dim Sql As String = "SELECT X.*, X.Kilometraje - X.KmAnterior AS Distancia," &
+            " CASE WHEN X.Consumo > 0 THEN ROUND((X.Kilometraje - X.KmAnterior) * 1.0 / X.Consumo, 2) ELSE 0 END AS Rendimiento FROM" &
+            " (SELECT A.Id_Vehiculo, RTRIM(CONCAT(B.matricula, ' ', B.Descripcion)) AS Vehiculo, COALESCE(B.conductor, '') AS Responsable, A.Pedido, A.Fecha, A.Concepto, A.Kilometraje," &
+            " COALESCE((SELECT MAX(K.Kilometraje) FROM ActFijos_Pedidos K WHERE K.Id_Empresa = A.Id_Empresa AND K.Tipo = 'COMBUSTIBLE' AND K.Id_Vehiculo = A.Id_Vehiculo" &
+            " AND (K.Fecha < A.Fecha OR (K.Fecha = A.Fecha AND K.Pedido < A.Pedido))), A.Kilometraje) AS KmAnterior, A.CantidadReal AS Consumo" &
+            " FROM ActFijos_Pedidos A INNER JOIN ActFijos_Vehiculo B ON B.id_vehiculo = A.Id_Vehiculo" &
+            " WHERE A.Id_Empresa = @Empresa AND A.Tipo = 'COMBUSTIBLE' AND A.Fecha BETWEEN @FechaInicio AND @FechaFin AND (@Vehiculo = '0' OR A.Id_Vehiculo = @Vehiculo)) X" &
+            " ORDER BY X.Id_Vehiculo, X.Fecha, X.Pedido"
+        Dim Cmd As New SqlCommand(Sql, Glb_cnnServer())
+        Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@FechaInicio", FechaInicio)
+        Cmd.Parameters.AddWithValue("@FechaFin", FechaFin)
+        Cmd.Parameters.AddWithValue("@Vehiculo", Id_Vehiculo)
+        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
+    End Function
+
     ' ---------------- Pedidos de combustible y gastos (ActFijos_Pedidos) ----------------
 
     ' Llena un combo con (valor, texto) de la consulta; Primeros van al inicio con valor 0.
@@ -69,6 +286,10 @@ Public Module Conexiones
     Public Sub ACT_SP_LISTAR_VEHICULOS(ByVal Cbo As ComboBox)
         LlenaComboPedidos(Cbo, "SELECT B.id_vehiculo, CONCAT(RIGHT(CONCAT('000', B.id_vehiculo), 4), ' ', COALESCE(RTRIM(CONCAT(C.Nombre, ' ', C.App, ' ', C.Apm)), B.conductor, '')) FROM ActFijos_Vehiculo B LEFT JOIN Nom_Empleados C ON C.Id_Empleado = B.Id_Empleado WHERE B.Id_Empresa = @Empresa ORDER BY B.id_vehiculo",
                           {"SELECCIONAR", "NO AUTORIZADO"}, "@Empresa", Glb_Id_Empresa)
+        ' El valor va como texto: FrmLibraConciliaCombustible lo compara con "0" y con "TODOS".
+        For Each R As DataRow In CType(Cbo.DataSource, DataTable).Rows
+            R("Valor") = CStr(R("Valor"))
+        Next
     End Sub
 
     ' Empleados activos de la empresa por nombre; Filtro1 y Filtro2 vacios: todos.
@@ -473,5 +694,290 @@ Public Module Conexiones
         End Using
         Return Art
     End Function
+
+    ' ---- Pedidos de compra (comunes a FrmPedComp_InterCias y frmPedidosSinInv) ----
+
+    ' Cuantas empresas tienen esa clave (0 = no existe).
+    Public Function ExisteEmpresa(ByVal Empresa As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM Control.dbo.Empresas WHERE Id_Empresa = @p0", "@p0", Trim(Empresa))
+    End Function
+
+    ' Cuantas sucursales de la empresa tienen esa clave.
+    Public Function ExisteSucursal(ByVal Empresa As String, ByVal Sucursal As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM Gob_Rel_DirEmpSuc WHERE Id_Empresa = @p0 AND Id_Sucursal = @p1", "@p0", Trim(Empresa), "@p1", Trim(Sucursal))
+    End Function
+
+    ' Cuantos departamentos de compra tienen ese nombre.
+    Public Function ExisteDeptoCompra(ByVal Depto As String) As Integer
+        Return Cuenta("SELECT COUNT(*) FROM DeptosCompra WHERE Depto = @p0", "@p0", Trim(Depto))
+    End Function
+
+    ' Selecciona todo el texto de la caja al recibir el foco.
+    Public Sub pubResalta(ByVal Txt As TextBox)
+        Txt.SelectionStart = 0
+        Txt.SelectionLength = Len(Txt.Text)
+    End Sub
+
+    ' Alta del encabezado del pedido. Valores por posicion: 0 empresa, 1 sucursal, 2 tipo, 3 fecha,
+    ' 4 proveedor, 5 cliente, 6 solicita, 7 depto, 8 comprador, 9 concepto gasto, 10 formato,
+    ' 11 observ1, 12 observ2, 13 moneda, 14 tipo de cambio, 15 crea articulo, 16 servicio taller,
+    ' 17 cotizacion, 18 pedimento, 19 guia, 20 referencia, 21 tipo articulo, 22 moneda factura.
+    ' Devuelve (0) pedido, (1) folio, (2) estatus ("0" = bien), (3) mensaje.
+    Public Function PRO_SP_InsertaPedidosCompras(ByVal Valores() As String) As String()
+        Dim V(22) As String
+        For i As Integer = 0 To 22
+            V(i) = If(i < Valores.Length AndAlso Valores(i) IsNot Nothing, Trim(Valores(i)), "")
+        Next
+        Using cnn As SqlConnection = Glb_cnnServer()
+            Dim Tr As SqlTransaction = cnn.BeginTransaction()
+            Try
+                Dim Cmd As New SqlCommand("SELECT COALESCE(MAX(AutoNumSuc),0)+1 FROM Pedidos WHERE Id_Sucursal = @Sucursal", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Sucursal", V(1))
+                Dim Folio As Integer = CInt(Cmd.ExecuteScalar())
+                Dim Pedido As String = V(1) & Format(Folio, "000000")
+                Cmd = New SqlCommand("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Id_Solicita, Depto, Id_Comprador, Concepto_Gasto, Formato, Observ1, Observ2, Moneda, TCambio1, Es_Articulo, ServicioTaller, Cotizacion, Pedimento, GUIA, Referencia, Tipo_Articulo, Moneda_Factura, Pedido, AutoNumSuc, Estatus, EstatusImp, Confirmo, Id_Autorizacion, CentroGastos, Fum, Id_Usuario) " &
+                    "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13, @p14, @p15, @p16, @p17, @p18, @p19, @p20, @p21, @p22, @Pedido, @Folio, 'Captura', 'NO', 'PENDIENTE', 0, @p1, @Fum, @Usuario)", cnn, Tr)
+                For i As Integer = 0 To 22
+                    Cmd.Parameters.AddWithValue("@p" & i, V(i))
+                Next
+                Cmd.Parameters("@p14").Value = Val(V(14))
+                Cmd.Parameters("@p15").Value = Val(V(15))
+                Cmd.Parameters.AddWithValue("@Pedido", Pedido)
+                Cmd.Parameters.AddWithValue("@Folio", Folio)
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                Cmd.ExecuteNonQuery()
+                Tr.Commit()
+                Return New String() {Pedido, CStr(Folio), "0", ""}
+            Catch ex As Exception
+                Tr.Rollback()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_InsertaPedidosCompras )")
+                Return New String() {"", "", "1", ex.Message}
+            End Try
+        End Using
+    End Function
+
+    ' Baja de un pedido en captura: queda con estatus Eliminado (los listados lo excluyen).
+    ' Devuelve (0) estatus ("0" = bien), (1) mensaje.
+    Public Function PRO_SP_EliminaPedidosCompras(ByVal Empresa As String, ByVal Sucursal As String, ByVal Pedido As String) As String()
+        Try
+            Using cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("UPDATE Pedidos SET Estatus = 'Eliminado', Fum = @Fum, Id_Usuario = @Usuario WHERE Id_Empresa = @Empresa AND Id_Sucursal = @Sucursal AND Pedido = @Pedido AND Estatus = 'Captura'", cnn)
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Sucursal", Trim(Sucursal))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                If Cmd.ExecuteNonQuery() = 0 Then Return New String() {"1", "El pedido " & Pedido & " no esta en captura"}
+            End Using
+            Return New String() {"0", ""}
+        Catch ex As Exception
+            Return New String() {"1", ex.Message}
+        End Try
+    End Function
+
+    ' Cancela un pedido que ya no esta en captura. Si el pedido tiene poliza se genera la poliza de
+    ' cancelacion (las mismas partidas con cargos y abonos invertidos) y se guarda en CPoliza.
+    ' Deja en EstatusPedidoNew el estatus nuevo. Devuelve (0) estatus ("0" = bien), (1) mensaje.
+    Public Function PRO_SP_CancelaPedidosCompras(ByVal Empresa As String, ByVal Sucursal As String, ByVal Pedido As String) As String()
+        Using cnn As SqlConnection = Glb_cnnServer()
+            Dim Tr As SqlTransaction = cnn.BeginTransaction()
+            Try
+                Dim Cmd As New SqlCommand("SELECT Estatus, Poliza FROM Pedidos WHERE Id_Empresa = @Empresa AND Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Dim Estatus As String = "", Poliza As String = ""
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    If Not dr.Read() Then Return New String() {"1", "El pedido " & Pedido & " no existe"}
+                    Estatus = UCase(Trim(dr("Estatus").ToString))
+                    Poliza = Trim(dr("Poliza").ToString)
+                End Using
+                If Estatus = "CANCELADO" OrElse Estatus = "ELIMINADO" Then Return New String() {"1", "El pedido " & Pedido & " ya esta " & Estatus}
+                Dim CPoliza As String = ""
+                If Poliza <> "" Then CPoliza = CopiaPoliza(cnn, Tr, Empresa, Poliza, True, "CANCELACION PEDIDO " & Pedido)
+                Cmd = New SqlCommand("UPDATE Pedidos SET Estatus = 'CANCELADO', CPoliza = @CPoliza, Fum = @Fum, Id_Usuario = @Usuario WHERE Id_Empresa = @Empresa AND Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@CPoliza", CPoliza)
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Cmd.ExecuteNonQuery()
+                Tr.Commit()
+                EstatusPedidoNew = "CANCELADO"
+                Return New String() {"0", ""}
+            Catch ex As Exception
+                Tr.Rollback()
+                Return New String() {"1", ex.Message}
+            End Try
+        End Using
+    End Function
+
+    ' Copia una poliza a una nueva (invertida: cargos por abonos) y devuelve el numero nuevo.
+    Private Function CopiaPoliza(ByVal cnn As SqlConnection, ByVal Tr As SqlTransaction, ByVal Empresa As String, ByVal Poliza As String, ByVal Invertida As Boolean, ByVal Concepto As String) As String
+        Dim Partidas As New DataTable
+        Dim Cmd As New SqlCommand("SELECT CtaCtb, Concepto, Cargo, Abono FROM CtbPolizasDet WHERE Id_Empresa = @Empresa AND Poliza = @Poliza ORDER BY Renglon", cnn, Tr)
+        Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+        Cmd.Parameters.AddWithValue("@Poliza", Poliza)
+        Using dr As SqlDataReader = Cmd.ExecuteReader()
+            Partidas.Load(dr)
+        End Using
+        If Invertida Then
+            For Each R As DataRow In Partidas.Rows
+                Dim Cargo As Object = R("Cargo")
+                R("Cargo") = R("Abono")
+                R("Abono") = Cargo
+            Next
+        End If
+        Return InsertaPoliza(cnn, Tr, Empresa, Concepto, Partidas)
+    End Function
+
+    ' Alta de una poliza contable (encabezado y partidas CtaCtb, Concepto, Cargo, Abono) con el
+    ' siguiente numero de la empresa; devuelve el numero.
+    Private Function InsertaPoliza(ByVal cnn As SqlConnection, ByVal Tr As SqlTransaction, ByVal Empresa As String, ByVal Concepto As String, ByVal Partidas As DataTable) As String
+        Dim Cmd As New SqlCommand("SELECT COALESCE(MAX(Folio),0)+1 FROM CtbPolizas WHERE Id_Empresa = @Empresa", cnn, Tr)
+        Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+        Dim Folio As Integer = CInt(Cmd.ExecuteScalar())
+        Dim Poliza As String = "D" & Format(Folio, "000000")
+        Cmd = New SqlCommand("INSERT INTO CtbPolizas (Id_Empresa, Poliza, Folio, Fecha, Tipo, Concepto, Cargos, Abonos, Id_Usuario) VALUES (@Empresa, @Poliza, @Folio, @Fecha, 'DIARIO', @Concepto, @Cargos, @Abonos, @Usuario)", cnn, Tr)
+        Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+        Cmd.Parameters.AddWithValue("@Poliza", Poliza)
+        Cmd.Parameters.AddWithValue("@Folio", Folio)
+        Cmd.Parameters.AddWithValue("@Fecha", Now)
+        Cmd.Parameters.AddWithValue("@Concepto", Concepto)
+        Cmd.Parameters.AddWithValue("@Cargos", If(Partidas.Rows.Count = 0, 0, Partidas.Compute("SUM(Cargo)", "")))
+        Cmd.Parameters.AddWithValue("@Abonos", If(Partidas.Rows.Count = 0, 0, Partidas.Compute("SUM(Abono)", "")))
+        Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+        Cmd.ExecuteNonQuery()
+        Dim Renglon As Integer = 0
+        For Each R As DataRow In Partidas.Rows
+            Renglon += 1
+            Cmd = New SqlCommand("INSERT INTO CtbPolizasDet (Id_Empresa, Poliza, Renglon, CtaCtb, Concepto, Cargo, Abono) VALUES (@Empresa, @Poliza, @Renglon, @CtaCtb, @Concepto, @Cargo, @Abono)", cnn, Tr)
+            Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+            Cmd.Parameters.AddWithValue("@Poliza", Poliza)
+            Cmd.Parameters.AddWithValue("@Renglon", Renglon)
+            Cmd.Parameters.AddWithValue("@CtaCtb", R("CtaCtb"))
+            Cmd.Parameters.AddWithValue("@Concepto", R("Concepto"))
+            Cmd.Parameters.AddWithValue("@Cargo", R("Cargo"))
+            Cmd.Parameters.AddWithValue("@Abono", R("Abono"))
+            Cmd.ExecuteNonQuery()
+        Next
+        Return Poliza
+    End Function
+
+    ' ---- Pedidos sin inventario (frmPedidosSinInv) ----
+
+    ' Departamentos de compra para el tipo de pedido, con TODOS al principio si se pide.
+    Public Sub CargaDeptosPedidos_SinInventariar(ByVal Cbo As ComboBox, ByVal IncluirTodos As Boolean, ByVal TipoPedido As String)
+        Try
+            Dim Tabla As New DataTable
+            Using cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("SELECT Depto FROM DeptosCompra WHERE TipoPedido = @Tipo ORDER BY Depto", cnn)
+                Cmd.Parameters.AddWithValue("@Tipo", Trim(TipoPedido))
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    Tabla.Load(dr)
+                End Using
+            End Using
+            If IncluirTodos Then
+                Dim R As DataRow = Tabla.NewRow
+                R("Depto") = "TODOS"
+                Tabla.Rows.InsertAt(R, 0)
+            End If
+            Cbo.DataSource = Tabla
+            Cbo.DisplayMember = "Depto"
+            Cbo.ValueMember = "Depto"
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( CargaDeptosPedidos_SinInventariar )")
+        End Try
+    End Sub
+
+    ' Si el departamento carga sus gastos al sublibro de un empleado. Deja en Glb_Ctactb_Gastos la
+    ' cuenta de gastos del departamento (con ella se puede elegir concepto sin empleado).
+    Public Function UsarSublibroEmpleado(ByVal Depto As String) As Boolean
+        Try
+            Using cnn As SqlConnection = Glb_cnnServer()
+                Dim Cmd As New SqlCommand("SELECT UsaSublibroEmpleado, Ctactb_Gastos FROM DeptosCompra WHERE Depto = @Depto", cnn)
+                Cmd.Parameters.AddWithValue("@Depto", Trim(Depto))
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    If Not dr.Read() Then Return False
+                    Glb_Ctactb_Gastos = Trim(dr("Ctactb_Gastos").ToString)
+                    Return CBool(dr("UsaSublibroEmpleado"))
+                End Using
+            End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( UsarSublibroEmpleado )")
+            Return False
+        End Try
+    End Function
+
+    ' Actualiza (contabiliza) un pedido sin inventario en captura y autorizado: genera su poliza
+    ' (cargo a la cuenta de cada renglon, o a la del sublibro del empleado, cargo a cada impuesto
+    ' trasladado, abono a cada retencion y al proveedor por el total) y lo deja Actualizad.
+    Public Function PRO_SP_ActualizaPedidosComprasSinInv(ByVal Empresa As String, ByVal Sucursal As String, ByVal Pedido As String) As Boolean
+        Using cnn As SqlConnection = Glb_cnnServer()
+            Dim Tr As SqlTransaction = cnn.BeginTransaction()
+            Try
+                Dim Cmd As New SqlCommand("SELECT P.Estatus, P.Confirmo, P.Total, P.Proveedor, PR.CtaPro1 FROM Pedidos P INNER JOIN Proveedores PR ON P.Proveedor = PR.Proveedor AND P.Id_Empresa = PR.Id_Empresa WHERE P.Id_Empresa = @Empresa AND P.Id_Sucursal = @Sucursal AND P.Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Sucursal", Trim(Sucursal))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Dim Total As Decimal, CtaProveedor As String = ""
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    If Not dr.Read() Then Throw New Exception("El pedido " & Pedido & " no existe")
+                    If UCase(Trim(dr("Estatus").ToString)) <> "CAPTURA" Then Throw New Exception("El pedido " & Pedido & " no esta en captura")
+                    If UCase(Trim(dr("Confirmo").ToString)) <> "SI" Then Throw New Exception("El pedido " & Pedido & " no esta autorizado")
+                    Total = CDec(dr("Total"))
+                    CtaProveedor = Trim(dr("CtaPro1").ToString)
+                End Using
+                Dim Lineas As New DataTable
+                Cmd = New SqlCommand("SELECT ctactb_concepto, Sublibro, ctactb_Sublibro, Concepto, Costo, Aplica_Imp, Aplica_Ret FROM PedidoServicios WHERE Id_Empresa = @Empresa AND Pedido = @Pedido ORDER BY Renglon", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    Lineas.Load(dr)
+                End Using
+                If Lineas.Rows.Count = 0 Then Throw New Exception("El pedido " & Pedido & " no tiene renglones")
+                Dim Partidas As New DataTable
+                Partidas.Columns.Add("CtaCtb") : Partidas.Columns.Add("Concepto")
+                Partidas.Columns.Add("Cargo", GetType(Decimal)) : Partidas.Columns.Add("Abono", GetType(Decimal))
+                Dim BaseImp As Decimal = 0, BaseRet As Decimal = 0
+                For Each L As DataRow In Lineas.Rows
+                    Partidas.Rows.Add(If(Trim(L("Sublibro").ToString) <> "", L("ctactb_Sublibro"), L("ctactb_concepto")), L("Concepto"), CDec(L("Costo")), 0D)
+                    If Trim(L("Aplica_Imp").ToString) = "S" Then BaseImp += CDec(L("Costo"))
+                    If Trim(L("Aplica_Ret").ToString) = "S" Then BaseRet += CDec(L("Costo"))
+                Next
+                Cmd = New SqlCommand("SELECT ctactb_Imp, Concepto, Tipo_Imp, Porc_Imp FROM pedidosimpuestos WHERE Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Using dr As SqlDataReader = Cmd.ExecuteReader()
+                    While dr.Read()
+                        If Trim(dr("Tipo_Imp").ToString) = "R" Then
+                            Partidas.Rows.Add(dr("ctactb_Imp"), dr("Concepto"), 0D, Math.Round(BaseRet * CDec(dr("Porc_Imp")) / 100, 2))
+                        Else
+                            Partidas.Rows.Add(dr("ctactb_Imp"), dr("Concepto"), Math.Round(BaseImp * CDec(dr("Porc_Imp")) / 100, 2), 0D)
+                        End If
+                    End While
+                End Using
+                Partidas.Rows.Add(CtaProveedor, "PROVEEDOR", 0, Total)
+                Dim Poliza As String = InsertaPoliza(cnn, Tr, Empresa, "PEDIDO SIN INVENTARIO " & Pedido, Partidas)
+                Cmd = New SqlCommand("UPDATE Pedidos SET Estatus = 'Actualizad', Formato = 'ORDEN', Poliza = @Poliza, Fum = @Fum, Id_Usuario = @Usuario WHERE Id_Empresa = @Empresa AND Pedido = @Pedido", cnn, Tr)
+                Cmd.Parameters.AddWithValue("@Poliza", Poliza)
+                Cmd.Parameters.AddWithValue("@Fum", Now)
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
+                Cmd.Parameters.AddWithValue("@Empresa", Trim(Empresa))
+                Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
+                Cmd.ExecuteNonQuery()
+                Tr.Commit()
+                Return True
+            Catch ex As Exception
+                Tr.Rollback()
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( PRO_SP_ActualizaPedidosComprasSinInv )")
+                Return False
+            End Try
+        End Using
+    End Function
+
+    ' Muestra el aviso de espera (destino de un hilo: corre su propio ciclo de mensajes).
+    Public Sub MostrarBoxLoading()
+        Application.Run(New Form With {.Text = "Cargando...", .Size = New Size(240, 60), .StartPosition = FormStartPosition.CenterScreen, .ControlBox = False, .TopMost = True})
+    End Sub
 
 End Module
