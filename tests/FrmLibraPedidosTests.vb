@@ -313,7 +313,7 @@ Public Class FrmLibraPedidosTests
     ' La lupa abre el selector; al salir de la clave se llenan existencia, pedida, costo y rangos.
     <Fact>
     Public Sub BuscarArticuloLlenaSusDatosYRevisaElCostoMaximo()
-        Sql("INSERT INTO alm.Articulos (Articulo, Nombre, Existencia, Pedida, Costo, CostoMinimo, CostoMaximo) VALUES ('ART-PED', 'ACEITE MOTOR', 50, 12, 100, 80, 0)")
+        Sql("INSERT INTO alm.Articulos (Articulo, Nombre, Existencia, CantidadPedida, CostoPromedio, CostoMinimo, CostoMaximo) VALUES ('ART-PED', 'ACEITE MOTOR', 50, 12, 100, 80, 0)")
         Abre()
         D.OtraForma = Sub(Sel)
                           Dim S As frmSelArticulo = CType(Sel, frmSelArticulo)
