@@ -59,4 +59,37 @@ Public Class FrmModificarSolicitudcombustibleTests
         F.Close()
     End Sub
 
+    ' Desde la lista de pedidos (vehiculo del consejo 9311): Modificar con Solicitud abre esta forma con
+    ' el pedido; con Comprobacion el pedido regresa a captura y queda la correccion.
+    <Fact>
+    Public Sub ModificarDesdeLaListaDePedidos()
+        Abre().Close()
+        Sql("DELETE FROM ActFijos_Vehiculo WHERE id_vehiculo = 9311")
+        Sql("INSERT INTO ActFijos_Vehiculo (id_vehiculo, Id_Empresa, Id_Sucursal, conductor, EsConsejo) VALUES (9311, '1', 'MATRIZ', 'GERENTE', 1)")
+        Sql("UPDATE ActFijos_Pedidos SET Id_Vehiculo = 9311, Fecha = @p0 WHERE Pedido = 'TM1'", Date.Today)
+        Dim Abierta As String = ""
+        Using D As New Dialogos()
+            D.OtraForma = Sub(Fm)
+                              Dim M As FrmModificarSolicitudcombustible = CType(Fm, FrmModificarSolicitudcombustible)
+                              Abierta = M.txtSolicitud.Text & " " & M.cmbProveedor.Text
+                              M.btnCancelar.PerformClick()
+                          End Sub
+            Dim Host As New frmLibraPedidosPorEmpleado
+            Host.Show()
+            Dim F As FrmLibraPedidos = CType(Host.PanelBody.Controls(0), FrmLibraPedidos)
+            F.cmbEstatusConsulta.Text = "ACTUALIZAD"
+            F.btnFiltrarPedido.PerformClick()
+            For Each R As DataGridViewRow In F.dgvGeneral.Rows
+                If R.Cells("ColPedido").Value.ToString = "TM1" Then F.dgvGeneral.CurrentCell = R.Cells("ColPedido")
+            Next
+            F.btnModificarpedido.PerformClick()
+            Assert.Equal("TM1 GAS UNO", Abierta)
+            F.rbComprobacion.Checked = True
+            F.btnModificarpedido.PerformClick()
+            Host.Close()
+        End Using
+        Assert.Equal("CAPTURA", Sql("SELECT Estatus FROM ActFijos_Pedidos WHERE Pedido = 'TM1'").Rows(0)(0))
+        Assert.Equal(1, Sql("SELECT * FROM ActFijos_PedidosModificacion WHERE Pedido = 'TM1' AND Opcion = 2").Rows.Count)
+    End Sub
+
 End Class
