@@ -265,9 +265,9 @@ Partial Public Class FrmPedComp_InterCias
 
     Private Sub txt_Id_ClienteConsulta_LostFocus(sender As Object, e As EventArgs) Handles txt_Id_ClienteConsulta.LostFocus
         On Error Resume Next
-        CLI_SP_TraerDatosxCliente(Trim(TxtIdCliente.Text))
+        CLI_SP_TraerDatosxCliente(Trim(txt_Id_ClienteConsulta.Text))
         ' Errors from the lookup are ignored and the name is shown with a leading space.
-        TxtNomCliente.Text = " " & Glb_NombreCliente
+        txtNomClienteConsulta.Text = " " & Glb_NombreCliente
     End Sub
 
     Private Sub cmdGenOC_Click(sender As Object, e As EventArgs) Handles cmdGenOC.Click
