@@ -2,6 +2,15 @@ Imports System.Reflection
 Imports fenroLix
 
 Public Class FrmLibraConciliaCombustibleTests
+    Implements IDisposable
+
+    ' Al terminar cada prueba borra sus proveedores 9101-9109, sus pedidos y movimientos.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Sql("DELETE FROM ActFijos_Pedidosdet WHERE Pedido LIKE 'TC91%'")
+        Sql("DELETE FROM ActFijos_Pedidos WHERE Pedido LIKE 'TC91%'")
+        Sql("DELETE FROM ActFijos_PortalCombustible WHERE Id_Proveedor BETWEEN 9101 AND 9109")
+        Sql("DELETE FROM ProveedorCombustible WHERE Id_Proveedor BETWEEN 9101 AND 9109")
+    End Sub
 
     Private Shared ReadOnly Dia As New Date(2031, 1, 10)
 

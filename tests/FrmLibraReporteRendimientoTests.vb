@@ -1,6 +1,13 @@
 Imports fenroLix
 
 Public Class FrmLibraReporteRendimientoTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Sql("DELETE FROM ActFijos_Pedidos WHERE Pedido LIKE 'TR%'")
+        Sql("DELETE FROM ActFijos_Vehiculo WHERE id_vehiculo IN (9201, 9202)")
+        Sql("DELETE FROM Nom_Empleados WHERE Id_Empleado = 9201")
+    End Sub
 
     ' Vehiculo 9201 del empleado 9201 con tres cargas: 10,000 km (sin anterior), 10,400 km con 40 L
     ' y 10,700 km con 25 L; y un vehiculo 9202 con una carga.

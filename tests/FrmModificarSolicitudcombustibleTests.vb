@@ -1,6 +1,14 @@
 Imports fenroLix
 
 Public Class FrmModificarSolicitudcombustibleTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Sql("DELETE FROM ActFijos_Pedidos WHERE Pedido = 'TM1'")
+        Sql("DELETE FROM ActFijos_PedidosModificacion WHERE Pedido = 'TM1'")
+        Sql("DELETE FROM ActFijos_Vehiculo WHERE id_vehiculo = 9311")
+        Sql("DELETE FROM ProveedorCombustible WHERE Id_Proveedor IN (9301, 9302)")
+    End Sub
 
     ' Solicitud TM1 del proveedor 9301 y la forma abierta como la abre FrmLibraPedidos (Modificar).
     Private Function Abre() As FrmModificarSolicitudcombustible
