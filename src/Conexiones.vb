@@ -371,7 +371,7 @@ Public Module Conexiones
 
     ' Altas (1), bajas (2) y cambios (3) del pedido; 1 y 3 escriben sus renglones desde Detalle
     ' (renglon, articulo, Fecha, concepto, cantidad, Subtotal, impuestos, retenciones, Total, iva,
-    ' ret, Xml, Ticket, FolioTicket).
+    ' ret, Xml, Ticket, FolioTicket); el cambio deja el empleado del prestamo con que se dio de alta.
     Public Function PRO_SP_ABC_Pedidos(ByVal Sucursal As String, ByVal Id_Vehiculo As String, ByVal Pedido As String, ByVal Tipo As String, ByVal Fecha As String, ByVal Proveedor As Object,
                                        ByVal Concepto As String, ByVal Subtotal As Double, ByVal Impuestos As Double, ByVal Retenciones As Double, ByVal Total As Double, ByVal Odometro As Double,
                                        ByVal Usuario As String, ByVal Detalle As DataTable, ByVal ABC As String, ByVal CantSolicitada As Double, ByVal CantReal As Double, ByVal Id_Empleado As Integer) As Boolean
@@ -396,7 +396,7 @@ Public Module Conexiones
                     Return True
                 Case "3"
                     Cmd.CommandText = "UPDATE ActFijos_Pedidos SET Fecha = @Fecha, Proveedor = @Proveedor, Concepto = @Concepto, Kilometraje = @Odometro, Subtotal = @Subtotal, Iva = @Impuestos, Retenciones = @Retenciones, Total = @Total, " &
-                                      "CantidadSolicitada = @Solicitada, CantidadReal = @Real, Usuario = @Usuario, Id_EmpleadoPrestamo = CASE WHEN @Empleado = 0 THEN Id_EmpleadoPrestamo ELSE @Empleado END WHERE Pedido = @Pedido AND Id_Empresa = @Empresa"
+                                      "CantidadSolicitada = @Solicitada, CantidadReal = @Real, Usuario = @Usuario WHERE Pedido = @Pedido AND Id_Empresa = @Empresa"
                 Case Else
                     Throw New Exception("Accion no valida: " & ABC)
             End Select

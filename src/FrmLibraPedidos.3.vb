@@ -257,8 +257,7 @@ Partial Public Class FrmLibraPedidos
         ValidarTipoPedido()
     End Sub
     Private Sub ValidarTipoPedido()
-        ' The query panel is hidden for every order type, but only COMBUSTIBLE and SERVICIOS show
-        ' the detail panel here.
+        ' The query panel is hidden and the detail panel shown for every order type.
         PanelConsulta.Visible = False
         SSTAB.Enabled = True
         Dim varTipoPedido As String
@@ -287,6 +286,7 @@ Partial Public Class FrmLibraPedidos
                 gbdatosPedido.Enabled = False
                 gpConceptos.Visible = True
                 Panelgrid.Visible = True
+                PanelDetalle.Visible = True
                 lblCantidadLts.Text = "Cantidad "
 
             Case "GASTOS"
@@ -298,6 +298,7 @@ Partial Public Class FrmLibraPedidos
                 gbdatosPedido.Enabled = False
                 gpConceptos.Visible = True
                 Panelgrid.Visible = True
+                PanelDetalle.Visible = True
                 lblCantidadLts.Text = "Cantidad "
             Case "SERVICIOS"
                 TxtCodigoArticulo.Enabled = False

@@ -148,8 +148,9 @@ L0:
     End Sub
 #Region "Eventos"
 
-    Private Sub dgvGeneral_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvGeneral.CellContentDoubleClick
-        ' Users without this permission get no response to the double click.
+    Private Sub dgvGeneral_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvGeneral.CellDoubleClick
+        ' Joined to CellDoubleClick: Mono never raises CellContentDoubleClick. Users without this
+        ' permission get no response to the double click.
         If TienePermiso("CONFIRMAR_GAS_PRA_OTROS") Then
             ' This local hides the form's Pedido field, so the field keeps its previous value.
             Dim Pedido As String

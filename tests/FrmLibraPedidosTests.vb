@@ -125,7 +125,7 @@ Public Class FrmLibraPedidosTests
         Assert.NotEqual(Color.FromArgb(248, 215, 218), Fila("TP2").DefaultCellStyle.BackColor)
 
         ' Con CARGA_COMBUSTIBLE_CONSEJO solo los vehiculos del consejo, con su conductor.
-        Glb_Usuario = "ADMIN"
+        Sql("INSERT INTO Gob_Gruposdet (Grupo, Tipo, Elemento) VALUES ('PEDPRU', 'PERMISO', 'CARGA_COMBUSTIBLE_CONSEJO')")
         Muestra()
         Assert.Null(Fila("TP1"))
         Assert.Equal("DIRECTOR", Fila("TP3").Cells("ColResponsable").Value)
@@ -305,7 +305,7 @@ Public Class FrmLibraPedidosTests
         Fila("TP2")
         F.BtnFinalizarSolicitud.PerformClick()
         Fila("TP3")
-        GetType(FrmLibraPedidos).GetMethod("dgvGeneral_CellContentDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F.dgvGeneral, New DataGridViewCellEventArgs(0, F.dgvGeneral.CurrentCell.RowIndex)})
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F.dgvGeneral, {New DataGridViewCellEventArgs(0, F.dgvGeneral.CurrentCell.RowIndex)})
         Assert.Equal("ACTUALIZAD", Sql("SELECT Estatus FROM ActFijos_Pedidos WHERE Pedido = 'TP2'").Rows(0)(0))
         Assert.Equal("CONFIRMADO", Sql("SELECT Estatus FROM ActFijos_Pedidos WHERE Pedido = 'TP3'").Rows(0)(0))
     End Sub
