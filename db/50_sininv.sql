@@ -50,6 +50,7 @@ CREATE TABLE IF NOT EXISTS CtbSublibroEmpleados (
   Id_Empleado INT NOT NULL PRIMARY KEY,
   CtaCtb VARCHAR(30) NOT NULL
 );
+INSERT IGNORE INTO CtbSublibroEmpleados (Id_Empleado, CtaCtb) VALUES (1, '1107-0001');
 
 -- Impuestos trasladados (A) y retenciones (R) con su cuenta y porcentaje.
 CREATE TABLE IF NOT EXISTS CtbTipoImpuestos (

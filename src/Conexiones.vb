@@ -1270,4 +1270,5 @@ Public Module Conexiones
         Application.Run(New Form With {.Text = "Cargando...", .Size = New Size(240, 60), .StartPosition = FormStartPosition.CenterScreen, .ControlBox = False, .TopMost = True})
     End Sub
 
+
 End Module

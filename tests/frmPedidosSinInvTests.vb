@@ -1,0 +1,198 @@
+Imports System.Reflection
+Imports fenroLix
+
+Public Class frmPedidosSinInvTests
+    Implements IDisposable
+
+    Private Const Proveedor As String = "9201"
+
+    Public Sub New()
+        Ayudas.Inicia()
+        Limpia()
+        Sql("INSERT INTO Proveedores (Id_Empresa, Proveedor, Id_Proveedor, Nombre, Tipo, CtaPro1) VALUES (@p0, @p1, @p1, 'GASTOS DE PRUEBA SA', 'PROVEEDOR', '2101-9201')", Glb_Id_Empresa, Proveedor)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Limpia()
+    End Sub
+
+    Private Sub Limpia()
+        For Each T As String In {"PedidoServicios", "pedidosimpuestos", "rel_pedidos_xml"}
+            Sql("DELETE FROM " & T & " WHERE Pedido IN (SELECT Pedido FROM Pedidos WHERE Proveedor = @p0)", Proveedor)
+        Next
+        Sql("DELETE FROM CtbPolizasDet WHERE Poliza IN (SELECT Poliza FROM Pedidos WHERE Proveedor = @p0) OR Poliza IN (SELECT CPoliza FROM Pedidos WHERE Proveedor = @p0)", Proveedor)
+        Sql("DELETE FROM CtbPolizas WHERE Poliza IN (SELECT Poliza FROM Pedidos WHERE Proveedor = @p0) OR Poliza IN (SELECT CPoliza FROM Pedidos WHERE Proveedor = @p0)", Proveedor)
+        Sql("DELETE FROM Pedidos WHERE Proveedor = @p0", Proveedor)
+        Sql("DELETE FROM Proveedores WHERE Id_Empresa = @p0 AND Proveedor = @p1", Glb_Id_Empresa, Proveedor)
+    End Sub
+
+    Friend Shared Function Ctl(Of T As Control)(ByVal F As Form, ByVal Nombre As String) As T
+        Return CType(F.Controls.Find(Nombre, True)(0), T)
+    End Function
+
+    Friend Shared Sub Pulsa(ByVal F As Form, ByVal Boton As String)
+        Ctl(Of Button)(F, Boton).PerformClick()
+    End Sub
+
+    ' Un pedido en captura con dos renglones (1000 y 500, con IVA) y el IVA del 16 %, escrito como
+    ' lo deja la forma; devuelve su numero.
+    Friend Shared Function PedidoConRenglones(Optional ByVal Confirmo As String = "PENDIENTE") As String
+        Dim R As String() = PRO_SP_InsertaPedidosCompras({Glb_Id_Empresa, "MATRIZ", "SININVENT", Pub_FechayHora_Str(Date.Today, 0), Proveedor, "000000", "0", "GENERAL", Glb_Id_Usuario, "", "ORDEN", "PEDIDO DE PRUEBA", "", "PESOS", "1", "0"})
+        Dim Pedido As String = R(0)
+        For Each L In {({1, 1000, "PAPELERIA"}), ({2, 500, "HONORARIOS"})}
+            Sql("INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto, impuestos, retenciones, Aplica_Imp, Aplica_Ret) VALUES (@p0, @p1, @p2, @p3, '6100-001', 'MATRIZ', 'ADMINISTRACION', @p4, @p5, @p6, 0, 'S', 'N')",
+                Glb_Id_Empresa, Pedido, L(0), L(2), L(1), L(1) * 1.16D, L(1) * 0.16D)
+        Next
+        Sql("INSERT INTO pedidosimpuestos (Pedido, ctactb_Imp, Tipo_Imp, Concepto, Porc_Imp) VALUES (@p0, '1180-001', 'A', 'IVA ACREDITABLE 16%', 16)", Pedido)
+        Sql("UPDATE Pedidos SET Confirmo = @p1, Articulos = 2, Cantidad = 2, Subtotal = 1500, Impuestos = 240, Total = 1740 WHERE Pedido = @p0", Pedido, Confirmo)
+        Return Pedido
+    End Function
+
+    ' Abre la forma, refresca y deja seleccionado el pedido en la lista.
+    Friend Shared Function Abre(ByVal Pedido As String) As frmPedidosSinInv
+        Dim F As New frmPedidosSinInv
+        F.Show()
+        Pulsa(F, "CmdRefrescar")
+        For Each R As DataGridViewRow In F.Grid.Rows
+            If R.Cells("ColPedido").Value.ToString = Pedido Then F.Grid.CurrentCell = R.Cells("ColPedido")
+        Next
+        Return F
+    End Function
+
+    Private Function Pedido(ByVal Numero As String) As DataRow
+        Return Sql("SELECT * FROM Pedidos WHERE Pedido = @p0", Numero).Rows(0)
+    End Function
+
+    <Fact>
+    Public Sub RefrescarListaLosPedidosDelProveedorConTotales()
+        Dim Numero As String = PedidoConRenglones()
+        Using F As frmPedidosSinInv = Abre(Numero)
+            F.txtProveedor.Text = Proveedor
+            Pulsa(F, "CmdRefrescar")
+            Assert.Equal(2, F.Grid.Rows.Count)
+            Dim R As DataGridViewRow = F.Grid.Rows(0)
+            Assert.Equal(Numero, R.Cells("ColPedido").Value)
+            Assert.Equal("SININVENT", R.Cells(10).Value)
+            Assert.Equal("Captura", R.Cells("ColEstatus").Value)
+            Assert.Equal("GASTOS DE PRUEBA SA", R.Cells("ColNombreProveedor").Value)
+            Assert.Equal(FormatNumber(1740, 2), F.Grid.Rows(1).Cells("ColTotal").Value)
+            Assert.Equal(System.Drawing.Color.LightCyan, F.Grid.Rows(1).DefaultCellStyle.BackColor)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NuevoPedidoConRenglonesEImpuesto()
+        Using F As New frmPedidosSinInv, D As New Dialogos()
+            F.Show()
+            Pulsa(F, "CmdNuevo")
+            Assert.Equal("Captura", F.TxtEstatus.Text)
+            Pulsa(F, "CmdAceptar")
+            Assert.Contains("La Sucursal es obligatoria", D.Mensajes.Last)
+            F.cboSuc.Text = "MATRIZ"
+            F.TxtCodProveedor.Text = Proveedor
+            F.TxtConcepto.Text = "GASTOS DE OFICINA"
+            Pulsa(F, "CmdAceptar")
+            Assert.Contains("fue creado correctamente", D.Mensajes.Last)
+            Dim Numero As String = F.TxtPedido.Text
+            Assert.Equal("Captura", Pedido(Numero)("Estatus"))
+            Assert.Equal("MATRIZ", F.cboSucDet.Text)
+            Assert.True(F.pnl_conceptos_general.Enabled)
+
+            F.CmbDepartamento.Text = "ADMINISTRACION"
+            For Each Importe As String In {"1000", "500"}
+                F.TxtCtactb_Concepto.Text = "6100-001"
+                F.txtConceptoDetalle.Text = "PAPELERIA"
+                F.txtImporte.Text = Importe
+                F.chk_Apl_Imp.Checked = True
+                Pulsa(F, "cmdAgregarDet")
+            Next
+            F.txt_CtactbImpuesto.Text = "1180-001"
+            F.txtConceptoImpuesto.Text = "IVA ACREDITABLE 16%"
+            F.txt_PorcImp.Text = "16"
+            F.rbtnImpuestos.Checked = True
+            Pulsa(F, "btnAdd")
+            Assert.Equal(FormatNumber(1740, 2), F.TxtTotal.Text)
+            Pulsa(F, "CmdAceptar")
+            Assert.Contains("ha sido modificado", D.Mensajes.Last)
+            Assert.Equal(1740D, CDec(Pedido(Numero)("Total")))
+            Assert.Equal({1000D, 500D}, Sql("SELECT Costo FROM PedidoServicios WHERE Pedido = @p0 ORDER BY Renglon", Numero).AsEnumerable().Select(Function(r) CDec(r(0))).ToArray())
+            Assert.Equal(16D, CDec(Sql("SELECT Porc_Imp FROM pedidosimpuestos WHERE Pedido = @p0", Numero).Rows(0)(0)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModificarGuardaRenglonesEImpuestos()
+        Dim Numero As String = PedidoConRenglones()
+        Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
+            Pulsa(F, "CmdModificar")
+            Assert.Equal(Numero, F.TxtPedido.Text)
+            Assert.Equal(2, F.GridArti.Rows.Count)
+            F.GridArti.CurrentCell = F.GridArti.Rows(1).Cells(1)
+            Pulsa(F, "cmdQuitarDet")
+            F.TxtConcepto.Text = "SOLO PAPELERIA"
+            Pulsa(F, "CmdAceptar")
+            Assert.Contains("ha sido modificado", D.Mensajes.Last)
+        End Using
+        Dim P As DataRow = Pedido(Numero)
+        Assert.Equal("SOLO PAPELERIA", P("Observ1"))
+        Assert.Equal(1160D, CDec(P("Total")))
+        Assert.Equal(1, Sql("SELECT Renglon FROM PedidoServicios WHERE Pedido = @p0", Numero).Rows.Count)
+        Assert.Equal(1, Sql("SELECT Pedido FROM pedidosimpuestos WHERE Pedido = @p0", Numero).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ActualizarContabilizaElPedidoAutorizado()
+        Dim Numero As String = PedidoConRenglones("SI")
+        Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
+            Pulsa(F, "CmdActualizar")
+            Assert.Contains("se actualizo satisfactoriamente", D.Mensajes.Last)
+        End Using
+        Dim P As DataRow = Pedido(Numero)
+        Assert.Equal("Actualizad", P("Estatus"))
+        Dim Partidas As DataTable = Sql("SELECT CtaCtb, Cargo, Abono FROM CtbPolizasDet WHERE Poliza = @p0 ORDER BY Renglon", P("Poliza"))
+        Assert.Equal({"6100-001", "6100-001", "1180-001", "2101-9201"}, Partidas.AsEnumerable().Select(Function(r) r(0).ToString).ToArray())
+        Assert.Equal(1740D, CDec(Partidas.Compute("SUM(Cargo)", "")))
+        Assert.Equal(1740D, CDec(Partidas.Compute("SUM(Abono)", "")))
+    End Sub
+
+    <Fact>
+    Public Sub CancelarBorraElCapturadoYAnulaElActualizado()
+        Dim Capturado As String = PedidoConRenglones()
+        Dim Actualizado As String = PedidoConRenglones("SI")
+        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATRIZ", Actualizado)
+        For Each Numero As String In {Capturado, Actualizado}
+            Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
+                Pulsa(F, "CmdCancelar")
+                Assert.Contains(If(Numero = Capturado, "Ha Sido Eliminado", "Ha Sido Cancelado"), D.Mensajes.Last)
+            End Using
+        Next
+        Assert.Equal("Eliminado", Pedido(Capturado)("Estatus"))
+        Dim P As DataRow = Pedido(Actualizado)
+        Assert.Equal("CANCELADO", P("Estatus"))
+        Assert.Equal(1740D, CDec(Sql("SELECT Abonos FROM CtbPolizas WHERE Poliza = @p0", P("CPoliza")).Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ProveedorYConceptoDelPedido()
+        Using F As New frmPedidosSinInv, D As New Dialogos()
+            F.Show()
+            Pulsa(F, "CmdNuevo")
+            F.TxtCodProveedor.Text = Proveedor
+            F.GetType().GetMethod("TxtCodProveedor_LostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F, EventArgs.Empty})
+            Assert.Equal("GASTOS DE PRUEBA SA", F.TxtNomProveedor.Text)
+            F.TxtCodProveedor.Text = "abc"
+            F.GetType().GetMethod("TxtCodProveedor_LostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F, EventArgs.Empty})
+            Assert.Equal("", F.TxtNomProveedor.Text)
+            F.pnl_conceptos_general.Enabled = True
+            F.CmbDepartamento.Text = "VIATICOS"
+            F.CmbDepartamento.SelectedIndex = F.CmbDepartamento.FindStringExact("VIATICOS")
+            Assert.True(F.chkSublibro.Checked)
+            D.OtraForma = Sub(Sel) CType(Sel.Controls.Find("CmdAceptar", True)(0), Button).PerformClick()
+            Pulsa(F, "BtnBuscarEmpleado")
+            Assert.Equal("1107-0001", F.txtCtaCtbEmpleado.Text)
+            Pulsa(F, "BtnBuscarConcepto")
+            Assert.Equal("6200-001", F.TxtCtactb_Concepto.Text)
+        End Using
+    End Sub
+
+End Class
