@@ -140,11 +140,23 @@ DELIMITER $$
 -- consulta 1: una fila cuya primera columna dice (bit) si el proveedor es de prepago.
 CREATE OR REPLACE PROCEDURE esPrePago(IN proveedor INT, IN idEmpresa VARCHAR(10), IN consulta INT, INOUT iError INT, INOUT msg VARCHAR(250))
 BEGIN
+  DECLARE PrePago BIT DEFAULT 0;
   SET iError = 0, msg = '';
   IF consulta = 1 THEN
-    SELECT CAST(EXISTS (SELECT 1 FROM ProveedoresPrePago p WHERE p.Id_Empresa = idEmpresa AND p.Proveedor = proveedor) AS UNSIGNED) = 1 AS PrePago;
+    SET PrePago = EXISTS (SELECT 1 FROM ProveedoresPrePago p WHERE p.Id_Empresa = idEmpresa AND p.Proveedor = proveedor);
+    SELECT PrePago;
   ELSE
     SET iError = 9, msg = CONCAT('Consulta no valida: ', consulta);
   END IF;
 END$$
 DELIMITER ;
+
+USE fenrolix;
+
+-- Historial de las autorizaciones resueltas (quien autorizo cada solicitud).
+CREATE TABLE IF NOT EXISTS ComHistorialAutorizaciones (
+  Id_Autorizacion INT NOT NULL PRIMARY KEY,
+  Autoriza VARCHAR(60) NOT NULL DEFAULT '',
+  Estatus VARCHAR(12) NOT NULL DEFAULT '',
+  Fecha DATETIME
+);

@@ -1,7 +1,9 @@
 #!/usr/bin/env bash
 # Starts what the program and the tests talk to, each only when it is not already running:
 #   MariaDB (data in .db/, 127.0.0.1:3307, socket .db/mysqld.sock, log .db/mariadb.log), and
-#   stubs/SqlServer, the SQL Server stand-in (TDS on 127.0.0.1:1433, log .db/sqlserver.log).
+#   stubs/SqlServer, the SQL Server stand-in (TDS on 127.0.0.1:1433, log .db/sqlserver.log), and
+#   Azurite, the blob storage emulator (npm azurite 3.37.0 in .azurite/, 127.0.0.1:10000, data and
+#   log in .db/azurite/).
 # db/*.sql are (re)loaded in name order, each with fenrolix as current database, when the database is
 # new or db/ changed (the four databases fenrolix, alm, Prov, Control are dropped and made again).
 # The stand-in is rebuilt and restarted when its sources changed.
@@ -86,4 +88,18 @@ if [ "$(cat "$DB/sqlserver.hash" 2>/dev/null)" != "$SH" ] || ! escucha; then
   for i in $(seq 1 100); do escucha && break; sleep 0.1; done
   escucha || { echo "servicios.sh: the stand-in does not answer, see .db/sqlserver.log" >&2; exit 1; }
   echo "$SH" > "$DB/sqlserver.hash"
+fi
+
+# Azurite (blob storage of the CFDI XML files): installed into .azurite/ when missing.
+azurite() { (exec 3<>/dev/tcp/127.0.0.1/10000) 2>/dev/null; }
+if ! azurite; then
+  [ -f .azurite/node_modules/azurite/dist/src/blob/main.js ] ||
+    npm install --prefix .azurite --no-audit --no-fund azurite@3.37.0 >"$DB/azurite.install.log" 2>&1 9>&- ||
+    { cat "$DB/azurite.install.log" >&2; exit 1; }
+  mkdir -p "$DB/azurite"
+  setsid node .azurite/node_modules/azurite/dist/src/blob/main.js --blobHost 127.0.0.1 --blobPort 10000 \
+    --location "$DB/azurite" --skipApiVersionCheck --disableTelemetry >>"$DB/azurite/azurite.log" 2>&1 < /dev/null 9>&- &
+  echo $! > "$DB/azurite.pid"
+  for i in $(seq 1 100); do azurite && break; sleep 0.1; done
+  azurite || { echo "servicios.sh: Azurite does not answer, see .db/azurite/azurite.log" >&2; exit 1; }
 fi

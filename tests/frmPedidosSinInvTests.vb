@@ -22,8 +22,10 @@ Public Class frmPedidosSinInvTests
         Next
         Sql("DELETE FROM CtbPolizasDet WHERE Poliza IN (SELECT Poliza FROM Pedidos WHERE Proveedor = @p0) OR Poliza IN (SELECT CPoliza FROM Pedidos WHERE Proveedor = @p0)", Proveedor)
         Sql("DELETE FROM CtbPolizas WHERE Poliza IN (SELECT Poliza FROM Pedidos WHERE Proveedor = @p0) OR Poliza IN (SELECT CPoliza FROM Pedidos WHERE Proveedor = @p0)", Proveedor)
+        Sql("DELETE FROM Com_SolicitudesAutorizacion WHERE Movimiento IN (SELECT Pedido FROM Pedidos WHERE Proveedor = @p0)", Proveedor)
         Sql("DELETE FROM Pedidos WHERE Proveedor = @p0", Proveedor)
         Sql("DELETE FROM Proveedores WHERE Id_Empresa = @p0 AND Proveedor = @p1", Glb_Id_Empresa, Proveedor)
+        Sql("DELETE FROM Prov.ProveedoresPrePago WHERE Proveedor = @p0", Proveedor)
     End Sub
 
     Friend Shared Function Ctl(Of T As Control)(ByVal F As Form, ByVal Nombre As String) As T
@@ -193,6 +195,149 @@ Public Class frmPedidosSinInvTests
             Pulsa(F, "BtnBuscarConcepto")
             Assert.Equal("6200-001", F.TxtCtactb_Concepto.Text)
         End Using
+    End Sub
+
+    ' Espera (atendiendo la pantalla) a que se cumpla la condicion, a lo mas 20 s.
+    Private Shared Sub Espera(ByVal Condicion As Func(Of Boolean))
+        Dim Limite As Date = Now.AddSeconds(20)
+        Do Until Condicion() OrElse Now > Limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    Private Shared Sub Invoca(ByVal F As Form, ByVal Metodo As String, ParamArray Args() As Object)
+        F.GetType().GetMethod(Metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, Args)
+    End Sub
+
+    Private Shared Function Cfdi(ByVal UUID As String) As String
+        Dim Ruta As String = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "cfdi")).FullName, Guid.NewGuid().ToString() & ".xml")
+        IO.File.WriteAllText(Ruta, "<?xml version=""1.0"" encoding=""UTF-8""?><cfdi:Comprobante xmlns:cfdi=""http://www.sat.gob.mx/cfd/4"" xmlns:tfd=""http://www.sat.gob.mx/TimbreFiscalDigital"" Total=""1740.00"">" &
+            "<cfdi:Conceptos><cfdi:Concepto Descripcion=""PAPELERIA Y ARTICULOS DE OFICINA"" Importe=""1500.00""/></cfdi:Conceptos>" &
+            "<cfdi:Complemento><tfd:TimbreFiscalDigital UUID=""" & UUID & """/></cfdi:Complemento></cfdi:Comprobante>")
+        Return Ruta
+    End Function
+
+    ' Abre el pedido para modificarlo (deja la forma en la accion 2).
+    Private Shared Function Modifica(ByVal Numero As String) As frmPedidosSinInv
+        Dim F As frmPedidosSinInv = Abre(Numero)
+        Pulsa(F, "CmdModificar")
+        Return F
+    End Function
+
+    <Fact>
+    Public Sub XmlSeSubeSeAbreYSeElimina()
+        Dim UUID As String = Guid.NewGuid().ToString().ToUpper()
+        Dim Numero As String = PedidoConRenglones()
+        Dim Otro As String = PedidoConRenglones()
+        Using F As frmPedidosSinInv = Modifica(Numero), D As New Dialogos()
+            F.TxtCodProveedor.Text = "200"
+            Assert.False(F.gpb_pago.Enabled)
+            Sql("INSERT INTO Prov.ProveedoresPrePago (Id_Empresa, Proveedor) VALUES (@p0, @p1)", Glb_Id_Empresa, Proveedor)
+            F.TxtCodProveedor.Text = Proveedor
+            Assert.True(F.gpb_pago.Enabled)
+            Invoca(F, "CargarXML", Cfdi(UUID), "cfdi.xml", "XML")
+            Espera(Function() F.txt_XML_Filename.Text <> "")
+            Assert.Equal("XML_" & Numero & ".xml", F.txt_XML_Filename.Text)
+            Assert.Equal("PAPELERIA Y ARTICULOS DE OFICINA", F.TxtConcepto.Text)
+            Assert.Equal("PedSinInvt/XML/XML_" & Numero & ".xml", Sql("SELECT Ruta FROM rel_pedidos_xml WHERE Pedido = @p0 AND UUID = @p1", Numero, UUID).Rows(0)(0))
+            Dim Blob As Byte() = New ABC_Blobs_2().GetBlobContentAsyncPedidosXML("PedSinInvt/XML/XML_" & Numero & ".xml").Result
+            Assert.Contains(UUID, Text.Encoding.UTF8.GetString(Blob))
+
+            Dim Antes As String() = IO.Directory.GetFiles(IO.Path.GetTempPath(), "*.xml")
+            Pulsa(F, "Button2")
+            Espera(Function() IO.Directory.GetFiles(IO.Path.GetTempPath(), "*.xml").Length > Antes.Length)
+            Dim Abierto As String = IO.Directory.GetFiles(IO.Path.GetTempPath(), "*.xml").Except(Antes).Single()
+            Assert.Contains(UUID, IO.File.ReadAllText(Abierto))
+
+            Pulsa(F, "btnEliminarXML")
+            Assert.Contains(UUID, D.Mensajes.Last)
+            Assert.Equal("", F.txt_XML_Filename.Text)
+            Assert.Empty(Sql("SELECT Id FROM rel_pedidos_xml WHERE Pedido = @p0", Numero).Rows)
+        End Using
+        Sql("INSERT INTO rel_pedidos_xml (Pedido, Ruta, NombreArchivo, TipoArchivo, UUID) VALUES (@p0, 'x', 'x', 'XML', @p1)", Numero, UUID)
+        Using F As frmPedidosSinInv = Modifica(Otro), D As New Dialogos()
+            Invoca(F, "CargarXML", Cfdi(UUID), "cfdi.xml", "XML")
+            Espera(Function() D.Mensajes.Any(Function(m) m.Contains("ya esta relacionado con el pedido " & Numero)))
+            Assert.Contains("ya esta relacionado con el pedido " & Numero, D.Mensajes.Last)
+            Assert.Empty(Sql("SELECT Id FROM rel_pedidos_xml WHERE Pedido = @p0", Otro).Rows)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportarExcelReemplazaElDetalle()
+        Dim Numero As String = PedidoConRenglones()
+        Using F As frmPedidosSinInv = Modifica(Numero), D As New Dialogos()
+            Invoca(F, "ImportExcellToDataGridView", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivos", "pedido.xlsx"))
+            Assert.Empty(D.Mensajes)
+            Assert.Equal(2, F.GridArti.Rows.Count)
+            Assert.Equal(2, F.Grid.Rows.Count)
+            Assert.Equal(FormatNumber(5800, 2), F.TxtTotal.Text)
+            Pulsa(F, "CmdAceptar")
+        End Using
+        Assert.Equal({2000D, 3000D}, Sql("SELECT Costo FROM PedidoServicios WHERE Pedido = @p0 ORDER BY Renglon", Numero).AsEnumerable().Select(Function(r) CDec(r(0))).ToArray())
+        Assert.Equal(5800D, CDec(Pedido(Numero)("Total")))
+    End Sub
+
+    <Fact>
+    Public Sub ImprimirMuestraElPedidoYLoMarcaImpreso()
+        Dim Numero As String = PedidoConRenglones("SI")
+        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATRIZ", Numero)
+        Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
+            Pulsa(F, "CmdReporte")
+            Dim Visor As FrmReporte = Application.OpenForms.OfType(Of FrmReporte)().Last()
+            Dim Reporte = CType(Visor.Visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            Assert.Equal({"PAPELERIA", "HONORARIOS"}, Reporte.Datos.AsEnumerable().Select(Function(r) r("DetConcepto").ToString).ToArray())
+            Assert.Equal("'EMPRESA DEMO SA DE CV'", Reporte.DataDefinition.FormulaFields("NombreEmpresa").Text)
+            Assert.Equal("SI", F.Grid.CurrentRow.Cells("ColEstatusImp").Value)
+            Visor.Close()
+        End Using
+        Assert.Equal("SI", Pedido(Numero)("EstatusImp"))
+    End Sub
+
+    <Fact>
+    Public Sub ExportacionMasivaEscribeUnPdfPorPedido()
+        Dim Numero As String = PedidoConRenglones("SI")
+        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATRIZ", Numero)
+        Dim Carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "pdf_" & Numero)
+        IO.Directory.CreateDirectory(Carpeta)
+        Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos(MsgBoxResult.No)
+            D.OtraForma = Sub(Dlg)
+                              Dim Dueno As Object = Dlg.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dlg)
+                              Dueno.GetType().GetField("selectedPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Dueno, Carpeta)
+                              Dlg.DialogResult = DialogResult.OK
+                          End Sub
+            Pulsa(F, "BtnGenerarOCMasivo")
+            Assert.Contains("exportados exitosamente: 1", D.Mensajes.Last)
+        End Using
+        Dim Pdf As String = IO.File.ReadAllText(IO.Path.Combine(Carpeta, "Pedido_" & Numero & ".pdf"))
+        Assert.Contains("HONORARIOS", Pdf)
+        Assert.Equal("SI", Pedido(Numero)("EstatusImp"))
+    End Sub
+
+    <Fact>
+    Public Sub SolicitudDeAutorizacionYPolizaDesdeLaLista()
+        Dim Numero As String = PedidoConRenglones()
+        Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
+            D.OtraForma = Sub(Sol) Sol.BeginInvoke(New Action(Sub() CType(Sol.Controls.Find("CmdEnviar", True)(0), Button).PerformClick()))
+            Invoca(F, "Grid_CellContentClick", F.Grid, New DataGridViewCellEventArgs(F.Grid.Columns("ColAutorizado").Index, F.Grid.CurrentCell.RowIndex))
+            Assert.Contains("ha sido enviada", D.Mensajes.Last)
+        End Using
+        Dim Solicitud As DataRow = Sql("SELECT * FROM Com_SolicitudesAutorizacion WHERE Movimiento = @p0", Numero).Rows(0)
+        Assert.Equal("CONTROL", Solicitud("DeptoAutoriza"))
+        Assert.Equal(CInt(Solicitud("Id")), CInt(Pedido(Numero)("Id_Autorizacion")))
+
+        Sql("UPDATE Pedidos SET Confirmo = 'SI' WHERE Pedido = @p0", Numero)
+        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATRIZ", Numero)
+        Dim Partidas As Integer = -1
+        Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
+            D.OtraForma = Sub(Pol)
+                              Partidas = CType(Pol.Controls.Find("DgvPartidas", True)(0), DataGridView).Rows.Count
+                              Pol.Close()
+                          End Sub
+            Invoca(F, "Grid_CellContentClick", F.Grid, New DataGridViewCellEventArgs(F.Grid.Columns("ColPoliza").Index, F.Grid.CurrentCell.RowIndex))
+        End Using
+        Assert.Equal(4, Partidas)
     End Sub
 
 End Class
