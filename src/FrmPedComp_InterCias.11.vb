@@ -31,7 +31,7 @@ Partial Public Class FrmPedComp_InterCias
             ' Matches only the exact text UNICO after trimming. This check runs only for new
             ' orders; the other UNICO checks below run for both new and modified orders.
             If (Trim(CmbTipoPedido.Text) = "UNICO" And Len(Trim(cboTipoRelCli.Text)) <= 0) Then
-                MsgBox("Debes Especificar el Tipo de Relacion del pedido UNICO (Servicio Taller,Cotizacion), Verifica la informacion " + Pedido, MsgBoxStyle.Information, "Departamento Incorrecto")
+                MsgBox("Debes Especificar el Tipo de Relacion del pedido UNICO (Servicio Taller,Cotizacion), Verifica la informacion " + Pedido, MsgBoxStyle.Information, "Tipo de Relacion Incorrecto")
                 Exit Sub
 
             End If
@@ -86,7 +86,7 @@ Partial Public Class FrmPedComp_InterCias
 
             ' From here on, the checks apply to both new (1) and modified (2) orders.
             If Len(Trim(CmbSolicitaPedido.Text)) <= 0 Then
-                MsgBox("Debes Seleccionar la Persona Que Solicita el Pedido de Compras SIN INVENTARIAR, Selecciona Perona Que Solicita " + Pedido, MsgBoxStyle.Information, "Selecciona Persona Que Solicita")
+                MsgBox("Debes Seleccionar la Persona Que Solicita el Pedido de Compras, Selecciona Perona Que Solicita " + Pedido, MsgBoxStyle.Information, "Selecciona Persona Que Solicita")
                 Exit Sub
             End If
             If (Trim(CmbTipoPedido.Text) = "UNICO") Then
@@ -103,7 +103,7 @@ Partial Public Class FrmPedComp_InterCias
                     Exit Sub
                 End If
                 If (cboTipoRelCli.Text.Trim().ToUpper() = "COTIZACION" AndAlso cboCotizacion.Text.Trim.Length <= 0) Then
-                    MsgBox("Debes Seleccionar el Servicio de Taller en el que se Asignara la OC", MsgBoxStyle.Information, "Servicio de Taller No Especificado")
+                    MsgBox("Debes Seleccionar la Cotizacion en la que se Asignara la OC", MsgBoxStyle.Information, "Cotizacion No Especificada")
                     Exit Sub
                 End If
                 If (Len(Trim(cboProveedor.Text)) <= 0 Or ExisteProveedor(Trim(cboProveedor.SelectedValue)) <= 0 Or cboProveedor.SelectedValue = Nothing) Then
@@ -319,7 +319,7 @@ Partial Public Class FrmPedComp_InterCias
             frmSupervisor.txtPermisoAutorizacion.Text = "MODIFICA_PEDINV"
             frmSupervisor.ShowDialog()
             If (NetVariables.Supervisor <> "SI") Then
-                MsgBox("No Tienes Permiso de Realizar Esta Operacion (Reimpresion de Pedidos De Compra) ", MsgBoxStyle.Critical, "Permiso Denegado")
+                MsgBox("No Tienes Permiso de Realizar Esta Operacion (Modificacion de Pedidos De Compra) ", MsgBoxStyle.Critical, "Permiso Denegado")
                 Reset()
                 Exit Sub
             Else

@@ -35,7 +35,7 @@ Partial Public Class FrmPedComp_InterCias
     End Sub
 
     Private Sub CmdReporteDetallado_Click(sender As Object, e As EventArgs)
-        If MsgBox("Deseas Generar El Reporte Resumido de los Pedidos de Compras Con los Parametros Seleccionados : " & Pedido, vbQuestion + vbYesNo, "Generar Reporte de Pedidos De Compras") = vbYes Then
+        If MsgBox("Deseas Generar El Reporte Detallado de los Pedidos de Compras Con los Parametros Seleccionados : " & Pedido, vbQuestion + vbYesNo, "Generar Reporte de Pedidos De Compras") = vbYes Then
             If GeneraReportePedidosDetallado() Then
                 Dim FrmVer As FrmReporte
                 FrmVer = New FrmReporte
@@ -188,7 +188,7 @@ Partial Public Class FrmPedComp_InterCias
     Private Sub CmdQuitaArticulos_Click(sender As Object, e As EventArgs) Handles CmdQuitaArticulos.Click
         Dim Articulo As String
 
-        If GridArti.Rows.Count < 1 And Len(Trim(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value.ToString)) > 0 Then
+        If GridArti.Rows.Count < 1 OrElse GridArti.CurrentCell Is Nothing OrElse Len(Trim(Convert.ToString(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value))) = 0 Then
             MsgBox("Selecciona Una Celda Valida e Intenta de Nuevo La Funcion", vbInformation, "Celda Invalida")
             Exit Sub
         End If
@@ -199,7 +199,7 @@ Partial Public Class FrmPedComp_InterCias
         FrmPedArticulos.TxtSucursal.Text = Trim(CmbSucursal.Text)
         FrmPedArticulos.TxtLimite.Text = Trim(CmbConceptoGastos.Text)
         FrmPedArticulos.TxtPedido.Text = Trim(TxtPedido.Text)
-        FrmPedArticulos.TxtProveedor.Text = Trim(cboProveedor.Text)
+        FrmPedArticulos.TxtProveedor.Text = cboProveedor.SelectedValue
         FrmPedArticulos.TxtNomProveedor.Text = Trim(cboProveedor.Text)
         FrmPedArticulos.TxtAutoNumSuc.Text = Trim(TxtAutoNumSuc.Text)
         FrmPedArticulos.TxtFormato.Text = Trim(CmbTipoDocto.Text)
@@ -220,7 +220,7 @@ Partial Public Class FrmPedComp_InterCias
     Private Sub CmdConsultaArticulos_Click(sender As Object, e As EventArgs) Handles CmdConsultaArticulos.Click
         Dim Articulo As String
 
-        If GridArti.Rows.Count < 1 And Len(Trim(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value.ToString)) > 0 Then
+        If GridArti.Rows.Count < 1 OrElse GridArti.CurrentCell Is Nothing OrElse Len(Trim(Convert.ToString(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value))) = 0 Then
             MsgBox("Selecciona Una Celda Valida e Intenta de Nuevo La Funcion", vbInformation, "Celda Invalida")
             Exit Sub
         End If
@@ -235,8 +235,6 @@ Partial Public Class FrmPedComp_InterCias
         FrmPedArticulos.TxtSucursal.Text = Trim(CmbSucursal.Text)
         FrmPedArticulos.TxtLimite.Text = Trim(CmbConceptoGastos.Text)
         FrmPedArticulos.TxtPedido.Text = Trim(TxtPedido.Text)
-        ' Here the supplier field receives the selected value, where the removal screen receives
-        ' the combo text.
         FrmPedArticulos.TxtProveedor.Text = cboProveedor.SelectedValue
         FrmPedArticulos.TxtNomProveedor.Text = Trim(cboProveedor.Text)
         FrmPedArticulos.TxtAutoNumSuc.Text = Trim(TxtAutoNumSuc.Text)

@@ -79,7 +79,7 @@ Partial Public Class FrmPedComp_InterCias
         Exit Sub
 
 hayerror:
-        MsgBox(Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error al intentar agregar articulo")
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error al intentar eliminar factura")
         Exit Sub
     End Sub
 

@@ -110,7 +110,7 @@ Partial Public Class FrmPedComp_InterCias
                     ' This check runs after the workshop-service check, so when both a service and
                     ' a quotation are stored the relation type ends as "Cotizacion".
                     If Trim(drRowsx.Item("Cotizacion")) = "000000000000" Then
-                        Conexiones.CargaServiciosTallerxCliente(CboServicioTaller, Trim(TxtIdCliente.Text), "")
+                        Conexiones.CargaCotizacionrxClienteSPedido(cboCotizacion, Trim(TxtIdCliente.Text), "")
                     Else
                         Conexiones.CargaCotizacionrxClienteSPedido(cboCotizacion, Trim(TxtIdCliente.Text), drRowsx.Item("Cotizacion"))
                         cboTipoRelCli.Text = "Cotizacion"

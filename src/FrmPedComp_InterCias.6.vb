@@ -125,6 +125,7 @@ Partial Public Class FrmPedComp_InterCias
             Else
                 MsgBox("Ocurrio un Error al Agregar el Pedido no se ha especificado la Cotizacion ,La Transaccion se ha Cancelado por Completo", MsgBoxStyle.Critical, "Error Al Insertar Pedidos ")
                 Me.Cursor = Cursors.Default
+                Return InsertaPedido
             End If
         Else
             Values(17) = "000000000000"
@@ -146,7 +147,7 @@ Partial Public Class FrmPedComp_InterCias
             TxtFolio.Text = Values1(1)
             InsertaPedido = True
         Else
-            MsgBox("El Pedido  no pudo actualizarse Correctamente, verifique informacion e intente nuevamente ", vbInformation, "Pedido De Compras")
+            MsgBox("El Pedido  no pudo darse de alta Correctamente, verifique informacion e intente nuevamente ", vbInformation, "Pedido De Compras")
             InsertaPedido = False
         End If
 
