@@ -287,6 +287,7 @@ ErrFormato:
         txt_GUIA.Text = ""
 
         txtTotalesFacturas.Text = 0
+        txtTotalesPedido.Text = 0
 
     End Sub
 

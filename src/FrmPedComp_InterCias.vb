@@ -82,5 +82,10 @@ Partial Public Class FrmPedComp_InterCias
 
     Private ProveedorPedido As String
 
+    ' Mono deja oculta la pestaña que queda elegida cuando ResetTABS quita la que estaba antes de
+    ' ella (no cambia el indice elegido); se muestra al terminar el cambio de pestañas.
+    Private Sub SSTab_ControlRemoved(ByVal sender As Object, ByVal e As ControlEventArgs) Handles SSTab.ControlRemoved
+        If IsHandleCreated Then BeginInvoke(New MethodInvoker(Sub() If SSTab.SelectedTab IsNot Nothing Then SSTab.SelectedTab.Show()))
+    End Sub
 
 End Class

@@ -19,9 +19,55 @@ Public Class FrmPedComp_InterCiasTests
         End Using
     End Function
 
-    ' Oprime un boton privado de la forma (los de la barra y de la busqueda son Private).
+    ' Oprime un boton privado de la forma (los de la barra y de la busqueda son Private); antes
+    ' elige la pestaña que lo tiene, como el usuario (un boton que no se ve no se oprime).
     Private Sub Clic(ByVal F As Form, ByVal Boton As String)
-        CType(F.GetType().GetProperty(Boton, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F), Button).PerformClick()
+        Dim B As Button = CType(F.GetType().GetProperty(Boton, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F), Button)
+        Dim Pagina As Control = B.Parent
+        Do Until Pagina Is Nothing OrElse TypeOf Pagina Is TabPage
+            Pagina = Pagina.Parent
+        Loop
+        If Pagina IsNot Nothing AndAlso Pagina.Parent IsNot Nothing Then CType(Pagina.Parent, TabControl).SelectedTab = CType(Pagina, TabPage)
+        B.PerformClick()
+    End Sub
+
+    ' Llama un manejador privado de la forma (los eventos de los campos: LostFocus ...).
+    Private Sub Llama(ByVal F As Form, ByVal Metodo As String)
+        F.GetType().GetMethod(Metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F, {F, EventArgs.Empty})
+    End Sub
+
+    ' Contesta FrmPedArticulos: escribe articulo, cantidad y costo (los que no sean Nothing) y Acepta.
+    Private Function Articulo(ByVal Art As String, ByVal Cantidad As String, ByVal Costo As String) As Action(Of Form)
+        Return Sub(D As Form)
+                   Dim A As FrmPedArticulos = CType(D, FrmPedArticulos)
+                   If Art IsNot Nothing Then A.TxtArticulo.Text = Art
+                   If Cantidad IsNot Nothing Then A.TxtCantidad.Text = Cantidad
+                   If Costo IsNot Nothing Then A.TxtCosto.Text = Costo
+                   A.CmdAceptar.PerformClick()
+               End Sub
+    End Function
+
+    ' Un pedido inter compañias UNICO del servicio SRV0000001, con el estatus dado y un renglon
+    ' ART-001 (2 a 100).
+    Private Sub PedidoDePrueba(ByVal Num As String, ByVal Estatus As String)
+        For Each T As String In {"Pedidos", "PedidosDet", "PedidosGastos"}
+            Sql("DELETE FROM " & T & " WHERE Pedido = @p0", Num)
+        Next
+        Sql("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Id_Solicita, Depto, Id_Comprador, Concepto_Gasto, Formato, Observ1, Estatus, EstatusImp, Confirmo, TempAutorizado, CentroGastos, Intercia, Moneda, TCambio1, Es_Articulo, ServicioTaller, Cotizacion, Articulos, Cantidad, Subtotal, Impuestos, Total, Fum, Id_Usuario) " &
+            "VALUES ('1','MATRIZ',@p0,'UNICO',NOW(),'300','C00001','1','1','TALLER','1','TRABAJOS EXTERNOS','PEDIDO','PRUEBA',@p1,'NO','SI','SI','MATRIZ',1,'Pesos',1,1,'SRV0000001','000000000000',1,2,200,32,232,NOW(),'ADMIN')", Num, Estatus)
+        Sql("INSERT INTO PedidosDet (Id_Empresa, Id_Sucursal, Id_Sucursal1, Pedido, Renglon, Articulo, RecPed, IdRastreo, EstatusMercancia, Pedida, Recibida, Rechazada, CantPendiente, Costo, ImpIva, CostoNeto, Descto1) " &
+            "VALUES ('1','MATRIZ','MATRIZ',@p0,1,'ART-001','','','',2,0,0,2,100,16,100,0)", Num)
+    End Sub
+
+    ' Los valores del renglon como texto (montos sin ceros de mas).
+    Private Function Campos(ByVal R As DataRow) As String()
+        Return R.ItemArray.Select(Function(V) If(TypeOf V Is Decimal, CDec(V).ToString("0.##"), Convert.ToString(V))).ToArray()
+    End Function
+
+    ' Refresca la lista y deja la celda actual en el renglon del pedido.
+    Private Sub Selecciona(ByVal F As FrmPedComp_InterCias, ByVal Num As String)
+        Clic(F, "CmdRefrescar")
+        F.Grid.CurrentCell = F.Grid.Rows.Cast(Of DataGridViewRow).First(Function(R) CStr(R.Cells("ColPedido").Value) = Num).Cells("ColPedido")
     End Sub
 
     <Fact>
@@ -62,6 +108,216 @@ Public Class FrmPedComp_InterCiasTests
             F.TxtFiltro.Text = "ICT002"
             Clic(F, "CmdRefrescar")
             Assert.Equal({"ICT002"}, Pedidos())
+            Assert.Empty(D.Mensajes)
+        End Using
+        F.Dispose()
+    End Sub
+
+    ' Nuevo y Aceptar (modo 1): valida el encabezado, da de alta el pedido y abre los articulos;
+    ' con Agregar entra el segundo renglon.
+    <Fact>
+    Public Sub Nuevo_Aceptar_DaDeAltaElPedidoConDosArticulos()
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        Using D As New Dialogos()
+            D.OtraForma = Articulo("ART-001", "2", "100")
+            Clic(F, "CmdNuevo")
+            Application.DoEvents()
+            F.CmbSucursal.Text = "MATRIZ"
+            F.CmbTipoPedido.Text = "UNICO"
+            F.CmbDepartamento.Text = "TALLER"
+            Llama(F, "CmbDepartamento_LostFocus")
+            F.CmbConceptoGastos.Text = "TRABAJOS EXTERNOS"
+            F.cboProveedor.SelectedValue = "300"
+            F.CmbSolicitaPedido.SelectedValue = 1
+            F.TxtIdCliente.Text = "C00001"
+            Llama(F, "TxtIdCliente_LostFocus")
+            F.TxtConcepto.Text = "PRUEBA ALTA"
+            Clic(F, "CmdAceptar")
+            Dim Num As String = F.TxtPedido.Text
+            D.OtraForma = Articulo("ART-002", "1", "50")
+            Clic(F, "CmdAgregaArticulos")
+            Assert.Contains("El Pedido Ha Sido Dado De Alta " & Num, D.Mensajes)
+            Dim P As DataRow = Sql("SELECT Tipo, Estatus, Intercia, Proveedor, Id_Cliente, ServicioTaller, Articulos, Subtotal FROM Pedidos WHERE Pedido = @p0", Num).Rows(0)
+            Assert.Equal({"UNICO", "Captura", "True", "300", "C00001", "SRV0000001", "2", "250"}, Campos(P))
+            Assert.Equal(3, F.GridArti.Rows.Count)
+            Sql("DELETE FROM PedidosDet WHERE Pedido = @p0", Num)
+            Sql("DELETE FROM Pedidos WHERE Pedido = @p0", Num)
+        End Using
+        F.Dispose()
+    End Sub
+
+    ' Agregar, Modificar, Consultar y Quitar articulo abren FrmPedArticulos en los modos 1 a 4 y
+    ' cambian los renglones y los totales del pedido.
+    <Fact>
+    Public Sub Articulos_AgregaModificaConsultaYQuita()
+        PedidoDePrueba("ICX010", "Captura")
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        Using D As New Dialogos()
+            Selecciona(F, "ICX010")
+            Clic(F, "CmdModificar")
+            D.OtraForma = Articulo(Nothing, "5", Nothing)
+            Clic(F, "CmdModificaArticulos")
+            D.OtraForma = Articulo(Nothing, Nothing, Nothing)
+            Clic(F, "CmdConsultaArticulos")
+            D.OtraForma = Articulo("ART-002", "1", "50")
+            Clic(F, "CmdAgregaArticulos")
+            F.GridArti.CurrentCell = F.GridArti.Rows(0).Cells("ColArticulo")
+            D.OtraForma = Articulo(Nothing, Nothing, Nothing)
+            Clic(F, "CmdQuitaArticulos")
+            Assert.Empty(D.Mensajes)
+        End Using
+        Assert.Equal({"ART-002", "1"}, Campos(Sql("SELECT Articulo, Pedida FROM PedidosDet WHERE Pedido = 'ICX010'").Rows(0)))
+        Assert.Equal({"1", "50"}, Campos(Sql("SELECT Articulos, Subtotal FROM Pedidos WHERE Pedido = 'ICX010'").Rows(0)))
+        Assert.Equal("ART-002", F.GridArti.Rows(0).Cells("ColArticulo").Value)
+        F.Dispose()
+    End Sub
+
+    ' Modificar un pedido que no esta en captura pide al supervisor MODIFICA_PEDINV; Aceptar
+    ' (modo 2) guarda encabezado y gastos.
+    <Fact>
+    Public Sub Modificar_ConSupervisor_GuardaEncabezadoYGastos()
+        PedidoDePrueba("ICX011", "Actualizad")
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        Dim Permiso As String = ""
+        Using D As New Dialogos()
+            D.OtraForma = Sub(S As Form)
+                              Dim Sup As frmSupervisor = CType(S, frmSupervisor)
+                              Permiso = Sup.txtPermisoAutorizacion.Text
+                              Sup.txtUsuario.Text = "ADMIN"
+                              Sup.txtClave.Text = "ADMIN"
+                              Sup.CmdAceptar.PerformClick()
+                          End Sub
+            Selecciona(F, "ICX011")
+            Clic(F, "CmdModificar")
+            Assert.Equal("MODIFICA_PEDINV", Permiso)
+            F.TxtConcepto.Text = "MODIFICADO"
+            F.txtDTA.Text = "150"
+            Llama(F, "txtDTA_LostFocus")
+            Clic(F, "CmdAceptar")
+            Assert.Contains("se ha modificado correctamente", D.Mensajes.Last())
+        End Using
+        Assert.Equal({"MODIFICADO", "150"}, Campos(Sql("SELECT P.Observ1, P.Gastos FROM Pedidos P WHERE P.Pedido = 'ICX011'").Rows(0)))
+        Assert.Equal({"150", "150"}, Campos(Sql("SELECT DTA, TOTAL FROM PedidosGastos WHERE Pedido = 'ICX011'").Rows(0)))
+        Assert.Equal(1, F.SSTab.TabPages.Count)
+        F.Dispose()
+    End Sub
+
+    ' Consultar muestra el pedido sin dejar editar; Cancela vuelve a la lista sin mensaje.
+    <Fact>
+    Public Sub Consultar_MuestraElPedidoYCancelaVuelveALaLista()
+        PedidoDePrueba("ICX012", "Captura")
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        Using D As New Dialogos()
+            Selecciona(F, "ICX012")
+            Clic(F, "CmdConsultar")
+            Assert.Equal("ICX012", F.TxtPedido.Text)
+            Assert.Equal("PRUEBA", F.TxtConcepto.Text)
+            Assert.Equal(" CONSTRUCTORA DEL VALLE SA", " " & F.TxtNomCliente.Text.Trim)
+            Assert.False(F.TxtConcepto.Enabled)
+            Assert.True(F.SSTab.TabPages.Count > 1)
+            Clic(F, "CmdCancela")
+            Assert.Equal(1, F.SSTab.TabPages.Count)
+            Assert.Empty(D.Mensajes)
+        End Using
+        F.Dispose()
+    End Sub
+
+    ' Cancelar: un pedido en captura se elimina; uno actualizado se cancela (modo 5).
+    <Fact>
+    Public Sub Cancelar_EliminaElDeCapturaYCancelaElActualizado()
+        PedidoDePrueba("ICX013", "Captura")
+        PedidoDePrueba("ICX014", "Actualizad")
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        Using D As New Dialogos()
+            Selecciona(F, "ICX013")
+            Clic(F, "CmdCancelar")
+            Assert.Contains("Ha Sido Eliminado", D.Mensajes.Last())
+            Selecciona(F, "ICX014")
+            Clic(F, "CmdCancelar")
+            Assert.Contains("Ha Sido Cancelado", D.Mensajes.Last())
+            Assert.Equal("CANCELADO", F.Grid.CurrentRow.Cells("ColEstatus").Value)
+        End Using
+        Assert.Equal("Eliminado", Sql("SELECT Estatus FROM Pedidos WHERE Pedido = 'ICX013'").Rows(0)(0))
+        Assert.Equal("CANCELADO", Sql("SELECT Estatus FROM Pedidos WHERE Pedido = 'ICX014'").Rows(0)(0))
+        F.Dispose()
+    End Sub
+
+    ' Actualizar coloca el pedido autorizado: estatus Actualizad, documento ORDEN.
+    <Fact>
+    Public Sub Actualizar_ColocaElPedidoAutorizado()
+        PedidoDePrueba("ICX015", "Captura")
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        Using D As New Dialogos()
+            Selecciona(F, "ICX015")
+            Clic(F, "CmdActualizar")
+            Assert.Contains("se actualizo satisfactoriamente", D.Mensajes.Last())
+            Assert.Equal("Actualizad", F.Grid.CurrentRow.Cells("ColEstatus").Value)
+        End Using
+        Assert.Equal({"Actualizad", "ORDEN"}, Campos(Sql("SELECT Estatus, Formato FROM Pedidos WHERE Pedido = 'ICX015'").Rows(0)))
+        F.Dispose()
+    End Sub
+
+    ' Busquedas del encabezado: el cliente trae nombre, servicios y cotizaciones; el proveedor
+    ' intermediario su nombre y cuenta; el tipo UNICO muestra su grupo.
+    <Fact>
+    Public Sub Busquedas_ClienteProveedorIntermediarioYTipo()
+        PedidoDePrueba("ICX017", "Captura")
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        Using D As New Dialogos()
+            Selecciona(F, "ICX017")
+            Clic(F, "CmdModificar")
+            Application.DoEvents()
+            F.CmbTipoPedido.Text = "RESURTIDO"
+            Assert.False(F.gpbUnico.Visible)
+            F.CmbTipoPedido.Text = "UNICO"
+            Assert.True(F.gpbUnico.Visible)
+            F.TxtIdCliente.Text = "C00001"
+            Llama(F, "TxtIdCliente_LostFocus")
+            Assert.Equal("CONSTRUCTORA DEL VALLE SA", F.TxtNomCliente.Text.Trim)
+            Assert.Equal("SRV0000001", F.CboServicioTaller.SelectedValue)
+            Assert.Equal("COT000000001", F.cboCotizacion.SelectedValue)
+            D.OtraForma = Sub(S As Form)
+                              Dim Sel As frmSelProveedor = CType(S, frmSelProveedor)
+                              Sel.DgvProveedores.CurrentCell = Sel.DgvProveedores.Rows.Cast(Of DataGridViewRow).First(Function(R) CStr(R.Cells("Proveedor").Value) = "300").Cells(0)
+                              Sel.CmdAceptar.PerformClick()
+                          End Sub
+            Clic(F, "btn_buscaProvdd")
+            Assert.Equal({"300", "MAQUINARIA HERMANA SA DE CV", "1107-0300"}, {F.txt_NumProvdd.Text, F.txt_NomProvdd.Text, F.txt_ctactbdd.Text})
+            Assert.Empty(D.Mensajes)
+        End Using
+        F.Dispose()
+    End Sub
+
+    ' Gastos: lo que no es numero queda en 0 y el total se recalcula; la comprobacion compara el
+    ' total de las facturas con el costo y colorea la diferencia.
+    <Fact>
+    Public Sub Gastos_TotalYComprobacionContraFacturas()
+        PedidoDePrueba("ICX016", "Captura")
+        Sql("DELETE FROM PedidosRelFact WHERE Pedido = 'ICX016'")
+        Sql("INSERT INTO PedidosRelFact (Id_Empresa, Pedido, Factura, Fecha, Iva, SubTotal_Factura, Impuestos_Factura, Total_Factura, SubTotal_Pedido, Impuestos_Pedido, Total_Pedido, TC) VALUES ('1','ICX016','F-1',NOW(),16,200,32,232,200,32,232,1)")
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        Using D As New Dialogos()
+            Selecciona(F, "ICX016")
+            Clic(F, "CmdModificar")
+            F.txtDTA.Text = "abc"
+            Llama(F, "txtDTA_LostFocus")
+            F.txtFLETE.Text = "50"
+            Llama(F, "txtFLETE_LostFocus")
+            Assert.Equal({"0", "50"}, {F.txtDTA.Text, F.txtTOTALGTOS.Text})
+            Assert.Equal(32, CDbl(F.txtDif_TotalFacturas.Text))
+            Assert.Equal(Drawing.Color.LightCoral, F.gbRef.BackColor)
+            F.txtIvaCompras.Text = "32"
+            Llama(F, "txtIvaCompras_LostFocus")
+            Assert.Equal(0, CDbl(F.txtDif_TotalFacturas.Text))
+            Assert.Equal(Drawing.Color.WhiteSmoke, F.gbRef.BackColor)
             Assert.Empty(D.Mensajes)
         End Using
         F.Dispose()
