@@ -427,7 +427,7 @@ Public Module Conexiones
             Dim Tr As SqlTransaction = Cnn.BeginTransaction()
             Try
                 Dim Cmd As New SqlCommand("UPDATE Pedidos SET Proveedor = @p2, Id_Cliente = @p3, Fecha = @p4, Depto = @p5, Id_Comprador = @p6, Concepto_Gasto = @p7, Solicita = @p8, Id_Solicita = @p8, Observ1 = @p9, Observ2 = @p10, Pedimento = @p11, GUIA = @p12, Referencia = @p13, Moneda = @p14, TCambio1 = @p15, " &
-                    "Es_T1 = @p30, IVA_Pedimento = @p31, IVA_Aduanal = @p32, IVA_DHL = @p33, IVA_NoDeducible = @p34, IVA_Compras = @p35, IVA_Retenido = @p36, IVA_Fletes = @p37, Proveedor_aa = @p38, Proveedor_dd = @p39, Gastos = @p28, VOR = @p27, Fum = @Fum, Id_Usuario = @Usuario " &
+                    "Es_T1 = @p30, IVA_Pedimento = @p31, IVA_Aduanal = @p32, IVA_DHL = @p33, IVA_NoDeducible = @p34, IVA_Compras = @p35, IVA_Retenido = @p36, IVA_Fletes = @p37, Proveedor_aa = @p38, Proveedor_dd = @p39, Gastos = @p28, Costo_ConGastos = Costo_SinGastos + @p28, VOR = @p27, Fum = @Fum, Id_Usuario = @Usuario " &
                     "WHERE Id_Empresa = @p0 AND Pedido = @p29", Cnn, Tr)
                 For i As Integer = 0 To 41
                     Cmd.Parameters.AddWithValue("@p" & i, If(i >= 15 AndAlso i <> 29 AndAlso i <> 38 AndAlso i <> 39, CObj(Val(D(i))), D(i)))

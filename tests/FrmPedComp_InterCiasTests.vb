@@ -53,8 +53,8 @@ Public Class FrmPedComp_InterCiasTests
         For Each T As String In {"Pedidos", "PedidosDet", "PedidosGastos"}
             Sql("DELETE FROM " & T & " WHERE Pedido = @p0", Num)
         Next
-        Sql("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Id_Solicita, Depto, Id_Comprador, Concepto_Gasto, Formato, Observ1, Estatus, EstatusImp, Confirmo, TempAutorizado, CentroGastos, Intercia, Moneda, TCambio1, Es_Articulo, ServicioTaller, Cotizacion, Articulos, Cantidad, Subtotal, Impuestos, Total, Fum, Id_Usuario) " &
-            "VALUES ('1','MATRIZ',@p0,'UNICO',NOW(),'300','C00001','1','1','TALLER','1','TRABAJOS EXTERNOS','PEDIDO','PRUEBA',@p1,'NO','SI','SI','MATRIZ',1,'Pesos',1,1,'SRV0000001','000000000000',1,2,200,32,232,NOW(),'ADMIN')", Num, Estatus)
+        Sql("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Id_Solicita, Depto, Id_Comprador, Concepto_Gasto, Formato, Observ1, Estatus, EstatusImp, Confirmo, TempAutorizado, CentroGastos, Intercia, Moneda, TCambio1, Es_Articulo, ServicioTaller, Cotizacion, Articulos, Cantidad, Subtotal, Impuestos, Total, Costo_SinGastos, Fum, Id_Usuario) " &
+            "VALUES ('1','MATRIZ',@p0,'UNICO',NOW(),'300','C00001','1','1','TALLER','1','TRABAJOS EXTERNOS','PEDIDO','PRUEBA',@p1,'NO','SI','SI','MATRIZ',1,'Pesos',1,1,'SRV0000001','000000000000',1,2,200,32,232,200,NOW(),'ADMIN')", Num, Estatus)
         Sql("INSERT INTO PedidosDet (Id_Empresa, Id_Sucursal, Id_Sucursal1, Pedido, Renglon, Articulo, RecPed, IdRastreo, EstatusMercancia, Pedida, Recibida, Rechazada, CantPendiente, Costo, ImpIva, CostoNeto, Descto1) " &
             "VALUES ('1','MATRIZ','MATRIZ',@p0,1,'ART-001','','','',2,0,0,2,100,16,100,0)", Num)
     End Sub
@@ -199,7 +199,7 @@ Public Class FrmPedComp_InterCiasTests
             Clic(F, "CmdAceptar")
             Assert.Contains("se ha modificado correctamente", D.Mensajes.Last())
         End Using
-        Assert.Equal({"MODIFICADO", "150"}, Campos(Sql("SELECT P.Observ1, P.Gastos FROM Pedidos P WHERE P.Pedido = 'ICX011'").Rows(0)))
+        Assert.Equal({"MODIFICADO", "150", "350"}, Campos(Sql("SELECT Observ1, Gastos, Costo_ConGastos FROM Pedidos WHERE Pedido = 'ICX011'").Rows(0)))
         Assert.Equal({"150", "150"}, Campos(Sql("SELECT DTA, TOTAL FROM PedidosGastos WHERE Pedido = 'ICX011'").Rows(0)))
         Assert.Equal(1, F.SSTab.TabPages.Count)
         F.Dispose()
