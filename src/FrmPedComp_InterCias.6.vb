@@ -145,6 +145,7 @@ Partial Public Class FrmPedComp_InterCias
         If Val(Values1(2)) = 0 Then
             TxtPedido.Text = Values1(0)
             TxtFolio.Text = Values1(1)
+            AutoNumSuc = Values1(1)
             InsertaPedido = True
         Else
             MsgBox("El Pedido  no pudo darse de alta Correctamente, verifique informacion e intente nuevamente ", vbInformation, "Pedido De Compras")

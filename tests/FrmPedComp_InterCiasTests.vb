@@ -141,6 +141,7 @@ Public Class FrmPedComp_InterCiasTests
             Dim P As DataRow = Sql("SELECT Tipo, Estatus, Intercia, Proveedor, Id_Cliente, ServicioTaller, Articulos, Subtotal FROM Pedidos WHERE Pedido = @p0", Num).Rows(0)
             Assert.Equal({"UNICO", "Captura", "True", "300", "C00001", "SRV0000001", "2", "250"}, Campos(P))
             Assert.Equal(3, F.GridArti.Rows.Count)
+            Assert.Equal(Sql("SELECT AutoNumSuc FROM Pedidos WHERE Pedido = @p0", Num).Rows(0)(0).ToString, F.TxtAutoNumSuc.Text)
             Sql("DELETE FROM PedidosDet WHERE Pedido = @p0", Num)
             Sql("DELETE FROM Pedidos WHERE Pedido = @p0", Num)
         End Using
@@ -320,6 +321,28 @@ Public Class FrmPedComp_InterCiasTests
             Assert.Equal(Drawing.Color.WhiteSmoke, F.gbRef.BackColor)
             Assert.Empty(D.Mensajes)
         End Using
+        F.Dispose()
+    End Sub
+
+    ' Sin cotizacion elegida la alta se cancela: avisa y no inserta el pedido.
+    <Fact>
+    Public Sub Nuevo_SinCotizacion_NoDaDeAlta()
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        Dim Antes As Object = Sql("SELECT COUNT(*) FROM Pedidos").Rows(0)(0)
+        Using D As New Dialogos()
+            D.OtraForma = Sub(X As Form) X.Close()
+            Clic(F, "CmdNuevo")
+            F.CmbSucursal.Text = "MATRIZ"
+            F.CmbTipoPedido.Text = "RESURTIDO"
+            F.CmbDepartamento.Text = "TALLER"
+            F.CmbSolicitaPedido.SelectedValue = 1
+            F.cboTipoRelCli.Text = "Cotizacion"
+            Clic(F, "CmdAceptar")
+            Assert.Contains("no se ha especificado la Cotizacion", D.Mensajes.Last())
+            Assert.Equal("", F.TxtPedido.Text)
+        End Using
+        Assert.Equal(Antes, Sql("SELECT COUNT(*) FROM Pedidos").Rows(0)(0))
         F.Dispose()
     End Sub
 
