@@ -314,7 +314,7 @@ Public Module Conexiones
             "WHERE Pedido = @Pedido", Tr.Connection, Tr)
         Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
         Cmd.ExecuteNonQuery()
-        Cmd.CommandText = "UPDATE Pedidos SET Total = Subtotal + Impuestos, Costo_ConGastos = Costo_SinGastos + Gastos WHERE Pedido = @Pedido"
+        Cmd.CommandText = "UPDATE Pedidos SET Total = Subtotal + Impuestos, Costo_ConGastos = Costo_SinGastos + Gastos, Costo = Subtotal, ImpIva = Impuestos WHERE Pedido = @Pedido"
         Cmd.ExecuteNonQuery()
     End Sub
 

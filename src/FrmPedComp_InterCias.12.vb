@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class FrmPedComp_InterCias
     Inherits System.Windows.Forms.Form
 
-    Private Sub CmdReporteResumido_Click(sender As Object, e As EventArgs)
+    Private Sub CmdReporteResumido_Click(sender As Object, e As EventArgs) Handles CmdReporteResumido.Click
         If MsgBox("Deseas Generar El Reporte Resumido de los Pedidos de Compras Con los Parametros Seleccionados : " & Pedido, vbQuestion + vbYesNo, "Generar Reporte de Pedidos De Compras") = vbYes Then
             ' The viewer opens only when the data generation routine returns True.
             If GeneraReportePedidosResumido() Then
@@ -34,8 +34,8 @@ Partial Public Class FrmPedComp_InterCias
         End If
     End Sub
 
-    Private Sub CmdReporteDetallado_Click(sender As Object, e As EventArgs)
-        If MsgBox("Deseas Generar El Reporte Resumido de los Pedidos de Compras Con los Parametros Seleccionados : " & Pedido, vbQuestion + vbYesNo, "Generar Reporte de Pedidos De Compras") = vbYes Then
+    Private Sub CmdReporteDetallado_Click(sender As Object, e As EventArgs) Handles CmdReporteDetallado.Click
+        If MsgBox("Deseas Generar El Reporte Detallado de los Pedidos de Compras Con los Parametros Seleccionados : " & Pedido, vbQuestion + vbYesNo, "Generar Reporte de Pedidos De Compras") = vbYes Then
             If GeneraReportePedidosDetallado() Then
                 Dim FrmVer As FrmReporte
                 FrmVer = New FrmReporte

@@ -56,7 +56,9 @@ Partial Public Class FrmPedComp_InterCias
                     'Agrego los registros obtenidos
                     RowTemFact = dtRelacionPedidoFacturas.NewRow
                     RowTemFact("Pedido") = Reader("Pedido")
+                    RowTemFact("Fecha") = Reader("Fecha")
                     RowTemFact("Factura") = Reader("Factura")
+                    RowTemFact("Iva") = Reader("Iva")
                     RowTemFact("SubTotal_Factura") = Reader("SubTotal_Factura")
                     RowTemFact("Impuestos_Factura") = Reader("Impuestos_Factura")
                     RowTemFact("Total_Factura") = Reader("Total_Factura")
@@ -292,7 +294,7 @@ hayerror:
             frmCambiaEstatusPedArt.txtArticulo.Text = ArticuloTemp
             frmCambiaEstatusPedArt.txtRenglon.Text = RenglonArt
             frmCambiaEstatusPedArt.txtNombre.Text = NombreArt
-            frmCambiaEstatusPedArt.TxtPedido.Text = Pedido
+            frmCambiaEstatusPedArt.TxtPedido.Text = PedidoArt
             frmCambiaEstatusPedArt.txtDestino.Text = DestinoTemp
 
             'cambio el estatus de uno en uno

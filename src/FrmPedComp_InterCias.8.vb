@@ -115,6 +115,7 @@ Problema:
         Dim Cmd As SqlCommand
         Dim Dr As SqlDataReader
         Dim Sql As String
+        Dim CnnRpt As SqlConnection
 
         Sql = EstableceSqlReporte()
         GeneraReportePedidosResumido = False
@@ -123,6 +124,8 @@ Problema:
 
         Dr = Cmd.ExecuteReader
         Me.Cursor = Cursors.WaitCursor
+        CnnRpt = Glb_cnnServer()
+        Call New SqlCommand("DELETE FROM rpt_RepPedidosConInv", CnnRpt).ExecuteNonQuery()
 
         Glb_Id_Empresa = Trim(Glb_Id_Empresa)
         If Dr.HasRows = True Then
@@ -161,6 +164,7 @@ Problema:
                 Sql = Sql + "'" + FormatNumber(Dr("ImpIva"), 2) + "',  "
                 Sql = Sql + "'" + FormatNumber(Dr("SubTotal"), 2) + "',"
                 Sql = Sql + "'" + FormatNumber(Dr("Importe"), 2) + "') "
+                Call New SqlCommand(Sql, CnnRpt).ExecuteNonQuery()
                 Glb_Id_Empresa = Trim(CStr(Dr("id_Empresa")))
             End While
             DatosEmpresa(Trim(Glb_Id_Empresa))
@@ -171,6 +175,7 @@ Problema:
         Me.Cursor = Cursors.Default
 
         Dr.Close()
+        CnnRpt.Close()
         Dr = Nothing
         Exit Function
 Problema:
@@ -186,14 +191,17 @@ Problema:
         Dim Cmd As SqlCommand
         Dim Dr As SqlDataReader
         Dim Sql As String
+        Dim CnnRpt As SqlConnection
 
-        Sql = EstableceSqlReporte()
+        Sql = EstableceSqlReporteDetallado()
         GeneraReportePedidosDetallado = False
         cnn = Glb_cnnServer
         Cmd = New SqlCommand(Sql, cnn)
 
         Dr = Cmd.ExecuteReader
         Me.Cursor = Cursors.WaitCursor
+        CnnRpt = Glb_cnnServer()
+        Call New SqlCommand("DELETE FROM rpt_RepPedidosConInv", CnnRpt).ExecuteNonQuery()
 
         If Dr.HasRows = True Then
             While Dr.Read
@@ -214,7 +222,7 @@ Problema:
                 Sql = Sql + " Cantidad,     "
                 Sql = Sql + " ImpIva,       "
                 Sql = Sql + " SubTotal,     "
-                Sql = Sql + " Total   )     "
+                Sql = Sql + " Total, Articulo, NomArticulo ) "
                 Sql = Sql + " Values  (     "
                 Sql = Sql + "'" + Trim(CStr(Dr("id_Empresa"))) + "',      "
                 Sql = Sql + "'" + Trim(CStr(Dr("id_Sucursal"))) + "',     "
@@ -227,10 +235,12 @@ Problema:
                 Sql = Sql + "'" + Trim(CStr(Dr("NomProveedor"))) + "',    "
                 Sql = Sql + "'" + Trim(CStr(Dr("Observ1"))) + "',         "
                 Sql = Sql + "'" + Trim(CStr(Dr("Observ2"))) + "',         "
-                Sql = Sql + "'" + FormatNumber(Dr("Cantidad"), 2) + "',"
+                Sql = Sql + "'" + FormatNumber(Dr("Pedida"), 2) + "',"
                 Sql = Sql + "'" + FormatNumber(Dr("ImpIva"), 2) + "',  "
-                Sql = Sql + "'" + FormatNumber(Dr("SubTotal"), 2) + "',"
-                Sql = Sql + "'" + FormatNumber(Dr("Importe"), 2) + "') "
+                Sql = Sql + "'" + FormatNumber(Dr("CostoNeto"), 2) + "',"
+                Sql = Sql + "'" + FormatNumber(Dr("SubTotalArt"), 2) + "', "
+                Sql = Sql + "'" + Trim(CStr(Dr("Articulo"))) + "', '" + Trim(CStr(Dr("NomArticulo"))) + "') "
+                Call New SqlCommand(Sql, CnnRpt).ExecuteNonQuery()
                 Glb_Id_Empresa = Trim(CStr(Dr("id_Empresa")))
             End While
             DatosEmpresa(Trim(Glb_Id_Empresa))
@@ -241,6 +251,7 @@ Problema:
         Me.Cursor = Cursors.Default
 
         Dr.Close()
+        CnnRpt.Close()
         Dr = Nothing
         Exit Function
 Problema:

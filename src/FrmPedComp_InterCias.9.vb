@@ -95,6 +95,7 @@ Partial Public Class FrmPedComp_InterCias
         sSQL = sSQL + " P.Depto,                      "
         sSQL = sSQL + " P.LimiteCompras,              "
         sSQL = sSQL + " P.Estatus,                    "
+        sSQL = sSQL + " P.Observ1, P.Observ2,         "
         sSQL = sSQL + " PD.Renglon,                   "
         sSQL = sSQL + " PD.Articulo,                  "
         sSQL = sSQL + " PD.RecPed ,                  "

@@ -3535,6 +3535,6 @@ Partial Class FrmPedComp_InterCias
     Friend WithEvents Label108 As Label
     Friend WithEvents Label109 As Label
     Friend WithEvents Label110 As Label
-    Private WithEvents CmdReporteResumido As Button
-    Private WithEvents CmdReporteDetallado As Button
+    Friend WithEvents CmdReporteResumido As Button
+    Friend WithEvents CmdReporteDetallado As Button
 End Class

@@ -1,6 +1,8 @@
 ' Stand-in for the Crystal Reports runtime (SAP Crystal Reports for .NET), which cannot be had on
 ' these machines. It renders no .rpt layout: it keeps the report's name, its formula fields and the
 ' rows of its data source. ExportToDisk writes them as text; the viewer shows them in a grid.
+' A report that reads its data from the database (no SetDataSource) names it in its .rpt file, a
+' text stand-in: lines Conexion=<connection string> and Tabla=<table>; Refresh reads that table.
 ' Only the members fenroLix calls are here.
 Imports System.IO
 Imports System.Text
@@ -58,10 +60,19 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public ReadOnly Property DataDefinition As New DataDefinition
         Public ReadOnly Property Datos As DataTable
 
+        Private Conexion, Tabla As String
+
         Public Sub Load(fileName As String)
             _FileName = fileName
             _DataDefinition = New DataDefinition
             _Datos = Nothing
+            Conexion = Nothing
+            Tabla = Nothing
+            If Not File.Exists(fileName) Then Return
+            For Each linea In File.ReadAllLines(fileName)
+                If linea.StartsWith("Conexion=") Then Conexion = linea.Substring(9)
+                If linea.StartsWith("Tabla=") Then Tabla = linea.Substring(6).Trim()
+            Next
         End Sub
 
         Public Sub SetDataSource(dataSet As Object)
@@ -73,6 +84,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         Public Sub Refresh()
+            If Tabla Is Nothing OrElse Conexion Is Nothing Then Return
+            Using cnn As New SqlClient.SqlConnection(Conexion)
+                cnn.Open()
+                Dim t As New DataTable
+                t.Load(New SqlClient.SqlCommand("SELECT * FROM " & Tabla, cnn).ExecuteReader())
+                _Datos = t
+            End Using
         End Sub
 
         ' The report as text: its name, each formula field, then the data-source rows (tab separated).
