@@ -427,7 +427,7 @@ Public Module Conexiones
             Dim Tr As SqlTransaction = Cnn.BeginTransaction()
             Try
                 Dim Cmd As New SqlCommand("UPDATE Pedidos SET Proveedor = @p2, Id_Cliente = @p3, Fecha = @p4, Depto = @p5, Id_Comprador = @p6, Concepto_Gasto = @p7, Solicita = @p8, Id_Solicita = @p8, Observ1 = @p9, Observ2 = @p10, Pedimento = @p11, GUIA = @p12, Referencia = @p13, Moneda = @p14, TCambio1 = @p15, " &
-                    "Es_T1 = @p30, IVA_Pedimento = @p31, IVA_Aduanal = @p32, IVA_DHL = @p33, IVA_NoDeducible = @p34, IVA_Compras = @p35, IVA_Retenido = @p36, IVA_Fletes = @p37, Proveedor_aa = @p38, Proveedor_dd = @p39, Gastos = @p28, VOR = @p27, Fum = @Fum, Id_Usuario = @Usuario " &
+                    "Es_T1 = @p30, IVA_Pedimento = @p31, IVA_Aduanal = @p32, IVA_DHL = @p33, IVA_NoDeducible = @p34, IVA_Compras = @p35, IVA_Retenido = @p36, IVA_Fletes = @p37, Proveedor_aa = @p38, Proveedor_dd = @p39, Gastos = @p28, Costo_ConGastos = Costo_SinGastos + @p28, VOR = @p27, Fum = @Fum, Id_Usuario = @Usuario " &
                     "WHERE Id_Empresa = @p0 AND Pedido = @p29", Cnn, Tr)
                 For i As Integer = 0 To 41
                     Cmd.Parameters.AddWithValue("@p" & i, If(i >= 15 AndAlso i <> 29 AndAlso i <> 38 AndAlso i <> 39, CObj(Val(D(i))), D(i)))
@@ -661,7 +661,7 @@ Public Module Conexiones
 
     ' Altas (1), bajas (2) y cambios (3) del pedido; 1 y 3 escriben sus renglones desde Detalle
     ' (renglon, articulo, Fecha, concepto, cantidad, Subtotal, impuestos, retenciones, Total, iva,
-    ' ret, Xml, Ticket, FolioTicket).
+    ' ret, Xml, Ticket, FolioTicket); el cambio deja el empleado del prestamo con que se dio de alta.
     Public Function PRO_SP_ABC_Pedidos(ByVal Sucursal As String, ByVal Id_Vehiculo As String, ByVal Pedido As String, ByVal Tipo As String, ByVal Fecha As String, ByVal Proveedor As Object,
                                        ByVal Concepto As String, ByVal Subtotal As Double, ByVal Impuestos As Double, ByVal Retenciones As Double, ByVal Total As Double, ByVal Odometro As Double,
                                        ByVal Usuario As String, ByVal Detalle As DataTable, ByVal ABC As String, ByVal CantSolicitada As Double, ByVal CantReal As Double, ByVal Id_Empleado As Integer) As Boolean
@@ -686,7 +686,7 @@ Public Module Conexiones
                     Return True
                 Case "3"
                     Cmd.CommandText = "UPDATE ActFijos_Pedidos SET Fecha = @Fecha, Proveedor = @Proveedor, Concepto = @Concepto, Kilometraje = @Odometro, Subtotal = @Subtotal, Iva = @Impuestos, Retenciones = @Retenciones, Total = @Total, " &
-                                      "CantidadSolicitada = @Solicitada, CantidadReal = @Real, Usuario = @Usuario, Id_EmpleadoPrestamo = CASE WHEN @Empleado = 0 THEN Id_EmpleadoPrestamo ELSE @Empleado END WHERE Pedido = @Pedido AND Id_Empresa = @Empresa"
+                                      "CantidadSolicitada = @Solicitada, CantidadReal = @Real, Usuario = @Usuario WHERE Pedido = @Pedido AND Id_Empresa = @Empresa"
                 Case Else
                     Throw New Exception("Accion no valida: " & ABC)
             End Select
@@ -1269,5 +1269,6 @@ Public Module Conexiones
     Public Sub MostrarBoxLoading()
         Application.Run(New Form With {.Text = "Cargando...", .Size = New Size(240, 60), .StartPosition = FormStartPosition.CenterScreen, .ControlBox = False, .TopMost = True})
     End Sub
+
 
 End Module
