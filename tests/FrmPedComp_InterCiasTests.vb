@@ -494,6 +494,46 @@ Public Class FrmPedComp_InterCiasTests
         F.Dispose()
     End Sub
 
+    ' Con iAccion 2, un pedido que genero un pedido de taller imprime tambien ese (dsAlmacen).
+    <Fact>
+    Public Sub Imprimir_ConPedidoDeTaller_LoImprimeTambien()
+        Dim Pedido = PedidoActualizado("IC9T08")
+        Sql("UPDATE Pedidos SET ServicioTaller = 'IC9TLL' WHERE Pedido = @p0", Pedido)
+        Sql("DELETE FROM PedidosTallerDet WHERE Pedido = 'IC9TLL'")
+        Sql("INSERT IGNORE INTO NombresUsuarioWeb (Id, Nombre) VALUES ('U9', 'RECEPCION TALLER')")
+        Sql("INSERT IGNORE INTO Marcas VALUES (9, 'MARCA9')")
+        Sql("INSERT IGNORE INTO TipoMaquinaria VALUES (9, 'EXCAVADORA')")
+        Sql("INSERT IGNORE INTO ModeloMaquinaria VALUES (9, 'MOD-9', 9)")
+        Sql("INSERT IGNORE INTO Maquinaria VALUES ('MAQ9', 'C00001', 9, 9, 'SERIE9', 0)")
+        Sql("INSERT IGNORE INTO Sucursales VALUES (1, '1', 'MATRIZ')")
+        Sql("INSERT IGNORE INTO ACTFEmpleados VALUES (9, 'JUAN', 'PEREZ', 'LOPEZ')")
+        Sql("INSERT IGNORE INTO RecepcionMaquinaria (Movimiento, Folio, Id_Cliente, Id_Maquinaria, FechaRecepcion, Concepto, Id_Empresa, Id_Sucursal_Taller, Id_Sucursal_Proveedor, Id_Usuario_Recibio, Id_Empleado) VALUES ('IC9SRV', 9, 'C00001', 'MAQ9', NOW(), 'REPARACION', '1', '1', '1', 'U9', 9)")
+        Sql("INSERT IGNORE INTO PedidosTaller (Pedido, Tipo, Fecha, Movimiento, Solicita) VALUES ('IC9TLL', 'TALLER', NOW(), 'IC9SRV', 'U9')")
+        Sql("INSERT INTO PedidosTallerDet (Pedido, Renglon, Articulo, Pedida, Pendiente, PrecioVenta, ImportePrecioVenta) VALUES ('IC9TLL', 1, 'ART-001', 2, 2, 150, 300)")
+        Dim F As FrmPedComp_InterCias = Nothing
+        Abre(F)
+        iAccion = 2
+        Try
+            Using D As New Dialogos()
+                Lista(F, Pedido, "ColEstatusImp")
+                ClicCelda(F, "Grid_CellContentClick", F.Grid)
+                Assert.Equal(1, D.Mensajes.Count)
+                Assert.Contains("IC9TLL", D.Mensajes(0))
+            End Using
+            Dim Taller = Application.OpenForms.OfType(Of FrmReporte).Last()
+            Dim Filas = CType(Taller.Visor.Grid.DataSource, DataTable)
+            Assert.Equal("IC9TLL", Filas.Rows(0)("Pedido"))
+            Assert.Equal("JUAN PEREZ LOPEZ", Filas.Rows(0)("Mecanico"))
+            Assert.Equal("300.00", Filas.Rows(0)("Importe"))
+        Finally
+            iAccion = 0
+            For Each V In Application.OpenForms.OfType(Of FrmReporte).ToList()
+                V.Dispose()
+            Next
+            F.Dispose()
+        End Try
+    End Sub
+
     ' Los reportes resumido y detallado muestran los pedidos de los filtros (uno por pedido o por renglon).
     <Fact>
     Public Sub Reportes_ResumidoYDetalladoMuestranLosPedidosDeLosFiltros()
