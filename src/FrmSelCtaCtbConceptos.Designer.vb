@@ -78,7 +78,7 @@ Partial Class FrmSelCtaCtbConceptos
         Me.DgvConceptos.AllowUserToAddRows = False
         Me.DgvConceptos.AllowUserToDeleteRows = False
         Me.DgvConceptos.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DgvConceptos.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.DgvConceptos.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.DgvConceptos.Location = New System.Drawing.Point(8, 36)
         Me.DgvConceptos.MultiSelect = False
         Me.DgvConceptos.Name = "DgvConceptos"

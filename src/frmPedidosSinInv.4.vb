@@ -75,7 +75,7 @@ Partial Public Class frmPedidosSinInv
                 DpFecha.Value = Format(DpFecha.Value, "dd/MM/yyyy")
                 TxtCodProveedor.Text = Trim(dr("Proveedor"))
 
-                TxtNomProveedor.Text = TraeProveedor(Trim(dr("Proveedor")), "", Trim(dr("Tipo")))
+                TxtNomProveedor.Text = TraeProveedor(Trim(dr("Proveedor")), "", Trim(CboTipoProvAcr.Text))
 
                 CmbMoneda.Text = Trim(dr("Moneda"))
                 TxtEstatus.Text = Trim(dr("Estatus"))

@@ -46,7 +46,7 @@ Partial Class frmSelEmpleado_ctatctb
         Me.DgvEmpleados.AllowUserToAddRows = False
         Me.DgvEmpleados.AllowUserToDeleteRows = False
         Me.DgvEmpleados.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DgvEmpleados.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.DgvEmpleados.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.DgvEmpleados.Location = New System.Drawing.Point(8, 36)
         Me.DgvEmpleados.MultiSelect = False
         Me.DgvEmpleados.Name = "DgvEmpleados"

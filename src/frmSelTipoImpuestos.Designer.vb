@@ -30,7 +30,7 @@ Partial Class frmSelTipoImpuestos
         Me.DgvImpuestos.AllowUserToAddRows = False
         Me.DgvImpuestos.AllowUserToDeleteRows = False
         Me.DgvImpuestos.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DgvImpuestos.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.DgvImpuestos.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.DgvImpuestos.Location = New System.Drawing.Point(8, 8)
         Me.DgvImpuestos.MultiSelect = False
         Me.DgvImpuestos.Name = "DgvImpuestos"

@@ -125,7 +125,7 @@ Partial Class frmVerCtbPoliza
         Me.DgvPartidas.AllowUserToAddRows = False
         Me.DgvPartidas.AllowUserToDeleteRows = False
         Me.DgvPartidas.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.DgvPartidas.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.DgvPartidas.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.DgvPartidas.Location = New System.Drawing.Point(8, 88)
         Me.DgvPartidas.MultiSelect = False
         Me.DgvPartidas.Name = "DgvPartidas"

@@ -129,6 +129,7 @@ Public Class frmPedidosSinInvTests
             Pulsa(F, "CmdModificar")
             Assert.Equal(Numero, F.TxtPedido.Text)
             Assert.Equal(2, F.GridArti.Rows.Count)
+            Assert.Equal("1180-001", F.gridImpuestos.Rows(0).Cells("ColctactbImp").Value)
             F.GridArti.CurrentCell = F.GridArti.Rows(1).Cells(1)
             Pulsa(F, "cmdQuitarDet")
             F.TxtConcepto.Text = "SOLO PAPELERIA"
