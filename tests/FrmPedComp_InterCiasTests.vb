@@ -362,11 +362,12 @@ Public Class FrmPedComp_InterCiasTests
     <Fact>
     Public Sub Facturas_RelacionaDosYQuitaUna()
         Dim Pedido = PedidoActualizado("IC9T01")
+        Sql("UPDATE Pedidos SET Estatus = 'Captura' WHERE Pedido = @p0", Pedido)
         Dim F As FrmPedComp_InterCias = Nothing
         Abre(F)
         Using D As New Dialogos()
             Lista(F, Pedido)
-            Clic(F, "CmdConsultar")
+            Clic(F, "CmdModificar")
             F.SSTab.SelectedTab = F.TabReferencias
             For Each Fac In {"FA-1", "FA-2"}
                 F.txt_Factura.Text = Fac
