@@ -554,7 +554,7 @@ Public Class FrmPedComp_InterCiasTests
             Clic(F, "CmdReporteResumido")
             Dim Res = Visor("Resumido").Rows.Cast(Of DataRow).Select(Function(R) CStr(R("Pedido"))).ToList()
             Clic(F, "CmdReporteDetallado")
-            Dim Det = Visor("Detallado").Rows.Cast(Of DataRow).Where(Function(R) CStr(R("Pedido")) = Pedido).Select(Function(R) CStr(R("Articulo"))).ToArray()
+            Dim Det = Visor("Detallado").Rows.Cast(Of DataRow).Where(Function(R) CStr(R("Pedido")) = Pedido).Select(Function(R) CStr(R("Articulo"))).OrderBy(Function(A) A).ToArray()
             Assert.Empty(D.Mensajes.Where(Function(M) Not M.StartsWith("Deseas")))
             Assert.Contains(Pedido, Res)
             Assert.DoesNotContain(Fuera, Res)
