@@ -269,10 +269,11 @@ Public Class frmPedidosSinInvTests
     Public Sub ImportarExcelReemplazaElDetalle()
         Dim Numero As String = PedidoConRenglones()
         Using F As frmPedidosSinInv = Modifica(Numero), D As New Dialogos()
+            Dim Lista As Integer = F.Grid.Rows.Count
             Invoca(F, "ImportExcellToDataGridView", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivos", "pedido.xlsx"))
             Assert.Empty(D.Mensajes)
             Assert.Equal(2, F.GridArti.Rows.Count)
-            Assert.Equal(2, F.Grid.Rows.Count)
+            Assert.Equal(Lista, F.Grid.Rows.Count)
             Assert.Equal(FormatNumber(5800, 2), F.TxtTotal.Text)
             Pulsa(F, "CmdAceptar")
         End Using
