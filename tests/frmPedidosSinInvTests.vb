@@ -342,4 +342,22 @@ Public Class frmPedidosSinInvTests
         Assert.Equal(4, Partidas)
     End Sub
 
+    <Fact>
+    Public Sub ConsultarCancelaYSalir()
+        Dim Numero As String = PedidoConRenglones()
+        Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
+            Pulsa(F, "CmdConsultar")
+            Assert.Equal(Numero, F.TxtPedido.Text)
+            Assert.Equal(F.TabPedidos, F.SSTab.SelectedTab)
+            Assert.False(F.pnl_conceptos_general.Enabled)
+            Assert.False(F.TxtCodProveedor.Enabled)
+            Pulsa(F, "CmdCancela")
+            Assert.Equal(F.TabIndice, F.SSTab.SelectedTab)
+            Assert.Equal("", F.TxtPedido.Text)
+            Pulsa(F, "CmdSalir")
+            Assert.True(F.IsDisposed)
+            Assert.Equal(0, AccionPedidosSinInv)
+        End Using
+    End Sub
+
 End Class
