@@ -98,13 +98,13 @@ CREATE TABLE IF NOT EXISTS Nom_Empleados (
 
 INSERT IGNORE INTO Control.Empresas (Id, Id_Empresa, Nombre, Domicilio, Ciudad, Estado, Pais, RFC, Telefono)
 VALUES (1, '1', 'EMPRESA DEMO SA DE CV', 'AV. PRINCIPAL 100', 'MONTERREY', 'NUEVO LEON', 'MEXICO', 'EDE010101AAA', '81 0000 0000');
-INSERT IGNORE INTO Gob_Sucursales (Id, Id_Sucursal, Nombre, Cve_Tipo) VALUES (1, 'MATRIZ', 'MATRIZ', 1);
-INSERT IGNORE INTO Gob_Rel_DirEmpSuc (Id_Empresa, Id_Sucursal, Clave) VALUES ('1', 'MATRIZ', '01');
+INSERT IGNORE INTO Gob_Sucursales (Id, Id_Sucursal, Nombre, Cve_Tipo) VALUES (1, 'MATR', 'MATRIZ', 1);
+INSERT IGNORE INTO Gob_Rel_DirEmpSuc (Id_Empresa, Id_Sucursal, Clave) VALUES ('1', 'MATR', '01');
 INSERT IGNORE INTO Nom_Empleados (Id_Empleado, Nombre, App, Apm, Id_Puesto) VALUES (1, 'ADMINISTRADOR', '', '', 0);
 INSERT IGNORE INTO Gob_Usuarios (Id, Usuario, Nombre, Grupo, Id_Empresa_Default, TipoPerfil, Id_Empleado, Prefijo_Reporte, TipoSucursales)
 VALUES (1, 'ADMIN', 'ADMINISTRADOR', 'ADMINISTRADORES', '1', 'ADMINISTRADOR', 1, '', '1');
 INSERT IGNORE INTO Gob_Gruposdet (Grupo, Tipo, Elemento) VALUES
-  ('ADMINISTRADORES', 'SUCURSAL', 'MATRIZ'),
+  ('ADMINISTRADORES', 'SUCURSAL', 'MATR'),
   ('ADMINISTRADORES', 'PERMISO', 'CAMBIO_PEDIDO_COMBUSTIBLE'),
   ('ADMINISTRADORES', 'PERMISO', 'CARGA_COMBUSTIBLE_CONSEJO'),
   ('ADMINISTRADORES', 'PERMISO', 'CONFIRMAR_GAS_PRA_OTROS'),

@@ -171,8 +171,8 @@ CREATE TABLE IF NOT EXISTS MovtosInventDet (
 INSERT IGNORE INTO DeptosCompra (Depto, TipoPedido) VALUES ('REFACCIONES', 'RESURTIDO'), ('TALLER', 'RESURTIDO');
 INSERT IGNORE INTO ConceptosGastos (Id_Empresa, Depto, Concepto) VALUES
   ('1', 'REFACCIONES', 'REFACCIONES TALLER'), ('1', 'TALLER', 'TRABAJOS EXTERNOS');
-INSERT IGNORE INTO LimitesCompras (Id_Empresa, Id_Sucursal, LimiteCompras) VALUES ('1', 'MATRIZ', 'GENERAL');
-INSERT IGNORE INTO Operaciones (Id_Empresa, Id_Sucursal, Operacion, Folio) VALUES ('1', 'MATRIZ', 'UNICO', 0), ('1', 'MATRIZ', 'RESURTIDO', 0);
+INSERT IGNORE INTO LimitesCompras (Id_Empresa, Id_Sucursal, LimiteCompras) VALUES ('1', 'MATR', 'GENERAL');
+INSERT IGNORE INTO Operaciones (Id_Empresa, Id_Sucursal, Operacion, Folio) VALUES ('1', 'MATR', 'UNICO', 0), ('1', 'MATR', 'RESURTIDO', 0);
 INSERT IGNORE INTO Proveedores (Id_Empresa, Proveedor, Id_Proveedor, Nombre, Tipo, Estatus, RFC, CtaPro1, CtaPro_dd, Intercia)
 VALUES ('1', 300, 300, 'MAQUINARIA HERMANA SA DE CV', 'PROVEEDOR', 'NORMAL', 'MHE010101AAA', '2101-0300', '1107-0300', 1);
 INSERT IGNORE INTO Clientes (Id_Cliente, Nombre, RFC) VALUES ('C00001', 'CONSTRUCTORA DEL VALLE SA', 'CVA010101AAA');

@@ -6,7 +6,7 @@ Imports fenroLix
 ' Pedidos de combustible y gastos: frmLibraPedidosPorEmpleado con su FrmLibraPedidos embebida.
 ' Datos: vehiculo 9401 de JUAN PEREZ LOPEZ y 9402 del consejo (DIRECTOR); proveedores 9401 GAS
 ' PRUEBA y 9402 SI VALE (combustible) y 9403 PAPELERIA (gastos); empleada 9402 ANA RUIZ para
-' prestamos; usuario PEDPRU (sucursal MATRIZ, permiso CONFIRMAR_GAS_PRA_OTROS, sin el del consejo).
+' prestamos; usuario PEDPRU (sucursal MATR, permiso CONFIRMAR_GAS_PRA_OTROS, sin el del consejo).
 Public Class FrmLibraPedidosTests
     Implements IDisposable
 
@@ -30,12 +30,12 @@ Public Class FrmLibraPedidosTests
         Sql("INSERT INTO Nom_Empleados (Id_Empleado, Nombre, App, Apm, Id_Puesto) VALUES (9401, 'JUAN', 'PEREZ', 'LOPEZ', 9401), (9402, 'ANA', 'RUIZ', '', 9401)")
         Sql("INSERT INTO Nom_Rel_Emp_Emp (id_empleado, id_empresa, Estatus) VALUES (9401, '1', 1), (9402, '1', 1)")
         Sql("INSERT INTO Nom_Puestos (Id_Puesto, descripcion) VALUES (9401, 'CHOFER')")
-        Sql("INSERT INTO ActFijos_Vehiculo (id_vehiculo, Id_Empresa, Id_Sucursal, Id_Empleado, matricula, EsConsejo) VALUES (9401, '1', 'MATRIZ', 9401, 'ABC123', 0)")
-        Sql("INSERT INTO ActFijos_Vehiculo (id_vehiculo, Id_Empresa, Id_Sucursal, conductor, EsConsejo) VALUES (9402, '1', 'MATRIZ', 'DIRECTOR', 1)")
+        Sql("INSERT INTO ActFijos_Vehiculo (id_vehiculo, Id_Empresa, Id_Sucursal, Id_Empleado, matricula, EsConsejo) VALUES (9401, '1', 'MATR', 9401, 'ABC123', 0)")
+        Sql("INSERT INTO ActFijos_Vehiculo (id_vehiculo, Id_Empresa, Id_Sucursal, conductor, EsConsejo) VALUES (9402, '1', 'MATR', 'DIRECTOR', 1)")
         Sql("INSERT INTO ProveedorCombustible (Id_Empresa, Id_Proveedor, nombre, Tipo) VALUES ('1', 9401, 'GAS PRUEBA', 'COMBUSTIBLE'), ('1', 9402, 'SI VALE', 'COMBUSTIBLE'), ('1', 9403, 'PAPELERIA', 'GASTOS')")
         Sql("INSERT INTO Proveedores (Id_Empresa, Proveedor, Id_Proveedor, Nombre) VALUES ('1', 9401, 9401, 'GAS PRUEBA'), ('1', 9402, 9402, 'SI VALE'), ('1', 9403, 9403, 'PAPELERIA')")
         Sql("INSERT INTO Gob_Usuarios (Id, Usuario, Nombre, Grupo, Id_Empresa_Default, TipoPerfil, Id_Empleado, TipoSucursales) VALUES (9401, 'PEDPRU', 'PRUEBA', 'PEDPRU', '1', 'INCLUYENTE', 9401, '1')")
-        Sql("INSERT INTO Gob_Gruposdet (Grupo, Tipo, Elemento) VALUES ('PEDPRU', 'SUCURSAL', 'MATRIZ'), ('PEDPRU', 'PERMISO', 'CONFIRMAR_GAS_PRA_OTROS')")
+        Sql("INSERT INTO Gob_Gruposdet (Grupo, Tipo, Elemento) VALUES ('PEDPRU', 'SUCURSAL', 'MATR'), ('PEDPRU', 'PERMISO', 'CONFIRMAR_GAS_PRA_OTROS')")
         Glb_Usuario = "PEDPRU"
     End Sub
 
@@ -56,7 +56,7 @@ Public Class FrmLibraPedidosTests
     ' Pedido de la lista (vehiculo 9401 salvo que se diga), de hoy.
     Private Sub Pedido(ByVal Clave As String, ByVal Proveedor As Integer, ByVal Real As Double, Optional ByVal Vehiculo As Integer = 9401, Optional ByVal Km As Integer = 1000)
         Sql("INSERT INTO ActFijos_Pedidos (Id_Empresa, Pedido, Tipo, Estatus, Fecha, Id_Vehiculo, Id_Sucursal, Proveedor, NombreSolicitante, CantidadSolicitada, CantidadReal, Concepto, Kilometraje) " &
-            "VALUES ('1', @p0, 'COMBUSTIBLE', 'CAPTURA', @p1, @p2, 'MATRIZ', @p3, 'JUAN PEREZ LOPEZ', 40, @p4, 'CARGA', @p5)", Clave, Date.Today, Vehiculo, Proveedor, Real, Km)
+            "VALUES ('1', @p0, 'COMBUSTIBLE', 'CAPTURA', @p1, @p2, 'MATR', @p3, 'JUAN PEREZ LOPEZ', 40, @p4, 'CARGA', @p5)", Clave, Date.Today, Vehiculo, Proveedor, Real, Km)
     End Sub
 
     Private Sub Clic(ByVal Nombre As String)
@@ -93,7 +93,7 @@ Public Class FrmLibraPedidosTests
         Assert.Equal({"COMBUSTIBLE", "CONSUMOS", "GASTOS", "SERVICIOS"}, Textos(F.cmbTipoPedido))
         Assert.Equal({"CAPTURA", "ACTUALIZAD", "CONFIRMADO"}, Textos(F.cmbEstatusConsulta))
         Assert.Equal("TODAS", F.cmblFiltroSucursal.Text)
-        Assert.Contains("MATRIZ", Textos(F.cmblFiltroSucursal))
+        Assert.Contains("MATR", Textos(F.cmblFiltroSucursal))
         Assert.Equal({"SELECCIONAR", "NO AUTORIZADO"}, Textos(F.cmbFiltroVehiculo).Take(2))
         Assert.Contains("9401 JUAN PEREZ LOPEZ", Textos(F.cmbFiltroVehiculo))
         Assert.Contains("GAS PRUEBA", Textos(F.cmbFiltroProveedor))
@@ -164,7 +164,7 @@ Public Class FrmLibraPedidosTests
         Assert.Equal(40, CDbl(P("CantidadSolicitada")))
         Assert.Equal(9401, CInt(P("Proveedor")))
         Assert.Equal("JUAN PEREZ LOPEZ", P("NombreSolicitante"))
-        Assert.Equal("MATRIZ", P("Id_Sucursal"))
+        Assert.Equal("MATR", P("Id_Sucursal"))
         Assert.NotNull(Fila(P("Pedido").ToString))
         Assert.True(Host.BtnCrear.Visible)
     End Sub

@@ -73,7 +73,7 @@ Public Class FrmModificarSolicitudcombustibleTests
     Public Sub ModificarDesdeLaListaDePedidos()
         Abre().Close()
         Sql("DELETE FROM ActFijos_Vehiculo WHERE id_vehiculo = 9311")
-        Sql("INSERT INTO ActFijos_Vehiculo (id_vehiculo, Id_Empresa, Id_Sucursal, conductor, EsConsejo) VALUES (9311, '1', 'MATRIZ', 'GERENTE', 1)")
+        Sql("INSERT INTO ActFijos_Vehiculo (id_vehiculo, Id_Empresa, Id_Sucursal, conductor, EsConsejo) VALUES (9311, '1', 'MATR', 'GERENTE', 1)")
         Sql("UPDATE ActFijos_Pedidos SET Id_Vehiculo = 9311, Fecha = @p0 WHERE Pedido = 'TM1'", Date.Today)
         Dim Abierta As String = ""
         Using D As New Dialogos()

@@ -55,9 +55,9 @@ Public Class FrmPedComp_InterCiasTests
             Sql("DELETE FROM " & T & " WHERE Pedido = @p0", Num)
         Next
         Sql("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Id_Solicita, Depto, Id_Comprador, Concepto_Gasto, Formato, Observ1, Estatus, EstatusImp, Confirmo, TempAutorizado, CentroGastos, Intercia, Moneda, TCambio1, Es_Articulo, ServicioTaller, Cotizacion, Articulos, Cantidad, Subtotal, Impuestos, Total, Costo_SinGastos, Fum, Id_Usuario) " &
-            "VALUES ('1','MATRIZ',@p0,'UNICO',NOW(),'300','C00001','1','1','TALLER','1','TRABAJOS EXTERNOS','PEDIDO','PRUEBA',@p1,'NO','SI','SI','MATRIZ',1,'Pesos',1,1,'SRV0000001','000000000000',1,2,200,32,232,200,NOW(),'ADMIN')", Num, Estatus)
+            "VALUES ('1','MATR',@p0,'UNICO',NOW(),'300','C00001','1','1','TALLER','1','TRABAJOS EXTERNOS','PEDIDO','PRUEBA',@p1,'NO','SI','SI','MATR',1,'Pesos',1,1,'SRV0000001','000000000000',1,2,200,32,232,200,NOW(),'ADMIN')", Num, Estatus)
         Sql("INSERT INTO PedidosDet (Id_Empresa, Id_Sucursal, Id_Sucursal1, Pedido, Renglon, Articulo, RecPed, IdRastreo, EstatusMercancia, Pedida, Recibida, Rechazada, CantPendiente, Costo, ImpIva, CostoNeto, Descto1) " &
-            "VALUES ('1','MATRIZ','MATRIZ',@p0,1,'ART-001','','','',2,0,0,2,100,16,100,0)", Num)
+            "VALUES ('1','MATR','MATR',@p0,1,'ART-001','','','',2,0,0,2,100,16,100,0)", Num)
     End Sub
 
     ' Los valores del renglon como texto (montos sin ceros de mas).
@@ -88,9 +88,9 @@ Public Class FrmPedComp_InterCiasTests
     Public Sub Refrescar_ListaLosPedidosInterCiasSegunFiltros()
         Sql("DELETE FROM Pedidos WHERE Pedido IN ('ICT001', 'ICT002', 'ICT003')")
         Sql("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Depto, Id_Comprador, Concepto_Gasto, Formato, Observ1, Estatus, CentroGastos, Intercia, Fum, Id_Usuario) VALUES " &
-            "('1','MATRIZ','ICT001','UNICO',NOW(),'300','C00001','1','TALLER','1','X','PEDIDO','A','Captura','MATRIZ',1,NOW(),'ADMIN')," &
-            "('1','MATRIZ','ICT002','RESURTIDO',NOW(),'300','000000','1','TALLER','1','X','ORDEN','B','Actualizad','MATRIZ',1,NOW(),'ADMIN')," &
-            "('1','MATRIZ','ICT003','UNICO',NOW(),'300','C00001','1','TALLER','1','X','PEDIDO','C','Captura','MATRIZ',0,NOW(),'ADMIN')")
+            "('1','MATR','ICT001','UNICO',NOW(),'300','C00001','1','TALLER','1','X','PEDIDO','A','Captura','MATR',1,NOW(),'ADMIN')," &
+            "('1','MATR','ICT002','RESURTIDO',NOW(),'300','000000','1','TALLER','1','X','ORDEN','B','Actualizad','MATR',1,NOW(),'ADMIN')," &
+            "('1','MATR','ICT003','UNICO',NOW(),'300','C00001','1','TALLER','1','X','PEDIDO','C','Captura','MATR',0,NOW(),'ADMIN')")
         Dim F As FrmPedComp_InterCias = Nothing
         Abre(F)
         Dim Pedidos = Function() F.Grid.Rows.Cast(Of DataGridViewRow).Select(Function(R) CStr(R.Cells("ColPedido").Value)).Where(Function(P) P.StartsWith("ICT")).OrderBy(Function(P) P).ToArray()
@@ -124,7 +124,7 @@ Public Class FrmPedComp_InterCiasTests
             D.OtraForma = Articulo("ART-001", "2", "100")
             Clic(F, "CmdNuevo")
             Application.DoEvents()
-            F.CmbSucursal.Text = "MATRIZ"
+            F.CmbSucursal.Text = "MATR"
             F.CmbTipoPedido.Text = "UNICO"
             F.CmbDepartamento.Text = "TALLER"
             Llama(F, "CmbDepartamento_LostFocus")
@@ -334,7 +334,7 @@ Public Class FrmPedComp_InterCiasTests
         Using D As New Dialogos()
             D.OtraForma = Sub(X As Form) X.Close()
             Clic(F, "CmdNuevo")
-            F.CmbSucursal.Text = "MATRIZ"
+            F.CmbSucursal.Text = "MATR"
             F.CmbTipoPedido.Text = "RESURTIDO"
             F.CmbDepartamento.Text = "TALLER"
             F.CmbSolicitaPedido.SelectedValue = 1
@@ -355,9 +355,9 @@ Public Class FrmPedComp_InterCiasTests
             Sql("DELETE FROM " & T & If(T = "Com_SolicitudesAutorizacion", " WHERE Movimiento = @p0", " WHERE Pedido = @p0"), Pedido)
         Next
         Sql("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Pedido, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Depto, Id_Comprador, Concepto_Gasto, Formato, Observ1, Estatus, EstatusImp, Confirmo, CentroGastos, LimiteCompras, Intercia, Articulos, Cantidad, Subtotal, Impuestos, Total, Costo, ImpIva, Fum, Id_Usuario) " &
-            "VALUES ('1','MATRIZ',@p0,'UNICO',CURDATE(),'300','C00001','1','TALLER','1','X','ORDEN','PRUEBA','Actualizad','NO','PENDIENTE','','GENERAL',1,2,6,900,144,1044,900,144,NOW(),'ADMIN')", Pedido)
+            "VALUES ('1','MATR',@p0,'UNICO',CURDATE(),'300','C00001','1','TALLER','1','X','ORDEN','PRUEBA','Actualizad','NO','PENDIENTE','','GENERAL',1,2,6,900,144,1044,900,144,NOW(),'ADMIN')", Pedido)
         Sql("INSERT INTO PedidosDet (Id_Empresa, Id_Sucursal, Id_Sucursal1, Pedido, Renglon, Articulo, RecPed, Pedida, CantPendiente, Costo, ImpIva, CostoNeto) VALUES " &
-            "('1','MATRIZ','MATRIZ',@p0,1,'ART-001','X',4,4,100,16,100), ('1','MATRIZ','MATRIZ',@p0,2,'ART-002','X',2,2,250,40,250)", Pedido)
+            "('1','MATR','MATR',@p0,1,'ART-001','X',4,4,100,16,100), ('1','MATR','MATR',@p0,2,'ART-002','X',2,2,250,40,250)", Pedido)
         Return Pedido
     End Function
 
@@ -530,7 +530,7 @@ Public Class FrmPedComp_InterCiasTests
         Sql("INSERT IGNORE INTO TipoMaquinaria VALUES (9, 'EXCAVADORA')")
         Sql("INSERT IGNORE INTO ModeloMaquinaria VALUES (9, 'MOD-9', 9)")
         Sql("INSERT IGNORE INTO Maquinaria VALUES ('MAQ9', 'C9T', 9, 9, 'SERIE9', 0)")
-        Sql("INSERT IGNORE INTO Sucursales VALUES (1, '1', 'MATRIZ')")
+        Sql("INSERT IGNORE INTO Sucursales VALUES (1, '1', 'MATR')")
         Sql("INSERT IGNORE INTO ACTFEmpleados VALUES (9, 'JUAN', 'PEREZ', 'LOPEZ')")
         Sql("INSERT IGNORE INTO RecepcionMaquinaria (Movimiento, Folio, Id_Cliente, Id_Maquinaria, FechaRecepcion, Concepto, Id_Empresa, Id_Sucursal_Taller, Id_Sucursal_Proveedor, Id_Usuario_Recibio, Id_Empleado) VALUES ('IC9SRV', 9, 'C9T', 'MAQ9', NOW(), 'REPARACION', '1', '1', '1', 'U9', 9)")
         Sql("INSERT IGNORE INTO PedidosTaller (Pedido, Tipo, Fecha, Movimiento, Solicita) VALUES ('IC9TLL', 'TALLER', NOW(), 'IC9SRV', 'U9')")

@@ -39,10 +39,10 @@ Public Class frmPedidosSinInvTests
     ' Un pedido en captura con dos renglones (1000 y 500, con IVA) y el IVA del 16 %, escrito como
     ' lo deja la forma; devuelve su numero.
     Friend Shared Function PedidoConRenglones(Optional ByVal Confirmo As String = "PENDIENTE") As String
-        Dim R As String() = PRO_SP_InsertaPedidosCompras({Glb_Id_Empresa, "MATRIZ", "SININVENT", Pub_FechayHora_Str(Date.Today, 0), Proveedor, "000000", "0", "GENERAL", Glb_Id_Usuario, "", "ORDEN", "PEDIDO DE PRUEBA", "", "PESOS", "1", "0"})
+        Dim R As String() = PRO_SP_InsertaPedidosCompras({Glb_Id_Empresa, "MATR", "SININVENT", Pub_FechayHora_Str(Date.Today, 0), Proveedor, "000000", "0", "GENERAL", Glb_Id_Usuario, "", "ORDEN", "PEDIDO DE PRUEBA", "", "PESOS", "1", "0"})
         Dim Pedido As String = R(0)
         For Each L In {({1, 1000, "PAPELERIA"}), ({2, 500, "HONORARIOS"})}
-            Sql("INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto, impuestos, retenciones, Aplica_Imp, Aplica_Ret) VALUES (@p0, @p1, @p2, @p3, '6100-001', 'MATRIZ', 'ADMINISTRACION', @p4, @p5, @p6, 0, 'S', 'N')",
+            Sql("INSERT INTO PedidoServicios (Id_Empresa, Pedido, Renglon, Concepto, ctactb_concepto, Id_Sucursal, Depto, Costo, CostoNeto, impuestos, retenciones, Aplica_Imp, Aplica_Ret) VALUES (@p0, @p1, @p2, @p3, '6100-001', 'MATR', 'ADMINISTRACION', @p4, @p5, @p6, 0, 'S', 'N')",
                 Glb_Id_Empresa, Pedido, L(0), L(2), L(1), L(1) * 1.16D, L(1) * 0.16D)
         Next
         Sql("INSERT INTO pedidosimpuestos (Pedido, ctactb_Imp, Tipo_Imp, Concepto, Porc_Imp) VALUES (@p0, '1180-001', 'A', 'IVA ACREDITABLE 16%', 16)", Pedido)
@@ -90,14 +90,14 @@ Public Class frmPedidosSinInvTests
             Assert.Equal("Captura", F.TxtEstatus.Text)
             Pulsa(F, "CmdAceptar")
             Assert.Contains("La Sucursal es obligatoria", D.Mensajes.Last)
-            F.cboSuc.Text = "MATRIZ"
+            F.cboSuc.Text = "MATR"
             F.TxtCodProveedor.Text = Proveedor
             F.TxtConcepto.Text = "GASTOS DE OFICINA"
             Pulsa(F, "CmdAceptar")
             Assert.Contains("fue creado correctamente", D.Mensajes.Last)
             Dim Numero As String = F.TxtPedido.Text
             Assert.Equal("Captura", Pedido(Numero)("Estatus"))
-            Assert.Equal("MATRIZ", F.cboSucDet.Text)
+            Assert.Equal("MATR", F.cboSucDet.Text)
             Assert.True(F.pnl_conceptos_general.Enabled)
 
             F.CmbDepartamento.Text = "ADMINISTRACION"
@@ -162,7 +162,7 @@ Public Class frmPedidosSinInvTests
     Public Sub CancelarBorraElCapturadoYAnulaElActualizado()
         Dim Capturado As String = PedidoConRenglones()
         Dim Actualizado As String = PedidoConRenglones("SI")
-        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATRIZ", Actualizado)
+        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATR", Actualizado)
         For Each Numero As String In {Capturado, Actualizado}
             Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
                 Pulsa(F, "CmdCancelar")
@@ -284,7 +284,7 @@ Public Class frmPedidosSinInvTests
     <Fact>
     Public Sub ImprimirMuestraElPedidoYLoMarcaImpreso()
         Dim Numero As String = PedidoConRenglones("SI")
-        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATRIZ", Numero)
+        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATR", Numero)
         Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
             Pulsa(F, "CmdReporte")
             Dim Visor As FrmReporte = Application.OpenForms.OfType(Of FrmReporte)().Last()
@@ -300,7 +300,7 @@ Public Class frmPedidosSinInvTests
     <Fact>
     Public Sub ExportacionMasivaEscribeUnPdfPorPedido()
         Dim Numero As String = PedidoConRenglones("SI")
-        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATRIZ", Numero)
+        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATR", Numero)
         Dim Carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "pdf_" & Numero)
         IO.Directory.CreateDirectory(Carpeta)
         Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos(MsgBoxResult.No)
@@ -330,7 +330,7 @@ Public Class frmPedidosSinInvTests
         Assert.Equal(CInt(Solicitud("Id")), CInt(Pedido(Numero)("Id_Autorizacion")))
 
         Sql("UPDATE Pedidos SET Confirmo = 'SI' WHERE Pedido = @p0", Numero)
-        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATRIZ", Numero)
+        PRO_SP_ActualizaPedidosComprasSinInv(Glb_Id_Empresa, "MATR", Numero)
         Dim Partidas As Integer = -1
         Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
             D.OtraForma = Sub(Pol)
