@@ -17,12 +17,11 @@
 # N'..' -> '..', X.dbo.T -> X.T, dbo.T -> T, TOP n -> LIMIT n, 'a' + b -> CONCAT('a', b),
 # STUFF((SELECT 's' + x ... FOR XML PATH('')),1,n,'') -> GROUP_CONCAT(x SEPARATOR 's'),
 # "Sum (x)" -> "Sum(x)". Anything else goes to MariaDB as written: write new SQL that both accept.
-#   mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe reescribe < q.sql    shows the rewrite
 # Column types as the forms read them: bit -> BIT or BOOLEAN (TINYINT(1) also reads as Boolean, so
 # not for numbers), int -> INT, money -> DECIMAL(19,4), decimal(p,s) -> DECIMAL(p,s), float -> DOUBLE,
 # datetime -> DATETIME, date -> DATE, nvarchar -> VARCHAR, varbinary -> VARBINARY/LONGBLOB.
 # COUNT(*) comes back as Int64 (bigint) and SUM of INT as Decimal.
-# Traza=1 in stubs/SqlServer/App.config logs every statement; failing statements are always logged.
+# Failing statements are logged in .db/sqlserver.log.
 set -e
 cd "$(dirname "$0")/.."
 RAIZ=$PWD

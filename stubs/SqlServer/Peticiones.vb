@@ -145,7 +145,6 @@ Public Class Sesion
 
     ' Corre el texto en MariaDB; manda cada conjunto de resultados. Devuelve las filas afectadas (-1 si ninguna).
     Private Function Ejecutar(texto As String, t As Tokens, tokenDone As Byte) As Long
-        If Traza Then Anota("SQL " & texto)
         If texto.Trim() = "" Then Return -1
         If Maria Is Nothing OrElse Maria.State <> Data.ConnectionState.Open Then Conectar()
         Using cmd As New MySqlCommand(texto, Maria)

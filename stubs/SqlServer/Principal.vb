@@ -8,16 +8,9 @@ Imports System.Threading
 
 Module Principal
     Public CadenaMariaDB As String
-    Public Traza As Boolean
 
-    ' "SqlServer.exe reescribe < sentencia.sql" muestra la sentencia como la recibe MariaDB.
-    Sub Main(args As String())
-        If args.Length > 0 AndAlso args(0) = "reescribe" Then
-            Console.WriteLine(Reescritura.Convertir(Console.In.ReadToEnd(), Nothing))
-            Return
-        End If
+    Sub Main()
         CadenaMariaDB = ConfigurationManager.AppSettings("MariaDB")
-        Traza = ConfigurationManager.AppSettings("Traza") = "1"
         Dim puerto = CInt(ConfigurationManager.AppSettings("Puerto"))
         Dim escucha As New TcpListener(IPAddress.Loopback, puerto)
         escucha.Start(200)
