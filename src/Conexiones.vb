@@ -712,12 +712,14 @@ Public Module Conexiones
             Cmd = New SqlCommand("DELETE FROM ActFijos_Pedidosdet WHERE Pedido = @Pedido", Cnn, Tr)
             Cmd.Parameters.AddWithValue("@Pedido", Pedido)
             Cmd.ExecuteNonQuery()
+            Dim Renglon As Integer = 0
             For Each R As DataRow In Detalle.Rows
                 If R.RowState = DataRowState.Deleted Then Continue For
+                Renglon += 1
                 Cmd = New SqlCommand("INSERT INTO ActFijos_Pedidosdet (Pedido, Renglon, Articulo, Descripcion, Cantidad, Importe, impuesto, retencion, Subtotal, Xml, Ticket, Iva, ret, FolioTicket, fechaCarga) " &
                                      "VALUES (@Pedido, @Renglon, @Articulo, @Descripcion, @Cantidad, @Importe, @Impuesto, @Retencion, @Subtotal, @Xml, @Ticket, @Iva, @Ret, @Folio, @Fecha)", Cnn, Tr)
                 Cmd.Parameters.AddWithValue("@Pedido", Pedido)
-                Cmd.Parameters.AddWithValue("@Renglon", R("renglon"))
+                Cmd.Parameters.AddWithValue("@Renglon", Renglon)
                 Cmd.Parameters.AddWithValue("@Articulo", R("articulo"))
                 Cmd.Parameters.AddWithValue("@Descripcion", R("concepto"))
                 Cmd.Parameters.AddWithValue("@Cantidad", R("cantidad"))

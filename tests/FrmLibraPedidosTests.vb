@@ -222,7 +222,8 @@ Public Class FrmLibraPedidosTests
         Assert.Equal("Ver", F.GridArti.Rows(0).Cells("ColVerXML").Value)
     End Sub
 
-    ' Otro proveedor abre la pestana Ticket: se agregan dos tickets con imagen, se quita uno.
+    ' Otro proveedor abre la pestana Ticket: se agregan dos tickets con imagen, se quita el primero
+    ' y se agrega otro; se guardan numerados 1, 2.
     <Fact>
     Public Sub EditarAgregaYQuitaTicketsYLosGuarda()
         Pedido("TP1", 9401, 0)
@@ -231,25 +232,26 @@ Public Class FrmLibraPedidosTests
         Fila("TP1")
         Host.btnVehiculoEditar.PerformClick()
         Assert.Same(F.TabTicket, F.SSTAB.SelectedTab)
-        For Each Folio As String In {"77", "78"}
+        For Each Folio As String In {"77", "78", "79"}
             F.imgTicket.Image = New Bitmap(4, 4)
             F.txtCantidad.Text = "25"
             F.txtTotalTicket.Text = "500"
             F.TxtFolioTicket.Text = Folio
             Clic("cmdAgregarDet")
+            If Folio <> "78" Then Continue For
+            Assert.Equal("1,000.00", F.TxtTotal.Text)
+            F.GridArti.CurrentCell = F.GridArti.Rows(0).Cells("ColArticulo")
+            Clic("cmdQuitarDet")
+            Assert.Equal("500.00", F.TxtTotal.Text)
         Next
-        Assert.Equal("1,000.00", F.TxtTotal.Text)
-        F.GridArti.CurrentCell = F.GridArti.Rows(1).Cells("ColArticulo")
-        Clic("cmdQuitarDet")
-        Assert.Equal("500.00", F.TxtTotal.Text)
         Host.btnvehiculoGuardar.PerformClick()
-        Dim D As DataTable = Sql("SELECT * FROM ActFijos_Pedidosdet WHERE Pedido = 'TP1'")
-        Assert.Equal(1, D.Rows.Count)
-        Assert.Equal(77, CInt(D.Rows(0)("FolioTicket")))
+        Dim D As DataTable = Sql("SELECT * FROM ActFijos_Pedidosdet WHERE Pedido = 'TP1' ORDER BY Renglon")
+        Assert.Equal({1, 2}, D.Rows.Cast(Of DataRow).Select(Function(R) CInt(R("Renglon"))))
+        Assert.Equal({78, 79}, D.Rows.Cast(Of DataRow).Select(Function(R) CInt(R("FolioTicket"))))
         Assert.NotEmpty(CType(D.Rows(0)("Ticket"), Byte()))
         Dim P As DataRow = Sql("SELECT CantidadReal, Total FROM ActFijos_Pedidos WHERE Pedido = 'TP1'").Rows(0)
-        Assert.Equal(25, CDbl(P("CantidadReal")))
-        Assert.Equal(500, CDbl(P("Total")))
+        Assert.Equal(50, CDbl(P("CantidadReal")))
+        Assert.Equal(1000, CDbl(P("Total")))
     End Sub
 
     ' Un guardado que falla no se da por bueno: la forma sigue en Editar.
