@@ -187,6 +187,7 @@ L0:
         AccionPedidosSinInv = 2
         Pedido = Trim(Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColPedido").Value.ToString)
         TipoPedido = Trim(Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColTipo").Value.ToString)
+        EstatusConfirmoPedido = Trim(Grid.Rows.Item(Grid.CurrentCell.RowIndex).Cells("ColAutorizado").Value.ToString)
         ' Fila and Columna keep the selected grid row. Cancel and update use them later to restyle
         ' that row without reloading the grid.
         Fila = Grid.CurrentCell.RowIndex
@@ -623,7 +624,7 @@ ErrLoad:
                 Cmd.Parameters.AddWithValue("@Proveedor", Trim(txtProveedor.Text))
             End If
             If Trim(UCase(CboCompradorConsulta.Text)) <> "TODOS" And Trim(UCase(CboCompradorConsulta.Text)) <> "TODAS" And Len(Trim(CboCompradorConsulta.Text)) > 0 Then
-                Sql = Sql & " And P.Id_Comprador = @Id_Comprador"
+                Sql = Sql & " And P.Id_Comprador In (Select U.Id From Gob_Usuarios U Where U.Id_Empleado = @Id_Comprador)"
                 Cmd.Parameters.AddWithValue("@Id_Comprador", Trim(CboCompradorConsulta.SelectedValue.ToString))
             End If
             If Trim(UCase(CboDepartamentoConsulta.Text)) <> "TODOS" And Len(Trim(CboDepartamentoConsulta.Text)) > 0 Then
@@ -658,6 +659,7 @@ ErrLoad:
             SumaImpuestos += CDec(Dr("Impuestos"))
             SumaRetenciones += CDec(Dr("Impuestos_Ret"))
             SumaTotal += CDec(Dr("Total"))
+            Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle = New DataGridViewCellStyle(Grid.RowTemplate.DefaultCellStyle)
             Select Case Estatus
                 Case "CANCELADO"
                     Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightPink
@@ -671,6 +673,7 @@ ErrLoad:
             Barra.Value = Partidas
         End While
         Grid.Rows.Add("", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", FormatNumber(SumaCantidad, 2), FormatNumber(SumaSubTotal, 2), FormatNumber(SumaImpuestos, 2), FormatNumber(SumaRetenciones, 2), FormatNumber(SumaTotal, 2))
+        Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle = New DataGridViewCellStyle(Grid.RowTemplate.DefaultCellStyle)
         Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightCyan
         Barra.Value = Barra.Maximum
         Text = My.Application.Info.ProductName & " (" & CStr(Partidas) & ") Pedidos Sin Inventariar Encontrados "

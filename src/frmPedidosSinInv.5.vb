@@ -373,8 +373,7 @@ Partial Public Class frmPedidosSinInv
                 rowTemp.Item("Proveedor") = Trim(drTemp.Item("Proveedor"))
                 rowTemp.Item("NomProveedor") = Trim(drTemp.Item("NomProveedor"))
                 rowTemp.Item("Depto") = Trim(drTemp.Item("Depto"))
-                ' The Comprador column receives the buyer id, not the name the query also returns.
-                rowTemp.Item("Comprador") = Trim(drTemp.Item("Id_Comprador"))
+                rowTemp.Item("Comprador") = Trim(drTemp.Item("Comprador"))
                 rowTemp.Item("Concepto") = Trim(drTemp.Item("Concepto"))
                 rowTemp.Item("DetCtaConcepto") = Trim(drTemp.Item("ctactb_concepto"))
                 rowTemp.Item("DetSucursal") = Trim(drTemp.Item("DetSucursal"))

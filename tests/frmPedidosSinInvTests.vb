@@ -10,6 +10,9 @@ Public Class frmPedidosSinInvTests
         Ayudas.Inicia()
         Limpia()
         Sql("INSERT INTO Proveedores (Id_Empresa, Proveedor, Id_Proveedor, Nombre, Tipo, CtaPro1) VALUES (@p0, @p1, @p1, 'GASTOS DE PRUEBA SA', 'PROVEEDOR', '2101-9201')", Glb_Id_Empresa, Proveedor)
+        ' Un comprador cuyo Id de usuario (9201) no es su Id de empleado (9202).
+        Sql("INSERT INTO Nom_Empleados (Id_Empleado, Nombre, App, Apm) VALUES (9202, 'COMPRADOR', 'DE', 'PRUEBA')")
+        Sql("INSERT INTO Gob_Usuarios (Id, Usuario, Nombre, Id_Empleado) VALUES (9201, 'COMPRU', 'COMPRADOR DE PRUEBA', 9202)")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -26,6 +29,8 @@ Public Class frmPedidosSinInvTests
         Sql("DELETE FROM Pedidos WHERE Proveedor = @p0", Proveedor)
         Sql("DELETE FROM Proveedores WHERE Id_Empresa = @p0 AND Proveedor = @p1", Glb_Id_Empresa, Proveedor)
         Sql("DELETE FROM Prov.ProveedoresPrePago WHERE Proveedor = @p0", Proveedor)
+        Sql("DELETE FROM Gob_Usuarios WHERE Id = 9201")
+        Sql("DELETE FROM Nom_Empleados WHERE Id_Empleado = 9202")
     End Sub
 
     Friend Shared Function Ctl(Of T As Control)(ByVal F As Form, ByVal Nombre As String) As T
@@ -65,11 +70,14 @@ Public Class frmPedidosSinInvTests
         Return Sql("SELECT * FROM Pedidos WHERE Pedido = @p0", Numero).Rows(0)
     End Function
 
+    ' El filtro de comprador (empleado) halla los pedidos de su usuario; cada renglon con su color.
     <Fact>
     Public Sub RefrescarListaLosPedidosDelProveedorConTotales()
         Dim Numero As String = PedidoConRenglones()
+        Sql("UPDATE Pedidos SET Id_Comprador = 9201 WHERE Pedido = @p0", Numero)
         Using F As frmPedidosSinInv = Abre(Numero)
             F.txtProveedor.Text = Proveedor
+            F.CboCompradorConsulta.SelectedValue = 9202
             Pulsa(F, "CmdRefrescar")
             Assert.Equal(2, F.Grid.Rows.Count)
             Dim R As DataGridViewRow = F.Grid.Rows(0)
@@ -79,6 +87,7 @@ Public Class frmPedidosSinInvTests
             Assert.Equal("GASTOS DE PRUEBA SA", R.Cells("ColNombreProveedor").Value)
             Assert.Equal(FormatNumber(1740, 2), F.Grid.Rows(1).Cells("ColTotal").Value)
             Assert.Equal(System.Drawing.Color.LightCyan, F.Grid.Rows(1).DefaultCellStyle.BackColor)
+            Assert.Equal(System.Drawing.Color.LightGray, R.DefaultCellStyle.BackColor)
         End Using
     End Sub
 
@@ -122,11 +131,22 @@ Public Class frmPedidosSinInvTests
         End Using
     End Sub
 
+    ' Un pedido autorizado pide al supervisor (aqui no lo da); uno pendiente se modifica sin el.
     <Fact>
     Public Sub ModificarGuardaRenglonesEImpuestos()
+        Dim Autorizado As String = PedidoConRenglones("SI")
         Dim Numero As String = PedidoConRenglones()
-        Using F As frmPedidosSinInv = Abre(Numero), D As New Dialogos()
+        Using F As frmPedidosSinInv = Abre(Autorizado), D As New Dialogos()
+            D.OtraForma = Sub(S) Pulsa(S, "CmdCancelar")
             Pulsa(F, "CmdModificar")
+            Assert.Contains("Ya Fue Autorizado", D.Mensajes(0))
+            Assert.Contains("No tienes permiso", D.Mensajes.Last)
+            D.Mensajes.Clear()
+            For Each R As DataGridViewRow In F.Grid.Rows
+                If R.Cells("ColPedido").Value.ToString = Numero Then F.Grid.CurrentCell = R.Cells("ColPedido")
+            Next
+            Pulsa(F, "CmdModificar")
+            Assert.Empty(D.Mensajes)
             Assert.Equal(Numero, F.TxtPedido.Text)
             Assert.Equal(2, F.GridArti.Rows.Count)
             Assert.Equal("1180-001", F.gridImpuestos.Rows(0).Cells("ColctactbImp").Value)
@@ -291,6 +311,7 @@ Public Class frmPedidosSinInvTests
             Dim Reporte = CType(Visor.Visor.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
             Assert.Equal({"PAPELERIA", "HONORARIOS"}, Reporte.Datos.AsEnumerable().Select(Function(r) r("DetConcepto").ToString).ToArray())
             Assert.Equal("'EMPRESA DEMO SA DE CV'", Reporte.DataDefinition.FormulaFields("NombreEmpresa").Text)
+            Assert.Equal("ADMINISTRADOR", Reporte.Datos.Rows(0)("Comprador"))
             Assert.Equal("SI", F.Grid.CurrentRow.Cells("ColEstatusImp").Value)
             Visor.Close()
         End Using
