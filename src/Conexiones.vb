@@ -426,11 +426,11 @@ Public Module Conexiones
         Using Cnn As SqlConnection = Glb_cnnServer()
             Dim Tr As SqlTransaction = Cnn.BeginTransaction()
             Try
-                Dim Cmd As New SqlCommand("UPDATE Pedidos SET Proveedor = @p2, Id_Cliente = @p3, Fecha = @p4, Depto = @p5, Id_Comprador = @p6, Concepto_Gasto = @p7, Solicita = @p8, Id_Solicita = @p8, Observ1 = @p9, Observ2 = @p10, Pedimento = @p11, GUIA = @p12, Referencia = @p13, Moneda = @p14, TCambio1 = @p15, " &
+                Dim Cmd As New SqlCommand("UPDATE Pedidos SET Proveedor = @p2, Id_Cliente = @p3, Fecha = @p4, Depto = @p5, Id_Comprador = @p6, Concepto_Gasto = @p7, Solicita = (SELECT RTRIM(CONCAT(Nombre, ' ', App, ' ', Apm)) FROM Nom_Empleados WHERE Id_Empleado = @p8), Id_Solicita = @p8, Observ1 = @p9, Observ2 = @p10, Pedimento = @p11, GUIA = @p12, Referencia = @p13, Moneda = @p14, TCambio1 = @p15, " &
                     "Es_T1 = @p30, IVA_Pedimento = @p31, IVA_Aduanal = @p32, IVA_DHL = @p33, IVA_NoDeducible = @p34, IVA_Compras = @p35, IVA_Retenido = @p36, IVA_Fletes = @p37, Proveedor_aa = @p38, Proveedor_dd = @p39, Gastos = @p28, Costo_ConGastos = Costo_SinGastos + @p28, VOR = @p27, Fum = @Fum, Id_Usuario = @Usuario " &
                     "WHERE Id_Empresa = @p0 AND Pedido = @p29", Cnn, Tr)
                 For i As Integer = 0 To 41
-                    Cmd.Parameters.AddWithValue("@p" & i, If(i >= 15 AndAlso i <> 29 AndAlso i <> 38 AndAlso i <> 39, CObj(Val(D(i))), D(i)))
+                    Cmd.Parameters.AddWithValue("@p" & i, If(i >= 15 AndAlso i <> 29 AndAlso i <> 38 AndAlso i <> 39, CObj(Valor(D(i))), D(i)))
                 Next
                 Cmd.Parameters.AddWithValue("@Fum", Now)
                 Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
@@ -1028,7 +1028,7 @@ Public Module Conexiones
                 Dim Folio As Integer = CInt(Cmd.ExecuteScalar())
                 Dim Pedido As String = V(1) & Format(Folio, "000000")
                 Cmd = New SqlCommand("INSERT INTO Pedidos (Id_Empresa, Id_Sucursal, Tipo, Fecha, Proveedor, Id_Cliente, Solicita, Id_Solicita, Depto, Id_Comprador, Concepto_Gasto, Formato, Observ1, Observ2, Moneda, TCambio1, Es_Articulo, ServicioTaller, Cotizacion, Pedimento, GUIA, Referencia, Tipo_Articulo, Moneda_Factura, Pedido, AutoNumSuc, Estatus, EstatusImp, Confirmo, Id_Autorizacion, CentroGastos, Fum, Id_Usuario) " &
-                    "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13, @p14, @p15, @p16, @p17, @p18, @p19, @p20, @p21, @p22, @Pedido, @Folio, 'Captura', 'NO', 'PENDIENTE', 0, @p1, @Fum, @Usuario)", cnn, Tr)
+                    "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, (SELECT RTRIM(CONCAT(Nombre, ' ', App, ' ', Apm)) FROM Nom_Empleados WHERE Id_Empleado = @p6), @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13, @p14, @p15, @p16, @p17, @p18, @p19, @p20, @p21, @p22, @Pedido, @Folio, 'Captura', 'NO', 'PENDIENTE', 0, @p1, @Fum, @Usuario)", cnn, Tr)
                 For i As Integer = 0 To 22
                     Cmd.Parameters.AddWithValue("@p" & i, V(i))
                 Next

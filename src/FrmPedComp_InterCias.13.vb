@@ -71,13 +71,13 @@ Partial Public Class FrmPedComp_InterCias
             End If
         End If
 
-        'Actualiza Totales en el Grid
-        TotalComprobacion()
-
         GridFacturas.DataSource = dtRelacionPedidoFacturas
 
         'Actualiza Totales en los txt
         TotalesFacturas()
+
+        'Actualiza Totales en el Grid
+        TotalComprobacion()
         Exit Sub
 
 hayerror:

@@ -158,6 +158,7 @@ Partial Public Class FrmPedComp_InterCias
                 txtIvaCompras.Text = FormatNumber(drRowsx.Item("IVA_Compras"), 2) & ""
                 txtIvaRetenido.Text = FormatNumber(drRowsx.Item("IVA_Retenido"), 2) & ""
                 txtIvaFlete.Text = FormatNumber(drRowsx.Item("IVA_Fletes"), 2) & ""
+                chkEsT1.Checked = CBool(drRowsx.Item("Es_T1"))
 
 
                 ' Keeps the status outside the form controls for the rest of the screen's logic.

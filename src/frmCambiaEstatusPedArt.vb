@@ -14,6 +14,11 @@ Public Class frmCambiaEstatusPedArt
         cboIdRastreo.Enabled = (Trim(txtOpcion.Text) = "2")
     End Sub
 
+    ' La opcion es de una sola apertura: la siguiente la pone de nuevo quien abre el dialogo.
+    Private Sub frmCambiaEstatusPedArt_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        txtOpcion.Text = ""
+    End Sub
+
     Private Sub CmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAceptar.Click
         Dim Sql As String
         Select Case Trim(txtOpcion.Text)

@@ -141,6 +141,7 @@ Public Class FrmPedComp_InterCiasTests
             Assert.Contains("El Pedido Ha Sido Dado De Alta " & Num, D.Mensajes)
             Dim P As DataRow = Sql("SELECT Tipo, Estatus, Intercia, Proveedor, Id_Cliente, ServicioTaller, Articulos, Subtotal FROM Pedidos WHERE Pedido = @p0", Num).Rows(0)
             Assert.Equal({"UNICO", "Captura", "True", "300", "C00001", "SRV0000001", "2", "250"}, Campos(P))
+            Assert.Equal({"ADMINISTRADOR", "1"}, Campos(Sql("SELECT Solicita, Id_Solicita FROM Pedidos WHERE Pedido = @p0", Num).Rows(0)))
             Assert.Equal(3, F.GridArti.Rows.Count)
             Assert.Equal(Sql("SELECT AutoNumSuc FROM Pedidos WHERE Pedido = @p0", Num).Rows(0)(0).ToString, F.TxtAutoNumSuc.Text)
             Sql("DELETE FROM PedidosDet WHERE Pedido = @p0", Num)
@@ -177,10 +178,12 @@ Public Class FrmPedComp_InterCiasTests
     End Sub
 
     ' Modificar un pedido que no esta en captura pide al supervisor MODIFICA_PEDINV; Aceptar
-    ' (modo 2) guarda encabezado y gastos.
+    ' (modo 2) guarda encabezado y gastos, y conserva quien lo solicita, el T1 y el IVA con miles.
     <Fact>
     Public Sub Modificar_ConSupervisor_GuardaEncabezadoYGastos()
+        Sql("INSERT IGNORE INTO Nom_Empleados (Id_Empleado, Nombre, App, Apm) VALUES (8303, 'PEDRO', 'SOLIS', 'MATA')")
         PedidoDePrueba("ICX011", "Actualizad")
+        Sql("UPDATE Pedidos SET Solicita = 'PEDRO SOLIS MATA', Id_Solicita = '8303', Es_T1 = 1, IVA_Fletes = 1200 WHERE Pedido = 'ICX011'")
         Dim F As FrmPedComp_InterCias = Nothing
         Abre(F)
         Dim Permiso As String = ""
@@ -201,7 +204,7 @@ Public Class FrmPedComp_InterCiasTests
             Clic(F, "CmdAceptar")
             Assert.Contains("se ha modificado correctamente", D.Mensajes.Last())
         End Using
-        Assert.Equal({"MODIFICADO", "150", "350"}, Campos(Sql("SELECT Observ1, Gastos, Costo_ConGastos FROM Pedidos WHERE Pedido = 'ICX011'").Rows(0)))
+        Assert.Equal({"MODIFICADO", "150", "350", "PEDRO SOLIS MATA", "8303", "1", "1200"}, Campos(Sql("SELECT Observ1, Gastos, Costo_ConGastos, Solicita, Id_Solicita, Es_T1, IVA_Fletes FROM Pedidos WHERE Pedido = 'ICX011'").Rows(0)))
         Assert.Equal({"150", "150"}, Campos(Sql("SELECT DTA, TOTAL FROM PedidosGastos WHERE Pedido = 'ICX011'").Rows(0)))
         Assert.Equal(1, F.SSTab.TabPages.Count)
         F.Dispose()
@@ -403,6 +406,7 @@ Public Class FrmPedComp_InterCiasTests
             Clic(F, "btnElminaFact")
             Assert.Empty(D.Mensajes)
         End Using
+        Assert.Equal(CDbl(F.txtTotalesPedido.Text), CDbl(F.txtC_TotalesFacturas.Text))
         Assert.Equal(1, F.GridFacturas.Rows.Count)
         Assert.Equal("FA-2", CStr(F.GridFacturas.Rows(0).Cells("ColFactura").Value))
         Assert.False(IsDBNull(F.GridFacturas.Rows(0).Cells("ColFechaFact").Value))
@@ -413,10 +417,13 @@ Public Class FrmPedComp_InterCiasTests
         F.Dispose()
     End Sub
 
-    ' El boton de estatus de un renglon cambia su estatus y cantidad del pedido en pantalla.
+    ' El boton de estatus de un renglon cambia su estatus y cantidad del pedido en pantalla; despues,
+    ' el de un pedido en captura lo rechaza el dialogo.
     <Fact>
     Public Sub EstatusDelRenglon_CambiaEstatusYCantidad()
         Dim Pedido = PedidoActualizado("IC9T02")
+        Dim Captura = PedidoActualizado("IC9T09")
+        Sql("UPDATE Pedidos SET Estatus = 'Captura' WHERE Pedido = @p0", Captura)
         Dim F As FrmPedComp_InterCias = Nothing
         Abre(F)
         Using D As New Dialogos()
@@ -432,11 +439,21 @@ Public Class FrmPedComp_InterCiasTests
             F.GridArti.CurrentCell = F.GridArti.Rows(0).Cells("ColEstatusMercancia")
             ClicCelda(F, "GridArti_CellContentClick", F.GridArti)
             Assert.Empty(D.Mensajes)
+            Assert.Equal("FALTA PRODUCTO", CStr(F.GridArti.Rows(0).Cells("ColEstatusMercancia").Value))
+            Clic(F, "CmdCancela")
         End Using
-        Assert.Equal("FALTA PRODUCTO", CStr(F.GridArti.Rows(0).Cells("ColEstatusMercancia").Value))
+        Using D As New Dialogos()
+            D.OtraForma = Sub(Dlg) Dlg.BeginInvoke(New Action(Sub() CType(Dlg, frmCambiaEstatusPedArt).CmdAceptar.PerformClick()))
+            Lista(F, Captura)
+            Clic(F, "CmdConsultar")
+            F.GridArti.CurrentCell = F.GridArti.Rows(0).Cells("ColEstatusMercancia")
+            ClicCelda(F, "GridArti_CellContentClick", F.GridArti)
+            Assert.Contains("debe estar Actualizado", D.Mensajes.Last())
+        End Using
         Dim R = Sql("SELECT EstatusMercancia, Pedida FROM PedidosDet WHERE Pedido = @p0 AND Renglon = 1", Pedido).Rows(0)
         Assert.Equal(3D, CDec(R("Pedida")))
         Assert.Equal(800D, CDec(Sql("SELECT Subtotal FROM Pedidos WHERE Pedido = @p0", Pedido).Rows(0)(0)))
+        Assert.Equal(4D, CDec(Sql("SELECT Pedida FROM PedidosDet WHERE Pedido = @p0 AND Renglon = 1", Captura).Rows(0)(0)))
         F.Dispose()
     End Sub
 
