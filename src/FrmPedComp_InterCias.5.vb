@@ -151,6 +151,7 @@ Partial Public Class FrmPedComp_InterCias
                 TxtCostoPed.Text = FormatNumber(drRowsx.Item("Subtotal"), 2) & ""
                 TxtCostoRec.Text = FormatNumber(drRowsx.Item("reccosto"), 2) & ""
 
+                chkEsT1.Checked = CBool(drRowsx.Item("Es_T1"))
                 txtIvaPedimento.Text = FormatNumber(drRowsx.Item("IVA_Pedimento"), 2) & ""
                 txtIvaAduanal.Text = FormatNumber(drRowsx.Item("IVA_Aduanal"), 2) & ""
                 txtIvaDHL.Text = FormatNumber(drRowsx.Item("IVA_DHL"), 2) & ""
@@ -158,7 +159,6 @@ Partial Public Class FrmPedComp_InterCias
                 txtIvaCompras.Text = FormatNumber(drRowsx.Item("IVA_Compras"), 2) & ""
                 txtIvaRetenido.Text = FormatNumber(drRowsx.Item("IVA_Retenido"), 2) & ""
                 txtIvaFlete.Text = FormatNumber(drRowsx.Item("IVA_Fletes"), 2) & ""
-                chkEsT1.Checked = CBool(drRowsx.Item("Es_T1"))
 
 
                 ' Keeps the status outside the form controls for the rest of the screen's logic.
