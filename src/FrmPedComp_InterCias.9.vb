@@ -63,7 +63,7 @@ Partial Public Class FrmPedComp_InterCias
 
 
         If Trim(UCase(CboCompradorConsulta.Text)) <> "TODAS" And Trim(UCase(CboCompradorConsulta.Text)) <> "TODOS" And Len(Trim(UCase(CboCompradorConsulta.Text))) >= 1 Then
-            sSQL = sSQL + " And Id_Comprador = '" & Replace(Trim(CboCompradorConsulta.Text), "'", "''") & "'"
+            sSQL = sSQL + " And Id_Comprador = '" & Replace(Trim(CboCompradorConsulta.SelectedValue), "'", "''") & "'"
         End If
         If Trim(UCase(CboLimiteComprasConsulta.Text)) <> "TODAS" And Trim(UCase(CboLimiteComprasConsulta.Text)) <> "TODOS" And Len(UCase(CboLimiteComprasConsulta.Text)) >= 1 Then
             sSQL = sSQL + " And P.LimiteCompras = '" & Replace(Trim(CboLimiteComprasConsulta.Text), "'", "''") & "'"
@@ -134,7 +134,7 @@ Partial Public Class FrmPedComp_InterCias
 
 
         If Trim(UCase(CboCompradorConsulta.Text)) <> "TODAS" And Trim(UCase(CboCompradorConsulta.Text)) <> "TODOS" And Len(Trim(UCase(CboCompradorConsulta.Text))) >= 1 Then
-            sSQL = sSQL + " And Id_Comprador = '" & Replace(Trim(CboCompradorConsulta.Text), "'", "''") & "'"
+            sSQL = sSQL + " And Id_Comprador = '" & Replace(Trim(CboCompradorConsulta.SelectedValue), "'", "''") & "'"
         End If
         If Trim(UCase(CboLimiteComprasConsulta.Text)) <> "TODAS" And Trim(UCase(CboLimiteComprasConsulta.Text)) <> "TODOS" And Len(UCase(CboLimiteComprasConsulta.Text)) >= 1 Then
             sSQL = sSQL + " And P.LimiteCompras = '" & Replace(Trim(CboLimiteComprasConsulta.Text), "'", "''") & "'"

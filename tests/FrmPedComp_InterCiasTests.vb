@@ -582,6 +582,8 @@ Public Class FrmPedComp_InterCiasTests
         Dim Pedido = PedidoActualizado("IC9T06")
         Dim Fuera = PedidoActualizado("IC9T07")
         Sql("UPDATE Pedidos SET Fecha = CURDATE() - INTERVAL 5 DAY WHERE Pedido = @p0", Fuera)
+        Dim Otro = PedidoActualizado("IC9T10")
+        Sql("UPDATE Pedidos SET Id_Comprador = '8303' WHERE Pedido = @p0", Otro)
         Dim Dir As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until Directory.Exists(Path.Combine(Dir, "Reportes"))
             Dir = Path.GetDirectoryName(Dir.TrimEnd("/"c))
@@ -599,6 +601,16 @@ Public Class FrmPedComp_InterCiasTests
             Assert.Contains(Pedido, Res)
             Assert.DoesNotContain(Fuera, Res)
             Assert.Equal({"ART-001", "ART-002"}, Det)
+            ' Con un comprador elegido quedan sus pedidos (Id_Comprador es su Id_Empleado).
+            F.CboCompradorConsulta.Text = "ADMINISTRADOR"
+            Clic(F, "CmdReporteResumido")
+            Res = Visor("Resumido").Rows.Cast(Of DataRow).Select(Function(R) CStr(R("Pedido"))).ToList()
+            Clic(F, "CmdReporteDetallado")
+            Dim DetOtro = Visor("Detallado").Rows.Cast(Of DataRow).Select(Function(R) CStr(R("Pedido"))).ToList()
+            Assert.Contains(Pedido, Res)
+            Assert.DoesNotContain(Otro, Res)
+            Assert.Contains(Pedido, DetOtro)
+            Assert.DoesNotContain(Otro, DetOtro)
         End Using
         For Each V In Application.OpenForms.OfType(Of FrmReporte).ToList()
             V.Dispose()
