@@ -273,8 +273,7 @@ Public Module Conexiones
 
     ' Departamentos de compra de los pedidos de resurtido (DeptosCompra, TipoPedido RESURTIDO).
     Public Sub CargaDeptosPedidos_Resurtido(ByVal Cbo As ComboBox, ByVal Todos As Boolean)
-        LlenaComboPedidos(Cbo, "SELECT Depto, Depto FROM DeptosCompra WHERE TipoPedido = 'RESURTIDO' ORDER BY Depto",
-                          If(Todos, {"TODOS"}, New String() {}))
+        CargaDeptosPedidos_SinInventariar(Cbo, Todos, "RESURTIDO")
     End Sub
 
     ' Limites de compra de la sucursal; con Todos pone "TODOS" primero.
@@ -546,17 +545,9 @@ Public Module Conexiones
             Dt.Rows.Add(0, P)
         Next
         Try
-            Using Cnn As SqlConnection = Glb_cnnServer()
-                Dim Cmd As New SqlCommand(Sql, Cnn)
-                For i As Integer = 0 To Parametros.Length - 2 Step 2
-                    Cmd.Parameters.AddWithValue(CStr(Parametros(i)), Parametros(i + 1))
-                Next
-                Using Dr As SqlDataReader = Cmd.ExecuteReader()
-                    Do While Dr.Read()
-                        Dt.Rows.Add(Dr(0), Trim(Dr(1).ToString))
-                    Loop
-                End Using
-            End Using
+            For Each R As DataRow In DameTabla(Sql, Parametros).Rows
+                Dt.Rows.Add(R(0), Trim(R(1).ToString))
+            Next
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( Carga " & Cbo.Name & " )")
         End Try
@@ -806,6 +797,19 @@ Public Module Conexiones
             Next
             Return CInt(Cmd.ExecuteScalar())
         End Using
+    End Function
+
+    ' Resultado de la consulta con los parametros dados (nombre, valor, nombre, valor ...).
+    Public Function DameTabla(ByVal Sql As String, ByVal ParamArray Parametros() As Object) As DataTable
+        Dim Tabla As New DataTable
+        Using Cnn As SqlConnection = Glb_cnnServer()
+            Dim Cmd As New SqlCommand(Sql, Cnn)
+            For i As Integer = 0 To Parametros.Length - 1 Step 2
+                Cmd.Parameters.AddWithValue(CStr(Parametros(i)), Parametros(i + 1))
+            Next
+            Tabla.Load(Cmd.ExecuteReader())
+        End Using
+        Return Tabla
     End Function
 
     ' Carga en las variables globales los datos de la empresa.
@@ -1160,26 +1164,8 @@ Public Module Conexiones
 
     ' Departamentos de compra para el tipo de pedido, con TODOS al principio si se pide.
     Public Sub CargaDeptosPedidos_SinInventariar(ByVal Cbo As ComboBox, ByVal IncluirTodos As Boolean, ByVal TipoPedido As String)
-        Try
-            Dim Tabla As New DataTable
-            Using cnn As SqlConnection = Glb_cnnServer()
-                Dim Cmd As New SqlCommand("SELECT Depto FROM DeptosCompra WHERE TipoPedido = @Tipo ORDER BY Depto", cnn)
-                Cmd.Parameters.AddWithValue("@Tipo", Trim(TipoPedido))
-                Using dr As SqlDataReader = Cmd.ExecuteReader()
-                    Tabla.Load(dr)
-                End Using
-            End Using
-            If IncluirTodos Then
-                Dim R As DataRow = Tabla.NewRow
-                R("Depto") = "TODOS"
-                Tabla.Rows.InsertAt(R, 0)
-            End If
-            Cbo.DataSource = Tabla
-            Cbo.DisplayMember = "Depto"
-            Cbo.ValueMember = "Depto"
-        Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error ( CargaDeptosPedidos_SinInventariar )")
-        End Try
+        LlenaComboPedidos(Cbo, "SELECT Depto, Depto FROM DeptosCompra WHERE TipoPedido = @Tipo ORDER BY Depto",
+                          If(IncluirTodos, {"TODOS"}, New String() {}), "@Tipo", Trim(TipoPedido))
     End Sub
 
     ' Si el departamento carga sus gastos al sublibro de un empleado. Deja en Glb_Ctactb_Gastos la

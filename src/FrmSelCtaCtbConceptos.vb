@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data.SqlClient
-
 ' Selector de conceptos de gasto con su cuenta contable para el departamento (txtClaveDepto) y
 ' el tipo de pedido (txtTipoPedido): deja la cuenta en NumCuentaContable y el concepto en
 ' NomConceptoDetalle y se cierra.
@@ -13,14 +11,8 @@ Public Class FrmSelCtaCtbConceptos
         NumCuentaContable = ""
         NomConceptoDetalle = ""
         Try
-            Dim Tabla As New DataTable
-            Using Cnn As SqlConnection = Glb_cnnServer()
-                Dim Cmd As New SqlCommand("SELECT CtaCtb, Concepto FROM CtbConceptosGastos WHERE Depto = @Depto AND TipoPedido = @Tipo ORDER BY Concepto", Cnn)
-                Cmd.Parameters.AddWithValue("@Depto", Trim(txtClaveDepto.Text))
-                Cmd.Parameters.AddWithValue("@Tipo", Trim(txtTipoPedido.Text))
-                Tabla.Load(Cmd.ExecuteReader())
-            End Using
-            DgvConceptos.DataSource = Tabla
+            DgvConceptos.DataSource = DameTabla("SELECT CtaCtb, Concepto FROM CtbConceptosGastos WHERE Depto = @Depto AND TipoPedido = @Tipo ORDER BY Concepto",
+                                                "@Depto", Trim(txtClaveDepto.Text), "@Tipo", Trim(txtTipoPedido.Text))
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Conceptos")
         End Try

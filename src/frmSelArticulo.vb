@@ -1,19 +1,13 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data.SqlClient
-
 ' Selector del catalogo de articulos: deja la clave elegida en Glb_Articulo y se cierra.
 Public Class frmSelArticulo
 
     Private Sub frmSelArticulo_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Not Me.Visible Then Exit Sub
         Try
-            Dim Tabla As New DataTable
-            Using Cnn As SqlConnection = Glb_cnnServer()
-                Tabla.Load(New SqlCommand("SELECT Articulo, Nombre FROM alm.Articulos ORDER BY Nombre", Cnn).ExecuteReader())
-            End Using
-            DgvArticulos.DataSource = Tabla
+            DgvArticulos.DataSource = DameTabla("SELECT Articulo, Nombre FROM alm.Articulos ORDER BY Nombre")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Articulos")
         End Try

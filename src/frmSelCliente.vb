@@ -1,21 +1,14 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data.SqlClient
-
 ' Selector de clientes: deja la clave y el nombre elegidos en Glb_IdCliente y Glb_NombreCliente
 ' y se cierra.
 Public Class frmSelCliente
 
     Private Sub LlenaGrid()
         Try
-            Dim Tabla As New DataTable
-            Using Cnn As SqlConnection = Glb_cnnServer()
-                Dim Cmd As New SqlCommand("SELECT Id_Cliente, Nombre, RFC FROM Clientes WHERE Nombre LIKE @Buscar OR Id_Cliente LIKE @Buscar ORDER BY Nombre", Cnn)
-                Cmd.Parameters.AddWithValue("@Buscar", "%" & Trim(TxtBuscar.Text) & "%")
-                Tabla.Load(Cmd.ExecuteReader())
-            End Using
-            DgvClientes.DataSource = Tabla
+            DgvClientes.DataSource = DameTabla("SELECT Id_Cliente, Nombre, RFC FROM Clientes WHERE Nombre LIKE @Buscar OR Id_Cliente LIKE @Buscar ORDER BY Nombre",
+                                               "@Buscar", "%" & Trim(TxtBuscar.Text) & "%")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Clientes")
         End Try

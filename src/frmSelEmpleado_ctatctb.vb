@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data.SqlClient
-
 ' Selector de empleados con cuenta de sublibro (para los gastos del departamento txtDepto): deja
 ' el empleado en Glb_Id_Empleado, su nombre en Glb_Nombre_Empleado y su cuenta en
 ' Glb_Ctactb_Empleado y se cierra.
@@ -14,12 +12,7 @@ Public Class frmSelEmpleado_ctatctb
         Glb_Nombre_Empleado = ""
         Glb_Ctactb_Empleado = ""
         Try
-            Dim Tabla As New DataTable
-            Using Cnn As SqlConnection = Glb_cnnServer()
-                Dim Cmd As New SqlCommand("SELECT E.Id_Empleado, E.Nombre, E.App, E.Apm, S.CtaCtb FROM Nom_Empleados E INNER JOIN CtbSublibroEmpleados S ON S.Id_Empleado = E.Id_Empleado ORDER BY E.Nombre", Cnn)
-                Tabla.Load(Cmd.ExecuteReader())
-            End Using
-            DgvEmpleados.DataSource = Tabla
+            DgvEmpleados.DataSource = DameTabla("SELECT E.Id_Empleado, E.Nombre, E.App, E.Apm, S.CtaCtb FROM Nom_Empleados E INNER JOIN CtbSublibroEmpleados S ON S.Id_Empleado = E.Id_Empleado ORDER BY E.Nombre")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Empleados")
         End Try

@@ -1,22 +1,14 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data.SqlClient
-
 ' Selector de proveedores de la empresa del tipo de CboTipo (PROVEEDOR o ACREEDOR; todos si va
 ' vacio): deja la clave elegida en Glb_Proveedor y se cierra.
 Public Class frmSelProveedor
 
     Private Sub LlenaGrid()
         Try
-            Dim Tabla As New DataTable
-            Using Cnn As SqlConnection = Glb_cnnServer()
-                Dim Cmd As New SqlCommand("SELECT Proveedor, Nombre, RFC, Tipo FROM Proveedores WHERE Id_Empresa = @Id_Empresa AND (@Tipo = '' OR Tipo = @Tipo) ORDER BY Nombre", Cnn)
-                Cmd.Parameters.AddWithValue("@Id_Empresa", Trim(Glb_Id_Empresa))
-                Cmd.Parameters.AddWithValue("@Tipo", Trim(CboTipo.Text))
-                Tabla.Load(Cmd.ExecuteReader())
-            End Using
-            DgvProveedores.DataSource = Tabla
+            DgvProveedores.DataSource = DameTabla("SELECT Proveedor, Nombre, RFC, Tipo FROM Proveedores WHERE Id_Empresa = @Id_Empresa AND (@Tipo = '' OR Tipo = @Tipo) ORDER BY Nombre",
+                                                  "@Id_Empresa", Trim(Glb_Id_Empresa), "@Tipo", Trim(CboTipo.Text))
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Proveedores")
         End Try

@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data.SqlClient
-
 ' Selector de impuestos (A trasladado, R retencion): deja la cuenta en Glb_CtaCtbImpuesto, el
 ' concepto en Glb_ConceptoImpuesto, el tipo en Glb_TipoImpuesto y el porcentaje en
 ' Glb_Porc_Impuesto y se cierra.
@@ -15,12 +13,7 @@ Public Class frmSelTipoImpuestos
         Glb_TipoImpuesto = ""
         Glb_Porc_Impuesto = 0
         Try
-            Dim Tabla As New DataTable
-            Using Cnn As SqlConnection = Glb_cnnServer()
-                Dim Cmd As New SqlCommand("SELECT CtaCtb, Concepto, Tipo, Porcentaje FROM CtbTipoImpuestos ORDER BY Tipo, CtaCtb", Cnn)
-                Tabla.Load(Cmd.ExecuteReader())
-            End Using
-            DgvImpuestos.DataSource = Tabla
+            DgvImpuestos.DataSource = DameTabla("SELECT CtaCtb, Concepto, Tipo, Porcentaje FROM CtbTipoImpuestos ORDER BY Tipo, CtaCtb")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Impuestos")
         End Try

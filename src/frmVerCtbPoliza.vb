@@ -10,7 +10,6 @@ Public Class frmVerCtbPoliza
     Private Sub frmVerCtbPoliza_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Not Me.Visible Then Exit Sub
         Try
-            Dim Tabla As New DataTable
             Using Cnn As SqlConnection = Glb_cnnServer()
                 Dim Cmd As New SqlCommand("SELECT Concepto, Cargos, Abonos FROM CtbPolizas WHERE Id_Empresa = @Empresa AND Poliza = @Poliza", Cnn)
                 Cmd.Parameters.AddWithValue("@Empresa", Trim(CmbEmpresa.Text))
@@ -24,12 +23,9 @@ Public Class frmVerCtbPoliza
                     TxtCargos.Text = FormatNumber(Dr("Cargos"), 2)
                     TxtAbonos.Text = FormatNumber(Dr("Abonos"), 2)
                 End Using
-                Cmd = New SqlCommand("SELECT Renglon, CtaCtb, Concepto, Cargo, Abono FROM CtbPolizasDet WHERE Id_Empresa = @Empresa AND Poliza = @Poliza ORDER BY Renglon", Cnn)
-                Cmd.Parameters.AddWithValue("@Empresa", Trim(CmbEmpresa.Text))
-                Cmd.Parameters.AddWithValue("@Poliza", Trim(TxtPoliza.Text))
-                Tabla.Load(Cmd.ExecuteReader())
             End Using
-            DgvPartidas.DataSource = Tabla
+            DgvPartidas.DataSource = DameTabla("SELECT Renglon, CtaCtb, Concepto, Cargo, Abono FROM CtbPolizasDet WHERE Id_Empresa = @Empresa AND Poliza = @Poliza ORDER BY Renglon",
+                                               "@Empresa", Trim(CmbEmpresa.Text), "@Poliza", Trim(TxtPoliza.Text))
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
