@@ -153,9 +153,9 @@ L0:
                 End If
             End While
             GridPedidos.DataSource = dtPedidosTemp
-            RsV.Close()
-            RsV = Nothing
         End If
+        RsV.Close()
+        RsV = Nothing
 
 
         If chkMovconciliados.Checked = True Then
@@ -177,14 +177,15 @@ L0:
                 End If
             End While
             GridPortal.DataSource = dtPortalTemp
-            RsV.Close()
-            RsV = Nothing
         End If
+        RsV.Close()
+        RsV = Nothing
 
         Me.Cursor = Cursors.Default
 Exit Sub
 L0:
         Me.Cursor = Cursors.Default
+        If RsV IsNot Nothing Then RsV.Close()
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( RellenaGrid )")
     End Sub
     Private Sub CalcularTotales()

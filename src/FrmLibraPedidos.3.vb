@@ -151,44 +151,47 @@ Partial Public Class FrmLibraPedidos
         Cursor = Cursors.WaitCursor
         ' The grid is emptied before reading, so a search with no matches leaves it empty.
         dgvGeneral.Rows.Clear()
-        If tr.HasRows Then
-            Do While tr.Read
-                dgvGeneral.Rows.Add()
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("Colid_vehiculo").Value = Trim(tr("id_vehiculo")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColResponsable").Value = Trim(tr("Responsable")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColCantSolicitada").Value = Trim(tr("CantidadSolicitada")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColSucursal").Value = Trim(tr("id_sucursal")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColReferencia").Value = Trim(tr("Referencia")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColEstatus").Value = Trim(tr("Estatus")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColPuesto").Value = Trim(tr("Puesto")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColTipoPedido").Value = Trim(tr("Tipo")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColPedido").Value = Trim(tr("Pedido")).ToString
-                ' The date goes through a string and CDate, so it is parsed with the current
-                ' culture.
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColFecha").Value = Pub_Muestra_Fecha(CDate(Trim(tr("Fecha")).ToString), 0)
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColProveedor").Value = Trim(tr("NomProveedor")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColConcepto").Value = Trim(tr("Concepto")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColLTS").Value = Trim(tr("CantidadReal")).ToString
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColKM").Value = Trim(tr("Kilometraje")).ToString
+        Try
+            If tr.HasRows Then
+                Do While tr.Read
+                    dgvGeneral.Rows.Add()
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("Colid_vehiculo").Value = Trim(tr("id_vehiculo")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColResponsable").Value = Trim(tr("Responsable")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColCantSolicitada").Value = Trim(tr("CantidadSolicitada")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColSucursal").Value = Trim(tr("id_sucursal")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColReferencia").Value = Trim(tr("Referencia")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColEstatus").Value = Trim(tr("Estatus")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColPuesto").Value = Trim(tr("Puesto")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColTipoPedido").Value = Trim(tr("Tipo")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColPedido").Value = Trim(tr("Pedido")).ToString
+                    ' The date goes through a string and CDate, so it is parsed with the current
+                    ' culture.
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColFecha").Value = Pub_Muestra_Fecha(CDate(Trim(tr("Fecha")).ToString), 0)
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColProveedor").Value = Trim(tr("NomProveedor")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColConcepto").Value = Trim(tr("Concepto")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColLTS").Value = Trim(tr("CantidadReal")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColKM").Value = Trim(tr("Kilometraje")).ToString
 
-                ' Amounts are shown with the "C" format, that is, the current culture's currency
-                ' symbol and decimals.
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColSubTotal").Value = CDbl(Trim(tr("Subtotal"))).ToString("C")
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColImpuestos").Value = CDbl(Trim(tr("Iva"))).ToString("C")
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColRetencion").Value = CDbl(Trim(tr("Retenciones"))).ToString("C")
+                    ' Amounts are shown with the "C" format, that is, the current culture's currency
+                    ' symbol and decimals.
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColSubTotal").Value = CDbl(Trim(tr("Subtotal"))).ToString("C")
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColImpuestos").Value = CDbl(Trim(tr("Iva"))).ToString("C")
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColRetencion").Value = CDbl(Trim(tr("Retenciones"))).ToString("C")
 
-                dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColTotal").Value = CDbl(Trim(tr("Total"))).ToString("C")
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColTotal").Value = CDbl(Trim(tr("Total"))).ToString("C")
 
-                ' Orders whose real quantity is still 0 are painted with the error colours.
-                If CDbl(Trim(tr("CantidadReal"))) = 0 Then
-                    dgvGeneral.Rows(dgvGeneral.Rows.Count - 1).DefaultCellStyle.BackColor = bgError
-                    dgvGeneral.Rows(dgvGeneral.Rows.Count - 1).DefaultCellStyle.ForeColor = fcError
-                End If
+                    ' Orders whose real quantity is still 0 are painted with the error colours.
+                    If CDbl(Trim(tr("CantidadReal"))) = 0 Then
+                        dgvGeneral.Rows(dgvGeneral.Rows.Count - 1).DefaultCellStyle.BackColor = bgError
+                        dgvGeneral.Rows(dgvGeneral.Rows.Count - 1).DefaultCellStyle.ForeColor = fcError
+                    End If
 
-            Loop
-        End If
-        Cursor = Cursors.Default
-        tr.Close()
+                Loop
+            End If
+        Finally
+            Cursor = Cursors.Default
+            tr.Close()
+        End Try
         tr = Nothing
     End Sub
     Public Sub FormatearGrid()

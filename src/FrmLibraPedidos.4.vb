@@ -282,6 +282,7 @@ Errores:
             txtImpuestos.Text = 0
             txtRetenciones.Text = 0
             TxtTotal.Text = 0
+            txtCantReal.Text = 0
 
         End If
 

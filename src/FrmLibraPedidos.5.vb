@@ -32,24 +32,27 @@ Partial Public Class FrmLibraPedidos
         Cursor = Cursors.WaitCursor
         ' If several rows share the order number, the last one fills the controls. With no rows,
         ' the controls keep their previous values.
-        If dr.HasRows Then
-            While dr.Read
-                txtVehiculoOdometro.Text = Trim(dr.Item("Kilometraje")).ToString
-                SeleccionarValorconTexto(cmbCombustibleProveedor, Trim(dr.Item("NomProveedor")).ToString)
-                DpFecha.Value = CDate(Trim(dr.Item("Fecha")).ToString)
-                TxtConcepto.Text = Trim(dr.Item("Concepto")).ToString
-                TxtSubtotal.Text = Trim(dr.Item("Subtotal")).ToString
-                txtImpuestos.Text = Trim(dr.Item("Iva")).ToString
-                txtRetenciones.Text = Trim(dr.Item("Retenciones")).ToString
-                TxtTotal.Text = Trim(dr.Item("Total")).ToString
-                txtCantSolicitada.Text = Trim(dr.Item("CantidadSolicitada")).ToString
-                txtCantReal.Text = Trim(dr.Item("CantidadReal")).ToString
-                id_proveedor = Trim(dr.Item("Proveedor")).ToString
-            End While
-        End If
-        Cursor = Cursors.Default
-        ' Closing the reader frees the shared connection for the next command on Glb_cnnServer.
-        dr.Close()
+        Try
+            If dr.HasRows Then
+                While dr.Read
+                    txtVehiculoOdometro.Text = Trim(dr.Item("Kilometraje")).ToString
+                    SeleccionarValorconTexto(cmbCombustibleProveedor, Trim(dr.Item("NomProveedor")).ToString)
+                    DpFecha.Value = CDate(Trim(dr.Item("Fecha")).ToString)
+                    TxtConcepto.Text = Trim(dr.Item("Concepto")).ToString
+                    TxtSubtotal.Text = Trim(dr.Item("Subtotal")).ToString
+                    txtImpuestos.Text = Trim(dr.Item("Iva")).ToString
+                    txtRetenciones.Text = Trim(dr.Item("Retenciones")).ToString
+                    TxtTotal.Text = Trim(dr.Item("Total")).ToString
+                    txtCantSolicitada.Text = Trim(dr.Item("CantidadSolicitada")).ToString
+                    txtCantReal.Text = Trim(dr.Item("CantidadReal")).ToString
+                    id_proveedor = Trim(dr.Item("Proveedor")).ToString
+                End While
+            End If
+        Finally
+            Cursor = Cursors.Default
+            ' Closing the reader frees the shared connection for the next command on Glb_cnnServer.
+            dr.Close()
+        End Try
         dr = Nothing
     End Sub
     Public Sub CargaModificacionPedidoDet()
@@ -110,6 +113,7 @@ Partial Public Class FrmLibraPedidos
         Exit Sub
 L0:
         Cursor = Cursors.Default
+        If dr IsNot Nothing Then dr.Close()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGridArti )")
     End Sub
     Sub Formatearboton()
@@ -131,6 +135,7 @@ L0:
         Next row_Diminuto
     End Sub
     Public Sub Eliminar()
+        If dgvGeneral.CurrentCell Is Nothing Then Exit Sub
         Pedido = Trim(dgvGeneral.Rows(dgvGeneral.CurrentCell.RowIndex).Cells("ColPedido").Value.ToString)
         If MsgBox("Esta Seguro que desea eliminar el pedido  " & Pedido, vbCritical + vbYesNo + vbQuestion, "Mensaje") = vbYes Then
             Cursor = Cursors.WaitCursor
@@ -215,6 +220,8 @@ L0:
                    "En caso de no visualizar un XML favor de solicitar nuevamente sus documentos fiscales, ya sea con su proveedor o directamente al SAT." & vbLf, vbCritical, "Error de XML")
             Cursor = Cursors.Default
             Exit Sub
+        Finally
+            If objXmlReader IsNot Nothing Then objXmlReader.Close()
         End Try
 
         Try
@@ -269,6 +276,8 @@ L0:
                         For Each elemento In det
                             Try
                                 Dim Impuesto As String = Trim(elemento.Attributes.GetNamedItem("Impuesto").InnerText)
+                                ' Entries without a rate (the document's retentions) are skipped.
+                                If elemento.Attributes.GetNamedItem("TasaOCuota") Is Nothing Then Continue For
                                 Retencion = Trim(elemento.Attributes.GetNamedItem("TasaOCuota").InnerText)
                                 ' Only entries whose Impuesto is "002" change iva. Every other tax
                                 ' code is read but ignored, and the last matching entry wins.
@@ -324,6 +333,7 @@ L0:
         If Archivo.ShowDialog = DialogResult.OK Then
             TxtComprobanteTicket.Text = Archivo.FileName
             ' Image.FromFile keeps the file locked for as long as the image is displayed.
+            If imgTicket.Image IsNot Nothing Then imgTicket.Image.Dispose()
             imgTicket.Image = Image.FromFile(Archivo.FileName)
             imgTicket.SizeMode = PictureBoxSizeMode.StretchImage
         End If
@@ -335,6 +345,7 @@ L0:
     Private Sub BtnFinalizarSolicitud_Click(sender As Object, e As EventArgs) Handles BtnFinalizarSolicitud.Click
         ' This local hides the form's Pedido field.
         Dim Pedido As String
+        If dgvGeneral.CurrentCell Is Nothing Then Exit Sub
         Pedido = dgvGeneral.Rows(dgvGeneral.CurrentCell.RowIndex).Cells("ColPedido").Value.ToString
         If MsgBox("Esta Seguro que desea Finalizar el pedido  " & Pedido, vbCritical + vbYesNo + vbQuestion, "Mensaje") = vbYes Then
             Cursor = Cursors.WaitCursor

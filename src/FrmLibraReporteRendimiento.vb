@@ -30,34 +30,35 @@ Public Class FrmLibraReporteRendimiento
             dgvReporte.Columns("ColResponsable").Visible = True
         End If
 
-        If dr.HasRows Then
-            While dr.Read
-                dgvReporte.Rows.Add()
-                ' RowCount - 1 is the row just added, since the grid has no new-row placeholder.
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("CoIdVehiculo").Value = Trim(dr.Item("Id_Vehiculo")).ToString
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("CoVehiculo").Value = Trim(dr.Item("Vehiculo")).ToString
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColResponsable").Value = Trim(dr.Item("Responsable")).ToString
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColPedido").Value = Trim(dr.Item("Pedido"))
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColFecha").Value = Pub_Muestra_Fecha(Trim(dr.Item("Fecha")).ToString, 0)
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColConcepto").Value = Trim(dr.Item("Concepto")).ToString
-                ' Odometer values get two decimals, e.g. 12345.5 shows as "12,345.50 Km" under an
-                ' en-US culture.
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColKm").Value = CDbl(Trim(dr.Item("Kilometraje"))).ToString("N2") & " Km"
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColkmAnterior").Value = CDbl(Trim(dr.Item("KmAnterior"))).ToString("N2") & " Km"
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColDistancia").Value = CDbl(Trim(dr.Item("Distancia"))).ToString("N2") & " Km"
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColConsumo").Value = Trim(dr.Item("Consumo")).ToString & " Lts"
-                dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColRendimiento").Value = Trim(dr.Item("Rendimiento")).ToString & " Km/Lts"
+        Try
+            If dr.HasRows Then
+                While dr.Read
+                    dgvReporte.Rows.Add()
+                    ' RowCount - 1 is the row just added, since the grid has no new-row placeholder.
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("CoIdVehiculo").Value = Trim(dr.Item("Id_Vehiculo")).ToString
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("CoVehiculo").Value = Trim(dr.Item("Vehiculo")).ToString
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColResponsable").Value = Trim(dr.Item("Responsable")).ToString
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColPedido").Value = Trim(dr.Item("Pedido"))
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColFecha").Value = Pub_Muestra_Fecha(Trim(dr.Item("Fecha")).ToString, 0)
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColConcepto").Value = Trim(dr.Item("Concepto")).ToString
+                    ' Odometer values get two decimals, e.g. 12345.5 shows as "12,345.50 Km" under an
+                    ' en-US culture.
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColKm").Value = CDbl(Trim(dr.Item("Kilometraje"))).ToString("N2") & " Km"
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColkmAnterior").Value = CDbl(Trim(dr.Item("KmAnterior"))).ToString("N2") & " Km"
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColDistancia").Value = CDbl(Trim(dr.Item("Distancia"))).ToString("N2") & " Km"
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColConsumo").Value = Trim(dr.Item("Consumo")).ToString & " Lts"
+                    dgvReporte.Rows(dgvReporte.RowCount - 1).Cells("ColRendimiento").Value = Trim(dr.Item("Rendimiento")).ToString & " Km/Lts"
 
-            End While
+                End While
 
-        Else
-            MsgBox("No se encontraron Registros para mostrar", MsgBoxStyle.Information, "Mensaje")
-        End If
-
-        dr.Close()
+            Else
+                MsgBox("No se encontraron Registros para mostrar", MsgBoxStyle.Information, "Mensaje")
+            End If
+        Finally
+            dr.Close()
+            Cursor = Cursors.Default
+        End Try
         dr = Nothing
-
-        Cursor = Cursors.Default
 
     End Sub
 

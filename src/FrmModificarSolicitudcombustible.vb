@@ -13,10 +13,10 @@ Public Class FrmModificarSolicitudcombustible
     Private Sub btnModificarpedido_Click(sender As Object, e As EventArgs) Handles btnModificarpedido.Click
         Me.Cursor = Cursors.WaitCursor
 
-        ' Each check stops at the first empty field and resets the cursor before leaving, since
-        ' the wait cursor is already set. txtOdometro starts at "0", so it fails only when
-        ' cleared.
-        If txtOdometro.Text.Length = 0 Or txtOdometro.Text = "" Then
+        ' Each check stops at the first empty field (or odometer or litres that are not a number)
+        ' and resets the cursor before leaving, since the wait cursor is already set. txtOdometro
+        ' starts at "0", so it fails only when cleared or not a number.
+        If txtOdometro.Text.Length = 0 Or Not IsNumeric(txtOdometro.Text) Then
             MsgBox("Debe especificar alguna Odometro para realizar la modificacion ", MsgBoxStyle.Critical, "Odometro no Valido")
 
             txtOdometro.Focus()
@@ -33,7 +33,7 @@ Public Class FrmModificarSolicitudcombustible
             Exit Sub
 
         End If
-        If txtLitros.Text.Length = 0 Or txtLitros.Text = "" Then
+        If txtLitros.Text.Length = 0 Or Not IsNumeric(txtLitros.Text) Then
             MsgBox("Debe especificar alguna Cantidad en litros solicitada para realizar la modificacion ", MsgBoxStyle.Critical, "Litros no Valido")
 
             txtLitros.Focus()

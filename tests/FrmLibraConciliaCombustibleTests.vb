@@ -1,3 +1,4 @@
+Imports System.Net.NetworkInformation
 Imports System.Reflection
 Imports fenroLix
 
@@ -58,17 +59,28 @@ Public Class FrmLibraConciliaCombustibleTests
         Return Sql("SELECT Folio_conc FROM ActFijos_PortalCombustible WHERE Folio = @p0", Folio).Rows(0)(0)
     End Function
 
+    ' Conexiones abiertas al sustituto de SQL Server (las del pool incluidas).
+    Private Shared Function Abiertas() As Integer
+        Return IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpConnections().Count(Function(C) C.RemoteEndPoint.Port = 1433 AndAlso C.State = TcpState.Established)
+    End Function
+
+    ' Sin renglones, conciliar no hace nada y refrescar no deja lectores (ni sus conexiones) abiertos.
     <Fact>
     Public Sub AbrirLlenaProveedoresYConciliarSinSeleccionNoFalla()
         Datos(9101, {}, {})
         Using D As New Dialogos()
-            Dim F As New FrmLibraConciliaCombustible
-            F.Show()
+            Dim F As FrmLibraConciliaCombustible = Abre(9101)
             Assert.Equal(0, F.cmbProveedor.FindStringExact("SELECCIONAR"))
             Assert.True(F.cmbProveedor.FindStringExact("GASOLINERA 9101") > 0)
             Assert.Equal("0", F.Txt_LtsPedidos.Text)
             F.Cmd_Conciliar.PerformClick()
             Assert.Empty(D.Mensajes)
+            SqlClient.SqlConnection.ClearAllPools()
+            Dim Antes As Integer = Abiertas()
+            For i As Integer = 1 To 3
+                F.CmdRefrescar.PerformClick()
+            Next
+            Assert.True(Abiertas() < Antes + 3)
             F.Close()
         End Using
     End Sub

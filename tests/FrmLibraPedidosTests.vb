@@ -292,13 +292,17 @@ Public Class FrmLibraPedidosTests
         Assert.Equal(Imagen, File.ReadAllBytes(Docs & "\Ticket.JPG"))
     End Sub
 
-    ' Eliminar borra; Finalizar Solicitud pasa a ACTUALIZAD; doble clic (con permiso) confirma.
+    ' Con la lista vacia Eliminar y Finalizar no hacen nada. Eliminar borra; Finalizar Solicitud
+    ' pasa a ACTUALIZAD; doble clic (con permiso) confirma.
     <Fact>
     Public Sub EliminarFinalizarYConfirmar()
         Pedido("TP1", 9401, 0)
         Pedido("TP2", 9401, 0)
         Pedido("TP3", 9401, 0)
         Abre()
+        Host.BtnFlotaEliminar.PerformClick()
+        F.BtnFinalizarSolicitud.PerformClick()
+        Assert.Empty(D.Mensajes)
         Muestra()
         Fila("TP1")
         Host.BtnFlotaEliminar.PerformClick()

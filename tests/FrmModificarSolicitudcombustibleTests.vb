@@ -38,7 +38,8 @@ Public Class FrmModificarSolicitudcombustibleTests
         Assert.True(F.IsDisposed)
     End Sub
 
-    ' Cada campo vacio se rechaza con su mensaje; completo, la solicitud cambia y la razon queda.
+    ' Cada campo vacio (o litros que no son numero) se rechaza con su mensaje; completo, la
+    ' solicitud cambia y la razon queda.
     <Fact>
     Public Sub ModificarValidaYGuardaLaCorreccion()
         Dim F As FrmModificarSolicitudcombustible = Abre()
@@ -50,6 +51,9 @@ Public Class FrmModificarSolicitudcombustibleTests
             F.btnModificarpedido.PerformClick()
             Assert.Contains("alguna Proveedor", D.Mensajes.Last())
             VOficina.SeleccionarValorconTexto(F.cmbProveedor, "GAS DOS")
+            F.txtLitros.Text = "abc"
+            F.btnModificarpedido.PerformClick()
+            Assert.Contains("Cantidad en litros", D.Mensajes.Last())
             F.txtLitros.Text = "45"
             F.txtOdometro.Text = "1250"
             F.TxtConcepto.Text = "CARGA CORREGIDA"
