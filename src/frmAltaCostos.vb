@@ -103,14 +103,18 @@ Public Class frmAltaCostos
         miComando.Parameters.AddWithValue("@Proveedor", Trim(TxtProveedor.Text))
         miComando.Parameters.AddWithValue("@Articulo", Trim(TxtArticulo.Text))
         miComando.Parameters.AddWithValue("@Id_Empresa", Trim(Glb_Id_Empresa))
-        miComando.ExecuteNonQuery()
+        ' A pair with no cost row for this company matches no row, so nothing is saved.
+        If miComando.ExecuteNonQuery() = 0 Then
+            MsgBox("La Relacion Articulo - Proveedor : " & Trim(TxtArticulo.Text) & " - " & Trim(TxtProveedor.Text) & ", no Existe en la Base de Datos, Verifica Informacion.", MsgBoxStyle.Critical, "Relacion Inexistente")
+            Exit Function
+        End If
 
-        ' These two are set only after the update ran without throwing.
+        ' These two are set only after the update changed a row.
         CostoArticuloNew = CStr(CDbl(txtCostoActual.Text))
         RefrescaCostoArticuloNew = True
 
-        ' -1 is the value CmdAceptar_Click tests for success. An exception from ExecuteNonQuery
-        ' leaves this method before that point.
+        ' -1 is the value CmdAceptar_Click tests for success. An exception from ExecuteNonQuery,
+        ' or no row to update, leaves this method before that point.
         ActualizaCosto = -1
     End Function
 
@@ -189,11 +193,11 @@ Public Class frmAltaCostos
     End Function
 
     ''' <summary>
-    ''' Non-numeric text is replaced by "0.00" and focus stays here. Numeric text sends focus to
-    ''' Aceptar.
+    ''' Non-numeric or negative text is replaced by "0.00" and focus stays here. Other numeric
+    ''' text sends focus to Aceptar.
     ''' </summary>
     Private Sub txtCostoActual_LostFocus(sender As Object, e As System.EventArgs) Handles txtCostoActual.LostFocus
-        If IsNumeric(txtCostoActual.Text) = False Then
+        If IsNumeric(txtCostoActual.Text) = False Or Valor(txtCostoActual.Text) < 0 Then
             If Valor(txtCostoActual.Text) < 0 Then MsgBox("El costo del articulo debe ser un valor numerico positivo, verifica costo ", MsgBoxStyle.OkOnly, "Costo de articulo incorrecto")
             txtCostoActual.Text = "0.00"
             txtCostoActual.Focus()

@@ -65,10 +65,13 @@ Public Class frmAltaCostosTests
         Assert.Empty(Costos().Rows)
     End Sub
 
+    ' Sin renglon de costo no hay que actualizar: no se da por bueno; con el, se actualiza.
     <Fact>
     Public Sub OtraAccionActualizaElCosto()
-        Acepta(Articulo, Proveedor, "12.50")
         RefrescaCostoArticuloNew = False
+        Assert.Contains("no Existe en la Base de Datos", Assert.Single(Acepta(Articulo, Proveedor, "15", "MODIFICA")))
+        Assert.False(RefrescaCostoArticuloNew)
+        Acepta(Articulo, Proveedor, "12.50")
         Assert.Equal({"La Relacion Articulo-Proveedor Se Actualizo Correctamente"}, Acepta(Articulo, Proveedor, "15", "MODIFICA"))
         Dim Fila As DataRow = Assert.Single(Costos().Rows)
         Assert.Equal(15D, CDec(Fila("CostoActual")))
