@@ -169,7 +169,7 @@ OcurrioError:
         TxtSubtotal.Text = ""
         TxtTotal.Text = ""
         TxtEstatus.Text = ""
-        DpFecha.Value = CDate(Format(DateTime.Today, "dd/MM/yyyy"))
+        DpFecha.Value = DateTime.Today
         TxtCodProveedor.Text = ""
         TxtNomProveedor.Text = ""
         txt_XML_Filename.Clear()

@@ -62,9 +62,8 @@ Partial Public Class frmPedidosSinInv
             RemoveHandler TxtCodProveedor.TextChanged, AddressOf TxtCodProveedor_TextChanged
             Do While dr.Read
                 i = i + 1
-                ' Format yields a dd/MM/yyyy string that is converted back to a Date, so the
-                ' result depends on the current culture's date order.
-                DpFecha.Value = Format(dr("Fecha"), "dd/MM/yyyy")
+                ' Only the date part is kept.
+                DpFecha.Value = CDate(dr("Fecha")).Date
                 Glb_Id_Empresa = Trim(dr("id_empresa"))
                 rfolio = dr("Id_Suc")
                 cboSuc.Text = rfolio
@@ -72,7 +71,7 @@ Partial Public Class frmPedidosSinInv
                 CmbDepartamento.Text = Trim(dr("Depto"))
                 cmbTipoPedido.Text = Trim(Tipo)
                 TxtPedido.Text = Trim(dr("Pedido"))
-                DpFecha.Value = Format(DpFecha.Value, "dd/MM/yyyy")
+                DpFecha.Value = DpFecha.Value.Date
                 TxtCodProveedor.Text = Trim(dr("Proveedor"))
 
                 TxtNomProveedor.Text = TraeProveedor(Trim(dr("Proveedor")), "", Trim(CboTipoProvAcr.Text))
@@ -82,8 +81,8 @@ Partial Public Class frmPedidosSinInv
                 TxtConcepto.Text = Trim(dr("Observ1"))
                 TxtRenglones.Text = FormatNumber(dr("cantidad"), 2)
 
-                TxtSubtotal.Text = IIf(dr("Total").ToString.Length = 0, "", FormatNumber(dr("Total"), 2))
-                TxtTotal.Text = FormatNumber(dr("Subtotal"), 2)
+                TxtTotal.Text = If(dr("Total").ToString.Length = 0, "", FormatNumber(dr("Total"), 2))
+                TxtSubtotal.Text = FormatNumber(dr("Subtotal"), 2)
 
                 EstatusPedido = Trim(dr("Estatus"))
 
@@ -115,8 +114,12 @@ Partial Public Class frmPedidosSinInv
         Exit Function
 L0:
         ' On error the function returns False and shows the message. Fields filled before the
-        ' failure keep their values.
+        ' failure keep their values; the reader is closed and the supplier handler is attached
+        ' again (once).
+        If dr IsNot Nothing Then dr.Close()
         dr = Nothing
+        RemoveHandler TxtCodProveedor.TextChanged, AddressOf TxtCodProveedor_TextChanged
+        AddHandler TxtCodProveedor.TextChanged, AddressOf TxtCodProveedor_TextChanged
         TraerDatosPedido = False
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error (TraerDatosPedido)")
     End Function
@@ -422,6 +425,7 @@ L0:
         Exit Sub
 L0:
         Me.Cursor = Cursors.Default
+        If dr IsNot Nothing Then dr.Close()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGridArti )")
     End Sub
     ''' <summary>
@@ -472,6 +476,7 @@ L0:
         Exit Sub
 L0:
         Me.Cursor = Cursors.Default
+        If dr IsNot Nothing Then dr.Close()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGridImp )")
     End Sub
     ''' <summary>

@@ -425,6 +425,8 @@ Partial Public Class frmPedidosSinInv
 
 ' Any runtime error above lands here, and rows added before the error stay in the table.
 NoFue:
+        Cursor = Cursors.Default
+        If drTemp IsNot Nothing Then drTemp.Close()
         drTemp = Nothing
 
         GeneraReportePedidoSinInv = False

@@ -96,6 +96,8 @@ Partial Public Class frmPedidosSinInv
 
         Exit Function
 Error_Sp:
+        Me.Cursor = Cursors.Default
+        If drPedidosSinInv IsNot Nothing Then drPedidosSinInv.Close()
         drPedidosSinInv = Nothing
         GeneraReportePedidosSinInventariar = False
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( GeneraReportePedidosSinInventariar )")
@@ -211,6 +213,9 @@ Error_Sp:
         drPedidosSinInv = cmdPedidosSinInv.ExecuteReader()
 
         Me.Cursor = Cursors.WaitCursor
+        ' The report table holds only this run's rows.
+        Dim CnnRpt As SqlConnection = Conexiones.Glb_cnnServer()
+        Call New SqlCommand("DELETE FROM rpt_RepPedidosConInv", CnnRpt).ExecuteNonQuery()
 
         If drPedidosSinInv.HasRows = True Then
             Do While drPedidosSinInv.Read
@@ -257,6 +262,7 @@ Error_Sp:
                 ' Importe is costo plus impiva from the query. For example, a cost of 100 with 16
                 ' of tax gives 116.
                 CadenaSql = CadenaSql & "'" & FormatNumber(drPedidosSinInv.Item("Importe"), 2) & "') "
+                Call New SqlCommand(CadenaSql, CnnRpt).ExecuteNonQuery()
             Loop
 
 
@@ -266,10 +272,14 @@ Error_Sp:
         Me.Cursor = Cursors.Default
 
         drPedidosSinInv.Close()
+        CnnRpt.Close()
         drPedidosSinInv = Nothing
 
         Exit Function
 Error_Sp:
+        Me.Cursor = Cursors.Default
+        If drPedidosSinInv IsNot Nothing Then drPedidosSinInv.Close()
+        If CnnRpt IsNot Nothing Then CnnRpt.Close()
         drPedidosSinInv = Nothing
         GeneraReportePedidosResumido = False
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( GeneraReportePedidosResumido )")

@@ -83,8 +83,8 @@ Partial Public Class frmPedidosSinInv
         'Creamos el nuevo registro
         RowTemDetalle = dtDetallePedido.NewRow
         RowTemDetalle("Pedido") = TxtPedido.Text
-        ' Renglon is 1-based and follows the row count, so the third line added gets 3.
-        RowTemDetalle("Renglon") = dtDetallePedido.Rows.Count + 1
+        ' Renglon is 1-based and follows the highest line number, so it never repeats one.
+        RowTemDetalle("Renglon") = Val(dtDetallePedido.Compute("max(Renglon)", "").ToString) + 1
         RowTemDetalle("ctactb_Concepto") = TxtCtactb_Concepto.Text
         RowTemDetalle("Sucursal") = cboSucDet.Text
         RowTemDetalle("Departamento") = Trim(CmbDepartamento.Text)

@@ -31,14 +31,15 @@ Partial Public Class frmPedidosSinInv
         ' bytes read for upload must come from the file itself.
         Dim archivoOriginal As String = rutaXMLIMAGEs
         Try
-            Dim XTR As New XmlTextReader(rutaXMLIMAGEs)
-            ' Disables the resolver so DTDs or external entities the file points to are not
-            ' fetched while it is parsed.
-            XTR.XmlResolver = Nothing
-            ' Building SqlXml forces a full parse, so a malformed file lands in the format-error
-            ' message before anything is written.
-            Dim XmlImage As New SqlTypes.SqlXml(XTR)
-            rutaXMLIMAGEs = XmlImage.Value.ToString
+            Using XTR As New XmlTextReader(rutaXMLIMAGEs)
+                ' Disables the resolver so DTDs or external entities the file points to are not
+                ' fetched while it is parsed.
+                XTR.XmlResolver = Nothing
+                ' Building SqlXml forces a full parse, so a malformed file lands in the format-error
+                ' message before anything is written.
+                Dim XmlImage As New SqlTypes.SqlXml(XTR)
+                rutaXMLIMAGEs = XmlImage.Value.ToString
+            End Using
         Catch ex As Exception
             MsgBox("El XML que quiere importar no tiene el formato correcto, favor de abrirlo con un explorador web como EDGE." & vbLf &
               "Esto para asegurarse de que su XML tenga un formato correcto." & vbLf & vbLf &

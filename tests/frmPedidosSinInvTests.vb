@@ -109,14 +109,19 @@ Public Class frmPedidosSinInvTests
             Assert.Equal("MATR", F.cboSucDet.Text)
             Assert.True(F.pnl_conceptos_general.Enabled)
 
+            ' El renglon que se agrega tras quitar el primero no repite el numero de otro.
             F.CmbDepartamento.Text = "ADMINISTRACION"
-            For Each Importe As String In {"1000", "500"}
+            For Each Importe As String In {"100", "1000", "500"}
                 F.TxtCtactb_Concepto.Text = "6100-001"
                 F.txtConceptoDetalle.Text = "PAPELERIA"
                 F.txtImporte.Text = Importe
                 F.chk_Apl_Imp.Checked = True
                 Pulsa(F, "cmdAgregarDet")
+                If Importe <> "1000" Then Continue For
+                F.GridArti.CurrentCell = F.GridArti.Rows(0).Cells(1)
+                Pulsa(F, "cmdQuitarDet")
             Next
+            Assert.Equal({2, 3}, CType(F.GridArti.DataSource, DataTable).Select().Select(Function(r) CInt(r("Renglon"))))
             F.txt_CtactbImpuesto.Text = "1180-001"
             F.txtConceptoImpuesto.Text = "IVA ACREDITABLE 16%"
             F.txt_PorcImp.Text = "16"
