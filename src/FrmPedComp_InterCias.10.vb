@@ -154,6 +154,7 @@ Partial Public Class FrmPedComp_InterCias
         Exit Function
 Err_p:
         Me.Cursor = Cursors.Default
+        If rdr IsNot Nothing Then rdr.Close()
         rdr = Nothing
         GeneraReportePedidoTaller = False
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( GeneraReportePedidosTaller)")

@@ -454,6 +454,7 @@ Partial Public Class FrmPedComp_InterCias
                 RellenaGrid()
                 Exit Sub
             End If
+            MsgBox(DatosCancelacioncompra(1), MsgBoxStyle.Critical, "Pedido No Eliminado")
         Else
             If (MsgBox("El Pedido  : " + Pedido + " Presenta un Estatus de : " + Trim(EstatusPedido) + " , Estas Seguro de Querer Cancelarlo?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Cancelacion de Pedido")) = vbYes Then
                 'VEMOS SI YA FUE RECIBIDO EN ALMACEN, SI ES EL CASO NO LO PODEMOS CANCELAR, DEBEMOS HACER NUEVO MOVIMIENTO

@@ -169,9 +169,7 @@ Partial Public Class FrmPedComp_InterCias
                     FrmComSolicitaAutorizacion.txtDeptoAutoriza.Text = "CONTROL"
                     FrmComSolicitaAutorizacion.txtMovimiento.Text = NumPedido
                     FrmComSolicitaAutorizacion.txtConcepto.Text = Grid.Rows.Item(Renglon).Cells("ColObserv1").Value
-                    ' The hh pattern gives a 12-hour clock with no AM/PM marker, so 15:05 is
-                    ' written as 03:05.
-                    FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format$(System.DateTime.Now, "dd/MM/yyyy hh:mm:ss")
+                    FrmComSolicitaAutorizacion.txtFechaSolicitud.Text = Format$(System.DateTime.Now, "dd/MM/yyyy HH:mm:ss")
                     FrmComSolicitaAutorizacion.Opacity = 0.9
                     FrmComSolicitaAutorizacion.ShowDialog()
                 End If
@@ -379,7 +377,7 @@ Partial Public Class FrmPedComp_InterCias
             txtIvaAduanal.Text = 0
             txtIvaAduanal.Enabled = True
             txtIvaPedimento.Enabled = True
-            txtIvaDHL.Enabled = True
+            txtIvaDHL.Enabled = False
             txtIvaNoDeducible.Enabled = False
         End If
     End Sub
@@ -413,6 +411,7 @@ Partial Public Class FrmPedComp_InterCias
 
             End While
         End If
+        readerO.Close()
         ' The totals, references and verification amounts are refreshed only after the grid is
         ' rebound to the new table.
         GridFacturas.DataSource = dtRelacionPedidoFacturas

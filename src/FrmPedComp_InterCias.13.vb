@@ -69,6 +69,7 @@ Partial Public Class FrmPedComp_InterCias
                     dtRelacionPedidoFacturas.Rows.Add(RowTemFact)
                 End While
             End If
+            Reader.Close()
         End If
 
         GridFacturas.DataSource = dtRelacionPedidoFacturas
@@ -81,6 +82,7 @@ Partial Public Class FrmPedComp_InterCias
         Exit Sub
 
 hayerror:
+        If Reader IsNot Nothing Then Reader.Close()
         MsgBox(Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error al intentar eliminar factura")
         Exit Sub
     End Sub
@@ -172,9 +174,8 @@ hayerror:
     End Sub
 
     Private Sub txtSubtotalFact_LostFocus(sender As Object, e As EventArgs) Handles txtSubtotalFact.LostFocus
-        ' Only blank input is defaulted to 0. Any other text goes straight to CDec, and this
-        ' method has no error handler.
-        If Len(Trim(txtSubtotalFact.Text)) <= 0 Then
+        ' Blank or non-numeric input is defaulted to 0 before it goes to CDec.
+        If Len(Trim(txtSubtotalFact.Text)) <= 0 Or Not IsNumeric(txtSubtotalFact.Text) Then
             txtSubtotalFact.Text = 0
         End If
         txtSubtotalFact.Text = CDec(txtSubtotalFact.Text)

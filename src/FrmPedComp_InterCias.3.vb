@@ -218,12 +218,13 @@ ErrFormato:
         TxtNetoRec.Text = ""
         TxtCostoPed.Text = ""
         TxtCostoRec.Text = ""
-        txtFum.Text = Format(Date.Now, "dd/MM/yyyy hh:mm:ss")
+        txtFum.Text = Format(Date.Now, "dd/MM/yyyy HH:mm:ss")
         txtUsuario.Text = ""
 
+        CmbSolicitaPedido.Text = ""
         CmbSolicitaPedido.SelectedValue = Glb_Id_Empleado_Logueado
         CmbTipoDocto.SelectedIndex = 0
-        DpFecha.Value = Format(Date.Today, "dd/MM/yyyy")
+        DpFecha.Value = Date.Today
 
         txt_NumProvaa.Text = ""
         txt_NomProvaa.Text = ""
@@ -245,7 +246,6 @@ ErrFormato:
         CmbTipoDocto.SelectedIndex = 0
 
         TxtFolio.Text = ""
-        CmbSolicitaPedido.Text = ""
 
         TxtConcepto.Text = ""
         TxtAutoNumSuc.Text = ""

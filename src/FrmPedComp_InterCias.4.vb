@@ -186,7 +186,7 @@ Partial Public Class FrmPedComp_InterCias
                 ' below depends on Cantidad at index 21 and on Subtotal, Impuestos and Total at 28
                 ' to 30.
                 Grid.Rows.Add(Trim(Accion), Autorizado, Trim(Dr("EstatusImp")), Trim(Dr("Logistica")), Trim(Dr("TipoRecepcion")), Trim(Dr("Pedido")), Trim(Dr("id_autorizacion")), Dr("Caso"), Trim(Dr("RelPago")), Trim(Dr("id_sucursal")), Trim(Dr("Depto")), Trim(Dr("concepto_gasto")), Format(Dr("fecha"), "dd/MM/yyyy"), Trim(Dr("Tipo")), Trim(Dr("Formato")), Trim(Dr("Estatus")), Trim(Dr("Proveedor")), Trim(Dr("Nomprov")), Trim(Replace(Dr("Rfc"), "-", "")), Trim(Dr("id_comprador")), FormatNumber(Dr("Articulos"), 2), FormatNumber(Dr("Cantidad"), 2),
-                FormatNumber(Dr("costo_sinGastos"), 4), FormatNumber(Dr("Gastos"), 4), FormatNumber(Dr("costo_conGastos"), 4), FormatNumber(Dr("impivacostogastos"), 4), FormatNumber(Dr("VOR"), 4), FormatNumber(Dr("impivaVOR"), 4), FormatNumber(Dr("Subtotal"), 4), FormatNumber(Dr("Impuestos"), 4), FormatNumber(Dr("Total"), 4), Trim(Dr("Observ1")), Trim(Dr("Pedimento")), Trim(Dr("Guia")), Trim(Dr("Referencia")), Trim(Dr("Solicita")), Format(Dr("fum"), "dd/MM/yyyy hh:mm:ss"), Trim(Dr("Id_Usuario")))
+                FormatNumber(Dr("costo_sinGastos"), 4), FormatNumber(Dr("Gastos"), 4), FormatNumber(Dr("costo_conGastos"), 4), FormatNumber(Dr("impivacostogastos"), 4), FormatNumber(Dr("VOR"), 4), FormatNumber(Dr("impivaVOR"), 4), FormatNumber(Dr("Subtotal"), 4), FormatNumber(Dr("Impuestos"), 4), FormatNumber(Dr("Total"), 4), Trim(Dr("Observ1")), Trim(Dr("Pedimento")), Trim(Dr("Guia")), Trim(Dr("Referencia")), Trim(Dr("Solicita")), Format(Dr("fum"), "dd/MM/yyyy HH:mm:ss"), Trim(Dr("Id_Usuario")))
                 ' Sums use the raw decimals rather than the formatted text, and every listed order
                 ' counts, cancelled ones included.
                 SumaCantidad += CDec(Dr("Cantidad"))
@@ -296,6 +296,7 @@ ControlEstatus:
         Dr = Nothing
         Exit Sub
 ErrorRellenaGrid:
+        If Dr IsNot Nothing Then Dr.Close()
         Dr = Nothing
         Cursor = Cursors.Default
         Barra.Value = Barra.Maximum

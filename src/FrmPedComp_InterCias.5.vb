@@ -81,14 +81,14 @@ Partial Public Class FrmPedComp_InterCias
             ' several rows the last one read wins.
             While drRowsx.Read()
                 NoSucurs = NoSucurs + 1
-                DpFecha.Value = Format(drRowsx.Item("Fecha"), "dd/MM/yyyy")
+                DpFecha.Value = CDate(drRowsx.Item("Fecha")).Date
                 CmbTipoPedido.Text = drRowsx.Item("TIPO").ToString.ToUpper
-                Dim idsuc As String = drRowsx.Item("Id_Suc")
+                Dim idsuc As String = drRowsx.Item("Id_Suc").ToString
                 CmbSucursal.Text = idsuc
 
                 Conexiones.pubRellenarCboConceptosGastos(CmbConceptoGastos, Trim(Glb_Id_Empresa), Trim(drRowsx.Item("depto")))
                 CmbConceptoGastos.Text = Trim(drRowsx.Item("concepto_gasto"))
-                DpFecha.Value = Format(DpFecha.Value, "dd/MM/yyyy")
+                DpFecha.Value = DpFecha.Value.Date
                 TxtIdCliente.Text = Trim(drRowsx.Item("Id_Cliente"))
                 ' The client name is shown only when the id is neither blank nor "0".
                 If Trim(TxtIdCliente.Text) <> "" And Trim(TxtIdCliente.Text) <> "0" And Len(TxtIdCliente.Text.Trim) > 0 Then
@@ -133,7 +133,7 @@ Partial Public Class FrmPedComp_InterCias
                 CmbTipoDocto.Text = Trim(drRowsx.Item("Formato"))
                 txtUsuario.Text = Trim(drRowsx.Item("Id_Usuario"))
                 TxtEstatus.Text = Trim(drRowsx.Item("Estatus"))
-                txtFum.Text = Format(drRowsx.Item("Fum"), "dd/MM/yyyy hh:mm:ss")
+                txtFum.Text = Format(drRowsx.Item("Fum"), "dd/MM/yyyy HH:mm:ss")
                 txtComprador.Text = Trim(drRowsx.Item("Comprador"))
                 CmbSolicitaPedido.Text = Trim(drRowsx.Item("Solicita"))
                 TxtConcepto.Text = Trim(drRowsx.Item("Observ1"))

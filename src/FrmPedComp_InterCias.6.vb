@@ -55,6 +55,7 @@ Partial Public Class FrmPedComp_InterCias
             txtTotalPagoIntImp.Text = 0
             txtTotalPagoProvFletes.Text = 0
         End If
+        DataR.Close()
     End Sub
 
     Private Function InsertaPedido() As Boolean
@@ -209,16 +210,19 @@ InsertError:
 
             End While
         End If
+        DataR.Close()
         ' A digit count of -1 uses the regional default for decimals.
         txtTotalesFacturas.Text = FormatNumber(Acumulador, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         GridFacturas.DataSource = dtRelacionPedidoFacturas
         ' Runs after the grid is rebound, so it works on the current invoice list.
         TotalesFacturas()
+        Me.Cursor = Cursors.Default
 
         Exit Sub
 
 RutErr:
         Me.Cursor = Cursors.Default
+        If DataR IsNot Nothing Then DataR.Close()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error (RellenaGridSuc)")
     End Sub
 
@@ -327,6 +331,7 @@ RutErr:
 
 RutError:
         cmd = Nothing
+        If DataR IsNot Nothing Then DataR.Close()
         DataR = Nothing
         Me.Cursor = Cursors.Default
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error (RellenaGridArti)")

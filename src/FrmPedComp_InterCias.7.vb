@@ -178,39 +178,42 @@ Partial Public Class FrmPedComp_InterCias
         cmdDatos1.Parameters.AddWithValue("@Movimiento", Trim(sMovto))
         Dim Lector1 As SqlDataReader = cmdDatos1.ExecuteReader()
 
-        If Lector1.HasRows() Then
-            ' Every row read overwrites the same formula fields, so the last row wins. With no
-            ' rows the fields keep the report's own defaults.
-            While Lector1.Read
-                Reporte.DataDefinition.FormulaFields("Sucursal").Text = "'" & Trim(Lector1("id_sucursal")) & "'"
-                Reporte.DataDefinition.FormulaFields("TipoMovto").Text = "'" & Trim(Lector1("Tipo")) & "'"
-                Reporte.DataDefinition.FormulaFields("Movimiento").Text = "'" & Trim(sMovto) & "'"
-                Reporte.DataDefinition.FormulaFields("FolioMovto").Text = "'" & Trim(Lector1("Folio")) & "'"
-                Reporte.DataDefinition.FormulaFields("FechaMovto").Text = "'" & Format(Lector1("Fecha"), "dd/MM/yyyy") & "'"
-                Reporte.DataDefinition.FormulaFields("Estatus").Text = "'" & Trim(Lector1("Estatus")) & "'"
-                Reporte.DataDefinition.FormulaFields("Pedido").Text = "'" & Trim(Lector1("OC")) & "'"
-                Reporte.DataDefinition.FormulaFields("FechaPedido").Text = "'" & Format(Lector1("FechaOC"), "dd/MM/yyyy") & "'"
-                Reporte.DataDefinition.FormulaFields("SolicitaPedido").Text = "'" & Trim(Lector1("SolicitaPedido")) & "'"
-                Reporte.DataDefinition.FormulaFields("Comprador").Text = "'" & Trim(Lector1("Comprador")) & "'"
-                Reporte.DataDefinition.FormulaFields("DoctoOrigen").Text = "'" & Trim(Lector1("DoctoOrigen")) & "'"
-                Reporte.DataDefinition.FormulaFields("FolioDoctoOrigen").Text = "'" & Trim(Lector1("FolioDoctoOrigen")) & "'"
-                Reporte.DataDefinition.FormulaFields("FechaDoctoOrigen").Text = "'" & Trim(Lector1("FechaDoctoOrigen")) & "'"
-                Reporte.DataDefinition.FormulaFields("Proveedor").Text = "'" & Trim(Lector1("Proveedor")) & "'"
-                Reporte.DataDefinition.FormulaFields("NombreProveedor").Text = "'" & Trim(Lector1("NombreProveedor")) & "'"
-                Reporte.DataDefinition.FormulaFields("DireccionProveedor").Text = "'" & Trim(Lector1("DireccionProveedor")) & "'"
-                Reporte.DataDefinition.FormulaFields("ColoniaProveedor").Text = "'" & Trim(Lector1("ColoniaProveedor")) & "'"
-                Reporte.DataDefinition.FormulaFields("MunicipioProveedor").Text = "'" & Trim(Lector1("CiudadProveedor")) & "'"
-                Reporte.DataDefinition.FormulaFields("EstadoProveedor").Text = "'" & Trim(Lector1("EstadoProveedor")) & "'"
-                Reporte.DataDefinition.FormulaFields("PaisProveedor").Text = "'" & Trim(Lector1("PaisProveedor")) & "'"
-                Reporte.DataDefinition.FormulaFields("ReferenciaMovto").Text = "'" & Trim(Lector1("Referencia")) & "'"
-                Reporte.DataDefinition.FormulaFields("ConceptoMovto").Text = "'" & Trim(Lector1("Coment1")) & "'"
-                Reporte.DataDefinition.FormulaFields("id_Usuario").Text = "'" & Trim(Lector1("id_Usuario")) & "'"
-            End While
-        End If
-
-        ' The reader must be closed before the detail query runs, because SqlClient allows only
-        ' one open reader per connection unless multiple active result sets are enabled.
-        Lector1.Close()
+        Try
+            If Lector1.HasRows() Then
+                ' Every row read overwrites the same formula fields, so the last row wins. With no
+                ' rows the fields keep the report's own defaults.
+                While Lector1.Read
+                    Reporte.DataDefinition.FormulaFields("Sucursal").Text = "'" & Trim(Lector1("id_sucursal")) & "'"
+                    Reporte.DataDefinition.FormulaFields("TipoMovto").Text = "'" & Trim(Lector1("Tipo")) & "'"
+                    Reporte.DataDefinition.FormulaFields("Movimiento").Text = "'" & Trim(sMovto) & "'"
+                    Reporte.DataDefinition.FormulaFields("FolioMovto").Text = "'" & Trim(Lector1("Folio")) & "'"
+                    Reporte.DataDefinition.FormulaFields("FechaMovto").Text = "'" & Format(Lector1("Fecha"), "dd/MM/yyyy") & "'"
+                    Reporte.DataDefinition.FormulaFields("Estatus").Text = "'" & Trim(Lector1("Estatus")) & "'"
+                    Reporte.DataDefinition.FormulaFields("Pedido").Text = "'" & Trim(Lector1("OC").ToString) & "'"
+                    ' A movement with no order has no order date, requester or buyer.
+                    Reporte.DataDefinition.FormulaFields("FechaPedido").Text = "'" & If(IsDBNull(Lector1("FechaOC")), "", Format(Lector1("FechaOC"), "dd/MM/yyyy")) & "'"
+                    Reporte.DataDefinition.FormulaFields("SolicitaPedido").Text = "'" & Trim(Lector1("SolicitaPedido").ToString) & "'"
+                    Reporte.DataDefinition.FormulaFields("Comprador").Text = "'" & Trim(Lector1("Comprador").ToString) & "'"
+                    Reporte.DataDefinition.FormulaFields("DoctoOrigen").Text = "'" & Trim(Lector1("DoctoOrigen")) & "'"
+                    Reporte.DataDefinition.FormulaFields("FolioDoctoOrigen").Text = "'" & Trim(Lector1("FolioDoctoOrigen")) & "'"
+                    Reporte.DataDefinition.FormulaFields("FechaDoctoOrigen").Text = "'" & Trim(Lector1("FechaDoctoOrigen")) & "'"
+                    Reporte.DataDefinition.FormulaFields("Proveedor").Text = "'" & Trim(Lector1("Proveedor")) & "'"
+                    Reporte.DataDefinition.FormulaFields("NombreProveedor").Text = "'" & Trim(Lector1("NombreProveedor")) & "'"
+                    Reporte.DataDefinition.FormulaFields("DireccionProveedor").Text = "'" & Trim(Lector1("DireccionProveedor")) & "'"
+                    Reporte.DataDefinition.FormulaFields("ColoniaProveedor").Text = "'" & Trim(Lector1("ColoniaProveedor")) & "'"
+                    Reporte.DataDefinition.FormulaFields("MunicipioProveedor").Text = "'" & Trim(Lector1("CiudadProveedor")) & "'"
+                    Reporte.DataDefinition.FormulaFields("EstadoProveedor").Text = "'" & Trim(Lector1("EstadoProveedor")) & "'"
+                    Reporte.DataDefinition.FormulaFields("PaisProveedor").Text = "'" & Trim(Lector1("PaisProveedor")) & "'"
+                    Reporte.DataDefinition.FormulaFields("ReferenciaMovto").Text = "'" & Trim(Lector1("Referencia")) & "'"
+                    Reporte.DataDefinition.FormulaFields("ConceptoMovto").Text = "'" & Trim(Lector1("Coment1")) & "'"
+                    Reporte.DataDefinition.FormulaFields("id_Usuario").Text = "'" & Trim(Lector1("id_Usuario")) & "'"
+                End While
+            End If
+        Finally
+            ' The reader must be closed before the detail query runs, because SqlClient allows only
+            ' one open reader per connection unless multiple active result sets are enabled.
+            Lector1.Close()
+        End Try
         Lector1 = Nothing
 
         ' DETALLE
@@ -273,6 +276,7 @@ Partial Public Class FrmPedComp_InterCias
         ' Returning here keeps the successful path from falling into the error handler below.
         Return dt
 L0:
+        If Lector IsNot Nothing Then Lector.Close()
         Lector = Nothing
         dt.Rows.Clear()
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( GeneraReporteMovtoAlmacen ) ")

@@ -104,6 +104,7 @@ Partial Public Class FrmPedComp_InterCias
         Exit Function
 Problema:
         Me.Cursor = Cursors.Default
+        If Dr IsNot Nothing Then Dr.Close()
         Dr = Nothing
         GeneraReportePedido = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidos )")
@@ -180,6 +181,8 @@ Problema:
         Exit Function
 Problema:
         Me.Cursor = Cursors.Default
+        If Dr IsNot Nothing Then Dr.Close()
+        If CnnRpt IsNot Nothing Then CnnRpt.Close()
         Dr = Nothing
         GeneraReportePedidosResumido = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidosResumido )")
@@ -256,6 +259,8 @@ Problema:
         Exit Function
 Problema:
         Me.Cursor = Cursors.Default
+        If Dr IsNot Nothing Then Dr.Close()
+        If CnnRpt IsNot Nothing Then CnnRpt.Close()
         Dr = Nothing
         GeneraReportePedidosDetallado = False
         MsgBox(Err.Description, vbOKOnly, "Error ( GeneraReportePedidosDetallado )")

@@ -161,32 +161,32 @@ Partial Public Class FrmPedComp_InterCias
         txtIvaRetenido.Text = IIf(Len(Trim(txtIvaRetenido.Text)) <= 0, 0, txtIvaRetenido.Text)
         txtIvaCompras.Text = IIf(Len(Trim(txtIvaCompras.Text)) <= 0, 0, txtIvaCompras.Text)
 
-        ' Every expense box must hold text that CDbl can convert, because IIf evaluates both of
-        ' its branches. With DTA 100, FLETE 50 and FleteVOR 30, the prorated subtotal is 150, the
-        ' non-prorated subtotal is 30 and the total is 180.
+        ' An empty expense box counts as 0 (If converts only the box that has text). With DTA
+        ' 100, FLETE 50 and FleteVOR 30, the prorated subtotal is 150, the non-prorated subtotal
+        ' is 30 and the total is 180.
         Dim Suma_Total As Double = 0
         '*****************GASTOS PRORRATEADOS
-        Suma_Total += IIf(Len(txtDTA.Text) = 0, 0, CDbl(txtDTA.Text))
-        Suma_Total += IIf(Len(txtPREV.Text) = 0, 0, CDbl(txtPREV.Text))
-        Suma_Total += IIf(Len(txtHONS.Text) = 0, 0, CDbl(txtHONS.Text))
-        Suma_Total += IIf(Len(txtFLETE.Text) = 0, 0, CDbl(txtFLETE.Text))
-        Suma_Total += IIf(Len(txtCTAA.Text) = 0, 0, CDbl(txtCTAA.Text))
-        Suma_Total += IIf(Len(txtDSCN.Text) = 0, 0, CDbl(txtDSCN.Text))
-        Suma_Total += IIf(Len(txtMAOB.Text) = 0, 0, CDbl(txtMAOB.Text))
-        Suma_Total += IIf(Len(txtPaqueteria.Text) = 0, 0, CDbl(txtPaqueteria.Text))
-        Suma_Total += IIf(Len(txtIGI.Text) = 0, 0, CDbl(txtIGI.Text))
-        Suma_Total += IIf(Len(txtSEG.Text) = 0, 0, CDbl(txtSEG.Text))
-        Suma_Total += IIf(Len(txtOTGA.Text) = 0, 0, CDbl(txtOTGA.Text))
+        Suma_Total += If(Len(txtDTA.Text) = 0, 0, CDbl(txtDTA.Text))
+        Suma_Total += If(Len(txtPREV.Text) = 0, 0, CDbl(txtPREV.Text))
+        Suma_Total += If(Len(txtHONS.Text) = 0, 0, CDbl(txtHONS.Text))
+        Suma_Total += If(Len(txtFLETE.Text) = 0, 0, CDbl(txtFLETE.Text))
+        Suma_Total += If(Len(txtCTAA.Text) = 0, 0, CDbl(txtCTAA.Text))
+        Suma_Total += If(Len(txtDSCN.Text) = 0, 0, CDbl(txtDSCN.Text))
+        Suma_Total += If(Len(txtMAOB.Text) = 0, 0, CDbl(txtMAOB.Text))
+        Suma_Total += If(Len(txtPaqueteria.Text) = 0, 0, CDbl(txtPaqueteria.Text))
+        Suma_Total += If(Len(txtIGI.Text) = 0, 0, CDbl(txtIGI.Text))
+        Suma_Total += If(Len(txtSEG.Text) = 0, 0, CDbl(txtSEG.Text))
+        Suma_Total += If(Len(txtOTGA.Text) = 0, 0, CDbl(txtOTGA.Text))
 
         ' This must be written before FleteVOR is added, so the prorated subtotal stays apart from
         ' the freight that is not prorated.
         txtGtosProrrateados.Text = Suma_Total
 
         '*****************GASTOS NO prorratear
-        Suma_Total += IIf(Len(txtFleteVOR.Text) = 0, 0, CDbl(txtFleteVOR.Text))
+        Suma_Total += If(Len(txtFleteVOR.Text) = 0, 0, CDbl(txtFleteVOR.Text))
         ' FleteVOR is the only non-prorated expense, so this box just mirrors it. It is also
         ' already included in Suma_Total for the overall total.
-        txtGtosSinProrratar.Text = IIf(Len(txtFleteVOR.Text) = 0, 0, CDbl(txtFleteVOR.Text))
+        txtGtosSinProrratar.Text = If(Len(txtFleteVOR.Text) = 0, 0, CDbl(txtFleteVOR.Text))
 
 
         '***********TOTAL GASTO

@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.IO
+Imports System.Net.NetworkInformation
 Imports System.Reflection
 Imports fenroLix
 
@@ -45,6 +46,13 @@ Public Module Ayudas
             End Using
         End Using
         Return Tabla
+    End Function
+
+    ' Conexiones abiertas al sustituto de SQL Server, tras cerrar las libres del pool: las que
+    ' quedan son las que alguien no cerro.
+    Public Function Abiertas() As Integer
+        SqlConnection.ClearAllPools()
+        Return IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpConnections().Count(Function(C) C.RemoteEndPoint.Port = 1433 AndAlso C.State = TcpState.Established)
     End Function
 
 End Module

@@ -1,4 +1,3 @@
-Imports System.Net.NetworkInformation
 Imports System.Reflection
 Imports fenroLix
 
@@ -59,11 +58,6 @@ Public Class FrmLibraConciliaCombustibleTests
         Return Sql("SELECT Folio_conc FROM ActFijos_PortalCombustible WHERE Folio = @p0", Folio).Rows(0)(0)
     End Function
 
-    ' Conexiones abiertas al sustituto de SQL Server (las del pool incluidas).
-    Private Shared Function Abiertas() As Integer
-        Return IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpConnections().Count(Function(C) C.RemoteEndPoint.Port = 1433 AndAlso C.State = TcpState.Established)
-    End Function
-
     ' Sin renglones, conciliar no hace nada y refrescar no deja lectores (ni sus conexiones) abiertos.
     <Fact>
     Public Sub AbrirLlenaProveedoresYConciliarSinSeleccionNoFalla()
@@ -75,7 +69,6 @@ Public Class FrmLibraConciliaCombustibleTests
             Assert.Equal("0", F.Txt_LtsPedidos.Text)
             F.Cmd_Conciliar.PerformClick()
             Assert.Empty(D.Mensajes)
-            SqlClient.SqlConnection.ClearAllPools()
             Dim Antes As Integer = Abiertas()
             For i As Integer = 1 To 3
                 F.CmdRefrescar.PerformClick()

@@ -231,7 +231,8 @@ Public Class FrmPedComp_InterCiasTests
         F.Dispose()
     End Sub
 
-    ' Cancelar: un pedido en captura se elimina; uno actualizado se cancela (modo 5).
+    ' Cancelar: un pedido en captura se elimina (si la eliminacion falla, se dice por que); uno
+    ' actualizado se cancela (modo 5).
     <Fact>
     Public Sub Cancelar_EliminaElDeCapturaYCancelaElActualizado()
         PedidoDePrueba("ICX013", "Captura")
@@ -240,6 +241,10 @@ Public Class FrmPedComp_InterCiasTests
         Abre(F)
         Using D As New Dialogos()
             Selecciona(F, "ICX013")
+            Sql("UPDATE Pedidos SET Estatus = 'Actualizad' WHERE Pedido = 'ICX013'")
+            Clic(F, "CmdCancelar")
+            Assert.Contains("no esta en captura", D.Mensajes.Last())
+            Sql("UPDATE Pedidos SET Estatus = 'Captura' WHERE Pedido = 'ICX013'")
             Clic(F, "CmdCancelar")
             Assert.Contains("Ha Sido Eliminado", D.Mensajes.Last())
             Selecciona(F, "ICX014")
@@ -385,6 +390,7 @@ Public Class FrmPedComp_InterCiasTests
     End Function
 
     ' Dos facturas relacionadas y una quitada: la que queda conserva su fecha; los totales siguen.
+    ' Un subtotal que no es numero queda en 0.
     <Fact>
     Public Sub Facturas_RelacionaDosYQuitaUna()
         Dim Pedido = PedidoActualizado("IC9T01")
@@ -395,6 +401,9 @@ Public Class FrmPedComp_InterCiasTests
             Lista(F, Pedido)
             Clic(F, "CmdModificar")
             F.SSTab.SelectedTab = F.TabReferencias
+            F.txtSubtotalFact.Text = "abc"
+            Llama(F, "txtSubtotalFact_LostFocus")
+            Assert.Equal("0", F.txtSubtotalFact.Text)
             For Each Fac In {"FA-1", "FA-2"}
                 F.txt_Factura.Text = Fac
                 F.txtSubtotalFact.Text = If(Fac = "FA-1", "500", "300")
