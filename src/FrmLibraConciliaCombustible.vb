@@ -15,8 +15,8 @@ Public Class FrmLibraConciliaCombustible
     Dim Lts As Decimal
     Dim Registro As String
     Dim Id_Vehiculo As String
-    Dim FolioP As Integer
-    Dim FolioC As Integer
+    Dim FolioPortal As Integer
+    Dim FolioPedido As Integer
     Dim pCONC_ENTREGADO As String
 
     ''' <summary>
@@ -194,67 +194,67 @@ L0:
     End Sub
 
     Private Sub MostrarTotales()
-        Dim Pro_TotalPortal As Double
-        Dim Pro_TotalPedidos As Double
-        Dim Int_TotalPortal As Double
-        Dim Int_TotalPedidos As Double
-        Dim Pro_LtsPedidos As Double
-        Dim Pro_LtsPortal As Double
-        Dim Int_LtsPortal As Double
-        Dim Int_LtsPedidos As Double
+        Dim TotalPortalMarcados As Double
+        Dim TotalPedidosCargados As Double
+        Dim TotalPortalCargados As Double
+        Dim TotalPedidosMarcados As Double
+        Dim LtsPedidosCargados As Double
+        Dim LtsPortalMarcados As Double
+        Dim LtsPortalCargados As Double
+        Dim LtsPedidosMarcados As Double
 
         ' Compute over zero rows returns DBNull, which FormatNumber cannot take, so empty tables
         ' are set to zero first.
         If dtPedidosTemp.Rows.Count <= 0 Then
-            Pro_LtsPedidos = FormatNumber(0, 2)
-            Pro_TotalPedidos = FormatNumber(0, 2)
+            LtsPedidosCargados = FormatNumber(0, 2)
+            TotalPedidosCargados = FormatNumber(0, 2)
         Else
             ' FormatNumber rounds to two decimals before the value goes back into a Double, so
             ' 12.345 is stored as 12.35.
-            Pro_LtsPedidos = FormatNumber(dtPedidosTemp.Compute("sum(Cantidad)", ""), 2)
-            Pro_TotalPedidos = FormatNumber(dtPedidosTemp.Compute("sum(Subtotal)", ""), 2)
+            LtsPedidosCargados = FormatNumber(dtPedidosTemp.Compute("sum(Cantidad)", ""), 2)
+            TotalPedidosCargados = FormatNumber(dtPedidosTemp.Compute("sum(Subtotal)", ""), 2)
 
         End If
 
         If dtPortalTemp.Rows.Count <= 0 Then
-            Int_LtsPortal = FormatNumber(0, 2)
-            Int_TotalPortal = FormatNumber(0, 2)
+            LtsPortalCargados = FormatNumber(0, 2)
+            TotalPortalCargados = FormatNumber(0, 2)
         Else
-            Int_LtsPortal = FormatNumber(dtPortalTemp.Compute("sum(Litros)", ""), 2)
-            Int_TotalPortal = FormatNumber(dtPortalTemp.Compute("sum(Total)", ""), 2)
+            LtsPortalCargados = FormatNumber(dtPortalTemp.Compute("sum(Litros)", ""), 2)
+            TotalPortalCargados = FormatNumber(dtPortalTemp.Compute("sum(Total)", ""), 2)
 
         End If
 
         If dtPedidosTempC.Rows.Count <= 0 Then
-            Int_LtsPedidos = FormatNumber(0, 2)
-            Int_TotalPedidos = FormatNumber(0, 2)
+            LtsPedidosMarcados = FormatNumber(0, 2)
+            TotalPedidosMarcados = FormatNumber(0, 2)
         Else
-            Int_LtsPedidos = FormatNumber(dtPedidosTempC.Compute("sum(Lts)", ""), 2)
-            Int_TotalPedidos = FormatNumber(dtPedidosTempC.Compute("sum(Importe)", ""), 2)
+            LtsPedidosMarcados = FormatNumber(dtPedidosTempC.Compute("sum(Lts)", ""), 2)
+            TotalPedidosMarcados = FormatNumber(dtPedidosTempC.Compute("sum(Importe)", ""), 2)
 
         End If
 
         If dtPortalTempC.Rows.Count <= 0 Then
-            Pro_LtsPortal = FormatNumber(0, 2)
-            Pro_TotalPortal = FormatNumber(0, 2)
+            LtsPortalMarcados = FormatNumber(0, 2)
+            TotalPortalMarcados = FormatNumber(0, 2)
         Else
-            Pro_LtsPortal = FormatNumber(dtPortalTempC.Compute("sum(Lts)", ""), 2)
-            Pro_TotalPortal = FormatNumber(dtPortalTempC.Compute("sum(Importe)", ""), 2)
+            LtsPortalMarcados = FormatNumber(dtPortalTempC.Compute("sum(Lts)", ""), 2)
+            TotalPortalMarcados = FormatNumber(dtPortalTempC.Compute("sum(Importe)", ""), 2)
 
         End If
 
         ' The Txt_ boxes show the sums of the marked selection. The labels show the sums of
         ' everything loaded.
-        Txt_LtsPedidos.Text = Int_LtsPedidos
-        Txt_TotalPedidos.Text = Int_TotalPedidos
-        lblTotalLtsPedidos.Text = Pro_LtsPedidos
-        lblTotalPedidos.Text = Pro_TotalPedidos
+        Txt_LtsPedidos.Text = LtsPedidosMarcados
+        Txt_TotalPedidos.Text = TotalPedidosMarcados
+        lblTotalLtsPedidos.Text = LtsPedidosCargados
+        lblTotalPedidos.Text = TotalPedidosCargados
         lblNumRegPedidos.Text = GridPedidos.Rows.Count
 
-        Txt_LtsPortal.Text = Pro_LtsPortal
-        Txt_TotalPortal.Text = Pro_TotalPortal
-        lblTotalLtsPortal.Text = Int_LtsPortal
-        lblTotalPortal.Text = Int_TotalPortal
+        Txt_LtsPortal.Text = LtsPortalMarcados
+        Txt_TotalPortal.Text = TotalPortalMarcados
+        lblTotalLtsPortal.Text = LtsPortalCargados
+        lblTotalPortal.Text = TotalPortalCargados
         lblNumRegPortal.Text = GridPortal.Rows.Count
 
 
@@ -381,7 +381,7 @@ L1:
 
     End Sub
 
-    Private Sub frmConciliacionManual_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmLibraConciliaCombustible_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call Conexiones.CargaProveedorcombustible(cmbProveedor, "COMBUSTIBLE", True)
         FormateaGrid()
 
@@ -433,7 +433,7 @@ L1:
 
     End Sub
 
-    Private Sub frmConciliacionManual_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
+    Private Sub FrmLibraConciliaCombustible_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         ' Layout errors while resizing are ignored so the form can still be resized.
         On Error Resume Next
         GridPedidos.Visible = True
@@ -454,7 +454,7 @@ L1:
 
     Private Sub GridPedidos_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GridPedidos.CellDoubleClick
         If e.RowIndex >= 0 Then
-            FolioC = GridPedidos.Rows(e.RowIndex).Cells("ColFolioTicket").Value.ToString()
+            FolioPedido = GridPedidos.Rows(e.RowIndex).Cells("ColFolioTicket").Value.ToString()
             Registro = GridPedidos.Rows(e.RowIndex).Cells("Col_RegistroP").Value.ToString()
             Importe = Valor(GridPedidos.Rows(e.RowIndex).Cells("Col_ImporteP").Value.ToString())
             Lts = Valor(GridPedidos.Rows(e.RowIndex).Cells("Col_LtsP").Value.ToString())
@@ -466,7 +466,7 @@ L1:
                     GridPedidos.Rows(GridPedidos.CurrentCell.RowIndex).Cells("Col_ConciliarP").Value = "SI"
                     RowTemDetalle = dtPedidosTempC.NewRow
                     RowTemDetalle("Pedido") = Registro
-                    RowTemDetalle("Folio") = FolioC
+                    RowTemDetalle("Folio") = FolioPedido
                     RowTemDetalle("Lts") = Lts
                     RowTemDetalle("Importe") = Importe
                     dtPedidosTempC.Rows.Add(RowTemDetalle)
@@ -499,7 +499,7 @@ L1:
 
         If e.RowIndex >= 0 Then
 
-            FolioP = GridPortal.Rows(e.RowIndex).Cells("Colfolio").Value.ToString()
+            FolioPortal = GridPortal.Rows(e.RowIndex).Cells("Colfolio").Value.ToString()
             Registro = GridPortal.Rows(e.RowIndex).Cells("Col_RegistroC").Value.ToString()
             Importe = Valor(GridPortal.Rows(e.RowIndex).Cells("Col_ImporteC").Value.ToString())
             Lts = Valor(GridPortal.Rows(e.RowIndex).Cells("Col_LtsC").Value.ToString())
@@ -509,7 +509,7 @@ L1:
 
                     GridPortal.Rows(GridPortal.CurrentCell.RowIndex).Cells("Col_ConciliarC").Value = "SI"
                     RowTemDetalle = dtPortalTempC.NewRow
-                    RowTemDetalle("Folio") = FolioP
+                    RowTemDetalle("Folio") = FolioPortal
                     RowTemDetalle("movimiento") = Registro
                     RowTemDetalle("Lts") = Lts
                     RowTemDetalle("Importe") = Importe
@@ -534,24 +534,24 @@ L1:
     End Sub
 
     Private Sub DesactivarSeleccionadosLibrosyBancos()
-        Dim Registro As Integer
+        Dim RegistroPedidos As Integer
 
 
         Importe = 0
         Lts = 0
-        Do While Registro < GridPedidos.Rows.Count
-            If Not (Trim(GridPedidos.Rows(Registro).Cells("ColConciliarLibros").Value.ToString()) = "YA") Then
-                If Trim(GridPedidos.Rows(Registro).Cells("ColConciliarLibros").Value) = "SI" Then
+        Do While RegistroPedidos < GridPedidos.Rows.Count
+            If Not (Trim(GridPedidos.Rows(RegistroPedidos).Cells("ColConciliarLibros").Value.ToString()) = "YA") Then
+                If Trim(GridPedidos.Rows(RegistroPedidos).Cells("ColConciliarLibros").Value) = "SI" Then
 
-                    GridPedidos.Rows(Registro).Cells("ColConciliarLibros").Value = ""
+                    GridPedidos.Rows(RegistroPedidos).Cells("ColConciliarLibros").Value = ""
 
 
                 End If
             Else
-                GridPedidos.Rows.RemoveAt(Registro)
+                GridPedidos.Rows.RemoveAt(RegistroPedidos)
 
             End If
-            Registro += 1
+            RegistroPedidos += 1
         Loop
         Dim RegistroPortal As Integer
         Do While RegistroPortal < GridPortal.Rows.Count
@@ -573,7 +573,7 @@ L1:
     End Sub
 
 
-    Private Sub frmConciliacionManual_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmLibraConciliaCombustible_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
     End Sub
 

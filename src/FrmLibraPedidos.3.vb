@@ -137,51 +137,51 @@ Partial Public Class FrmLibraPedidos
         ' Every parameter is added even when its clause was not appended; the ones the text does
         ' not reference go unused.
         Dim Cmd As New SqlCommand(Sql, Glb_cnnServer)
-        Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
         Cmd.Parameters.AddWithValue("@Tipo", cmbTipoPedido.Text)
         Cmd.Parameters.AddWithValue("@Estatus", cmbEstatusConsulta.Text)
-        Cmd.Parameters.AddWithValue("@FechaInicio", CStr(Pub_FechayHora_Str(dtFechaInicio.Value, 1)))
-        Cmd.Parameters.AddWithValue("@FechaFin", CStr(Pub_FechayHora_Str(dtFechaFin.Value, 2)))
+        Cmd.Parameters.AddWithValue("@FechaInicio", Pub_FechayHora_Str(dtFechaInicio.Value, 1))
+        Cmd.Parameters.AddWithValue("@FechaFin", Pub_FechayHora_Str(dtFechaFin.Value, 2))
         Cmd.Parameters.AddWithValue("@Vehiculo", varVehiculo)
         Cmd.Parameters.AddWithValue("@Sucursal", cmblFiltroSucursal.Text)
-        Cmd.Parameters.AddWithValue("@Usuario", CStr(Glb_Usuario))
+        Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
         Cmd.Parameters.AddWithValue("@Proveedor", varProveedor)
-        Dim tr As System.Data.SqlClient.SqlDataReader
-        tr = Cmd.ExecuteReader
+        Dim dr As System.Data.SqlClient.SqlDataReader
+        dr = Cmd.ExecuteReader
         Cursor = Cursors.WaitCursor
         ' The grid is emptied before reading, so a search with no matches leaves it empty.
         dgvGeneral.Rows.Clear()
         Try
-            If tr.HasRows Then
-                Do While tr.Read
+            If dr.HasRows Then
+                Do While dr.Read
                     dgvGeneral.Rows.Add()
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("Colid_vehiculo").Value = Trim(tr("id_vehiculo")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColResponsable").Value = Trim(tr("Responsable")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColCantSolicitada").Value = Trim(tr("CantidadSolicitada")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColSucursal").Value = Trim(tr("id_sucursal")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColReferencia").Value = Trim(tr("Referencia")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColEstatus").Value = Trim(tr("Estatus")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColPuesto").Value = Trim(tr("Puesto")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColTipoPedido").Value = Trim(tr("Tipo")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColPedido").Value = Trim(tr("Pedido")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("Colid_vehiculo").Value = Trim(dr("id_vehiculo"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColResponsable").Value = Trim(dr("Responsable"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColCantSolicitada").Value = Trim(dr("CantidadSolicitada"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColSucursal").Value = Trim(dr("id_sucursal"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColReferencia").Value = Trim(dr("Referencia"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColEstatus").Value = Trim(dr("Estatus"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColPuesto").Value = Trim(dr("Puesto"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColTipoPedido").Value = Trim(dr("Tipo"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColPedido").Value = Trim(dr("Pedido"))
                     ' The date goes through a string and CDate, so it is parsed with the current
                     ' culture.
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColFecha").Value = Pub_Muestra_Fecha(CDate(Trim(tr("Fecha")).ToString), 0)
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColProveedor").Value = Trim(tr("NomProveedor")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColConcepto").Value = Trim(tr("Concepto")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColLTS").Value = Trim(tr("CantidadReal")).ToString
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColKM").Value = Trim(tr("Kilometraje")).ToString
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColFecha").Value = Pub_Muestra_Fecha(CDate(Trim(dr("Fecha"))), 0)
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColProveedor").Value = Trim(dr("NomProveedor"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColConcepto").Value = Trim(dr("Concepto"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColLTS").Value = Trim(dr("CantidadReal"))
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColKM").Value = Trim(dr("Kilometraje"))
 
                     ' Amounts are shown with the "C" format, that is, the current culture's currency
                     ' symbol and decimals.
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColSubTotal").Value = CDbl(Trim(tr("Subtotal"))).ToString("C")
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColImpuestos").Value = CDbl(Trim(tr("Iva"))).ToString("C")
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColRetencion").Value = CDbl(Trim(tr("Retenciones"))).ToString("C")
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColSubTotal").Value = CDbl(Trim(dr("Subtotal"))).ToString("C")
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColImpuestos").Value = CDbl(Trim(dr("Iva"))).ToString("C")
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColRetencion").Value = CDbl(Trim(dr("Retenciones"))).ToString("C")
 
-                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColTotal").Value = CDbl(Trim(tr("Total"))).ToString("C")
+                    dgvGeneral.Rows(dgvGeneral.RowCount - 1).Cells("ColTotal").Value = CDbl(Trim(dr("Total"))).ToString("C")
 
                     ' Orders whose real quantity is still 0 are painted with the error colours.
-                    If CDbl(Trim(tr("CantidadReal"))) = 0 Then
+                    If CDbl(Trim(dr("CantidadReal"))) = 0 Then
                         dgvGeneral.Rows(dgvGeneral.Rows.Count - 1).DefaultCellStyle.BackColor = bgError
                         dgvGeneral.Rows(dgvGeneral.Rows.Count - 1).DefaultCellStyle.ForeColor = fcError
                     End If
@@ -190,9 +190,9 @@ Partial Public Class FrmLibraPedidos
             End If
         Finally
             Cursor = Cursors.Default
-            tr.Close()
+            dr.Close()
         End Try
-        tr = Nothing
+        dr = Nothing
     End Sub
     Public Sub FormatearGrid()
         Dim varTipoPedido As String
@@ -317,7 +317,7 @@ Partial Public Class FrmLibraPedidos
 
     Public Function Crear() As Boolean
         ' Any runtime error jumps to the handler below, which shows the message and returns False.
-        On Error GoTo ERR_MASTER_UNOAFILIADOS
+        On Error GoTo Errores
         Label4.Visible = False
         txtCantReal.Visible = False
         ' A real vehicle is required, because its SelectedValue is used below to read the last
@@ -351,7 +351,7 @@ Partial Public Class FrmLibraPedidos
         Return True
 
 ' Only reached through On Error; the normal path leaves at Return True.
-ERR_MASTER_UNOAFILIADOS:
+Errores:
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error ( Carga Valores ) " & Err.Number)
         Return False
 

@@ -60,7 +60,7 @@ Partial Public Class FrmLibraPedidos
 
                 ' New orders send 0 as the real quantity, since no receipt lines have been
                 ' totalled yet.
-                If Not CBool(Conexiones.PRO_SP_ABC_Pedidos(sucursal_vehiculo, cmbFiltroVehiculo.SelectedValue.ToString, Pedido, cmbTipoPedido.Text, DpFecha.Value.ToString("yyyy-MM-dd"), cmbCombustibleProveedor.SelectedValue, TxtConcepto.Text, TxtSubtotal.Text, txtImpuestos.Text, txtRetenciones.Text, TxtTotal.Text, txtVehiculoOdometro.Text, NetVariables.Glb_Usuario, dtDetallePedido, ABC, txtCantSolicitada.Text, 0, ClaveEmpleado)) Then
+                If Not Conexiones.PRO_SP_ABC_Pedidos(sucursal_vehiculo, cmbFiltroVehiculo.SelectedValue.ToString, Pedido, cmbTipoPedido.Text, DpFecha.Value.ToString("yyyy-MM-dd"), cmbCombustibleProveedor.SelectedValue, TxtConcepto.Text, TxtSubtotal.Text, txtImpuestos.Text, txtRetenciones.Text, TxtTotal.Text, txtVehiculoOdometro.Text, NetVariables.Glb_Usuario, dtDetallePedido, ABC, txtCantSolicitada.Text, 0, ClaveEmpleado) Then
                     Guardar = False
                     Me.Cursor = Cursors.Default
                     Exit Function
@@ -73,7 +73,7 @@ Partial Public Class FrmLibraPedidos
                 Pedido = Trim(dgvGeneral.Rows(dgvGeneral.CurrentCell.RowIndex).Cells("ColPedido").Value.ToString)
                 ' The real quantity comes from txtCantReal, which TotalesDetalle fills with the
                 ' sum of detail quantities.
-                If Not CBool(Conexiones.PRO_SP_ABC_Pedidos("", "", Pedido, cmbTipoPedido.Text, DpFecha.Value.ToString("yyyy-MM-dd"), cmbCombustibleProveedor.SelectedValue, TxtConcepto.Text, TxtSubtotal.Text, txtImpuestos.Text, txtRetenciones.Text, TxtTotal.Text, txtVehiculoOdometro.Text, NetVariables.Glb_Usuario, dtDetallePedido, ABC, txtCantSolicitada.Text, txtCantReal.Text, ClaveEmpleado)) Then
+                If Not Conexiones.PRO_SP_ABC_Pedidos("", "", Pedido, cmbTipoPedido.Text, DpFecha.Value.ToString("yyyy-MM-dd"), cmbCombustibleProveedor.SelectedValue, TxtConcepto.Text, TxtSubtotal.Text, txtImpuestos.Text, txtRetenciones.Text, TxtTotal.Text, txtVehiculoOdometro.Text, NetVariables.Glb_Usuario, dtDetallePedido, ABC, txtCantSolicitada.Text, txtCantReal.Text, ClaveEmpleado) Then
                     Guardar = False
                     Me.Cursor = Cursors.Default
                     Exit Function

@@ -35,17 +35,17 @@ Partial Public Class FrmLibraPedidos
         Try
             If dr.HasRows Then
                 While dr.Read
-                    txtVehiculoOdometro.Text = Trim(dr.Item("Kilometraje")).ToString
-                    SeleccionarValorconTexto(cmbCombustibleProveedor, Trim(dr.Item("NomProveedor")).ToString)
-                    DpFecha.Value = CDate(Trim(dr.Item("Fecha")).ToString)
-                    TxtConcepto.Text = Trim(dr.Item("Concepto")).ToString
-                    TxtSubtotal.Text = Trim(dr.Item("Subtotal")).ToString
-                    txtImpuestos.Text = Trim(dr.Item("Iva")).ToString
-                    txtRetenciones.Text = Trim(dr.Item("Retenciones")).ToString
-                    TxtTotal.Text = Trim(dr.Item("Total")).ToString
-                    txtCantSolicitada.Text = Trim(dr.Item("CantidadSolicitada")).ToString
-                    txtCantReal.Text = Trim(dr.Item("CantidadReal")).ToString
-                    id_proveedor = Trim(dr.Item("Proveedor")).ToString
+                    txtVehiculoOdometro.Text = Trim(dr.Item("Kilometraje"))
+                    SeleccionarValorconTexto(cmbCombustibleProveedor, Trim(dr.Item("NomProveedor")))
+                    DpFecha.Value = CDate(Trim(dr.Item("Fecha")))
+                    TxtConcepto.Text = Trim(dr.Item("Concepto"))
+                    TxtSubtotal.Text = Trim(dr.Item("Subtotal"))
+                    txtImpuestos.Text = Trim(dr.Item("Iva"))
+                    txtRetenciones.Text = Trim(dr.Item("Retenciones"))
+                    TxtTotal.Text = Trim(dr.Item("Total"))
+                    txtCantSolicitada.Text = Trim(dr.Item("CantidadSolicitada"))
+                    txtCantReal.Text = Trim(dr.Item("CantidadReal"))
+                    id_proveedor = Trim(dr.Item("Proveedor"))
                 End While
             End If
         Finally
@@ -117,22 +117,20 @@ L0:
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "Error ( RellenaGridArti )")
     End Sub
     Sub Formatearboton()
-        Dim strTexto As String
-        For Each row_Diminuto As DataGridViewRow In GridArti.Rows
+        For Each Renglon As DataGridViewRow In GridArti.Rows
             ' Value.ToString needs ColXML to be non-null. Load coalesces it and import always sets
             ' it.
-            strTexto = row_Diminuto.Cells("ColXml").Value.ToString()
-            If strTexto = "" Then
-                row_Diminuto.Cells("ColVerXML").Value = "....."
+            If Renglon.Cells("ColXml").Value.ToString() = "" Then
+                Renglon.Cells("ColVerXML").Value = "....."
             Else
-                row_Diminuto.Cells("ColVerXML").Value = "Ver"
+                Renglon.Cells("ColVerXML").Value = "Ver"
             End If
-            If IsDBNull(row_Diminuto.Cells("Ticket").Value) Then
-                row_Diminuto.Cells("ColVerTicket").Value = "....."
+            If IsDBNull(Renglon.Cells("Ticket").Value) Then
+                Renglon.Cells("ColVerTicket").Value = "....."
             Else
-                row_Diminuto.Cells("ColVerTicket").Value = "Ver"
+                Renglon.Cells("ColVerTicket").Value = "Ver"
             End If
-        Next row_Diminuto
+        Next Renglon
     End Sub
     Public Sub Eliminar()
         If dgvGeneral.CurrentCell Is Nothing Then Exit Sub
@@ -176,7 +174,6 @@ L0:
 #Region "Pestaña Combustible"
 
     Private Sub BtnImportarXML_Click(sender As Object, e As EventArgs) Handles BtnImportarXML.Click
-        Dim strRuta As String = ""
         Dim s_docs As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal)
         Dim ofd As New OpenFileDialog
         ofd.InitialDirectory = s_docs
@@ -185,9 +182,8 @@ L0:
 
         'mostrando el dialogo de apertura que devuelve OK
         If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            strRuta = ofd.FileName
             ' Only the path is stored here. The file is read when the proof is registered.
-            txtComprobante.Text = strRuta
+            txtComprobante.Text = ofd.FileName
         End If
     End Sub
     Private Sub BtnRegistroComporbacion_Click(sender As Object, e As EventArgs) Handles BtnRegistroComporbacion.Click
@@ -213,7 +209,7 @@ L0:
             ' the Catch. The Value string re-serialized below is what gets stored in the row's Xml
             ' column.
             SqlComprobante = New SqlTypes.SqlXml(objXmlReader)
-            Comporbante = SqlComprobante.Value.ToString
+            Comporbante = SqlComprobante.Value
         Catch Exp As Exception
             MsgBox("El XML que quiere importar no tiene el formato correcto, favor de abrirlo con un explorador web como FIREFOX." & vbLf &
                    "Esto para asegurarse de que su XML tenga un formato correcto." & vbLf & vbLf &
@@ -234,16 +230,16 @@ L0:
             RowTemDetalle("Xml") = Comporbante
             RowTemDetalle("Ticket") = DameFoto(Nothing)
             Dim nodeList As XmlNodeList
-            Dim dateNode As XmlNode
+            Dim nodo As XmlNode
             Dim elemento As XmlElement
             nodeList = objDoc.GetElementsByTagName("cfdi:Comprobante")
-            For Each dateNode In nodeList
+            For Each nodo In nodeList
                 ' The row is not added yet, so Count + 1 is its number. With 3 existing lines the
                 ' new one gets 4. If no cfdi:Comprobante node exists, renglon, Subtotal and Total
                 ' stay unset.
                 RowTemDetalle("renglon") = dtDetallePedido.Rows.Count + 1
-                RowTemDetalle("Subtotal") = dateNode.Attributes.GetNamedItem("SubTotal").InnerText
-                RowTemDetalle("Total") = dateNode.Attributes.GetNamedItem("Total").InnerText
+                RowTemDetalle("Subtotal") = nodo.Attributes.GetNamedItem("SubTotal").InnerText
+                RowTemDetalle("Total") = nodo.Attributes.GetNamedItem("Total").InnerText
             Next
             nodeList = objDoc.GetElementsByTagName("cfdi:Concepto")
             Dim ProdServ As String = ""
@@ -251,10 +247,10 @@ L0:
             Dim Cantidad As Double = 0.0
             ' ProdServ and Concepto keep only the last concept's values, while Cantidad adds up
             ' all of them. For example, concepts of 20.5 and 10 give 30.5.
-            For Each dateNode In nodeList
-                ProdServ = dateNode.Attributes.GetNamedItem("ClaveProdServ").InnerText
-                Concepto = dateNode.Attributes.GetNamedItem("Descripcion").InnerText
-                Cantidad += CDbl(dateNode.Attributes.GetNamedItem("Cantidad").InnerText)
+            For Each nodo In nodeList
+                ProdServ = nodo.Attributes.GetNamedItem("ClaveProdServ").InnerText
+                Concepto = nodo.Attributes.GetNamedItem("Descripcion").InnerText
+                Cantidad += CDbl(nodo.Attributes.GetNamedItem("Cantidad").InnerText)
             Next
             RowTemDetalle("articulo") = ProdServ
             RowTemDetalle("concepto") = Concepto
@@ -263,32 +259,32 @@ L0:
             ' GetElementsByTagName matches the prefixed name "cfdi:Impuestos" at every depth. That
             ' means both per-concept and document-level tax nodes are visited, in document order.
             nodeList = objDoc.GetElementsByTagName("cfdi:Impuestos")
-            Dim Retencion As Decimal = 0
+            Dim Tasa As Decimal = 0
             Dim iva As Integer = 0
-            For Each dateNode In nodeList
+            For Each nodo In nodeList
                 Try
                     ' Not every cfdi:Impuestos node has TotalImpuestosTrasladados. When it is
                     ' missing, the empty Catch skips that node, including its children. The value
                     ' kept comes from the last node that has the attribute.
-                    RowTemDetalle("impuestos") = dateNode.Attributes.GetNamedItem("TotalImpuestosTrasladados").InnerText
-                    Dim nodeList2 = dateNode.ChildNodes
+                    RowTemDetalle("impuestos") = nodo.Attributes.GetNamedItem("TotalImpuestosTrasladados").InnerText
+                    Dim nodeList2 = nodo.ChildNodes
                     For Each det In nodeList2
                         For Each elemento In det
                             Try
                                 Dim Impuesto As String = Trim(elemento.Attributes.GetNamedItem("Impuesto").InnerText)
                                 ' Entries without a rate (the document's retentions) are skipped.
                                 If elemento.Attributes.GetNamedItem("TasaOCuota") Is Nothing Then Continue For
-                                Retencion = Trim(elemento.Attributes.GetNamedItem("TasaOCuota").InnerText)
+                                Tasa = Trim(elemento.Attributes.GetNamedItem("TasaOCuota").InnerText)
                                 ' Only entries whose Impuesto is "002" change iva. Every other tax
                                 ' code is read but ignored, and the last matching entry wins.
                                 If Impuesto = "002" Then
-                                    If Retencion = 0 Then
+                                    If Tasa = 0 Then
                                         iva = 0
                                     Else
                                         ' TasaOCuota is a fraction, so 0.160000 gives iva = 16.
                                         ' Because iva is an Integer, a rate like 0.105 is rounded
                                         ' to a whole number.
-                                        iva = Retencion * 100
+                                        iva = Tasa * 100
                                     End If
                                 End If
                             Catch ex As Exception

@@ -14,7 +14,7 @@ Partial Public Class FrmLibraPedidos
 
     ''' <summary>
     ''' Public fields can be set by any caller before or after the form is shown, with no validation
-    ''' on assignment. Strings start as Nothing and actfijo starts as False.
+    ''' on assignment. Strings start as Nothing and actfijo starts as True.
     ''' </summary>
     Public idVehiculoseleccionado As String
     Public ABC As String
@@ -26,15 +26,15 @@ Partial Public Class FrmLibraPedidos
     ''' them. Any handler has to be attached with AddHandler and is not moved automatically when
     ''' another Button is assigned.
     ''' </summary>
-    Public btnGuardar As Button 'PT 3.2
-    Public btnCrear As Button  'PT 3.2,
+    Public btnGuardar As Button
+    Public btnCrear As Button
     Dim sucursal_vehiculo As String
     Dim Concepto As String
     ''' <summary>
     ''' These start as Nothing. Reading a column or adding rows before they are assigned throws
     ''' NullReferenceException.
     ''' </summary>
-    Dim RowTemDetalle As DataRow 'PT 3.7
+    Dim RowTemDetalle As DataRow
     Dim rowTemp As DataRow
     ''' <summary>
     ''' Starts at 0 and Estatus starts as Nothing. Code reading id_proveedor cannot tell an unset
