@@ -218,9 +218,7 @@ Err_p:
         AccionArticulosPedidoSDet = 2
 
         ' Takes the article from the row of the current cell, not from any other selected rows.
-        Dim Str_Articulo As String = Trim(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value.ToString)
-
-        FrmPedArticulos.TxtArticulo.Text = Trim(Str_Articulo)
+        FrmPedArticulos.TxtArticulo.Text = Trim(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value.ToString)
 
         FrmPedArticulos.TxtSucursal.Text = Trim(CmbSucursal.Text)
         FrmPedArticulos.TxtLimite.Text = Trim(CmbConceptoGastos.Text)
@@ -237,7 +235,7 @@ Err_p:
 
         FrmPedArticulos.chkInterCias.Checked = True
 
-        FrmPedArticulos.CmbTablaPedido.Text = Trim("PedidosDet")
+        FrmPedArticulos.CmbTablaPedido.Text = "PedidosDet"
 
         FrmPedArticulos.TxtTitulo.Text = "Modificar Articulos Pedido de Compras (" & Trim(TxtPedido.Text) & ")"
 

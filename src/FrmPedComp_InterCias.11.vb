@@ -155,7 +155,7 @@ Partial Public Class FrmPedComp_InterCias
                     ActivaAcciones()
                     DesActivaOpciones()
                     DesActivaControles()
-                    NetVariables.AccionPedidos = 0
+                    NetVariables.AccionPedidos = Accion.Ninguno
                     ResetTABS()
                     RellenaGrid()
                 End If
@@ -165,7 +165,7 @@ Partial Public Class FrmPedComp_InterCias
                 ActivaAcciones()
                 DesActivaOpciones()
                 DesActivaControles()
-                NetVariables.AccionPedidos = 0
+                NetVariables.AccionPedidos = Accion.Ninguno
                 RellenaGrid()
                 ResetTABS()
             Case 4
@@ -201,7 +201,7 @@ Partial Public Class FrmPedComp_InterCias
                 ActivaAcciones()
                 DesActivaOpciones()
                 DesActivaControles()
-                NetVariables.AccionPedidos = 0
+                NetVariables.AccionPedidos = Accion.Ninguno
                 RellenaGrid()
                 ResetTABS()
         End Select
@@ -359,10 +359,9 @@ Partial Public Class FrmPedComp_InterCias
         CmdRefrescar.Focus()
     End Sub
     ''' <summary>
-    ''' Runs on Click despite its name. The purchase limit list is not refilled while
-    ''' NetVariables.BtnCancelar is set.
+    ''' The purchase limit list is not refilled while NetVariables.BtnCancelar is set.
     ''' </summary>
-    Private Sub CboSucursalConsulta_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CboSucursalConsulta.Click
+    Private Sub CboSucursalConsulta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CboSucursalConsulta.Click
         If Not NetVariables.BtnCancelar Then
             pubRellenarCboLimiteCompras(CboLimiteComprasConsulta, Trim(NetVariables.Glb_Id_Empresa), Trim(CboSucursalConsulta.Text), True)
         End If
@@ -376,14 +375,14 @@ Partial Public Class FrmPedComp_InterCias
         ActivaAcciones()
         DesActivaOpciones()
         DesActivaControles()
-        NetVariables.AccionPedidos = 0
+        NetVariables.AccionPedidos = Accion.Ninguno
         RellenaGrid()
         ResetTABS()
         Text = My.Application.Info.ProductName
     End Sub
     Private Sub CmdSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSalir.Click
         ' AccionPedidos lives outside the form, so it is reset before the form is disposed.
-        NetVariables.AccionPedidos = 0
+        NetVariables.AccionPedidos = Accion.Ninguno
         Me.Dispose()
     End Sub
     Private Sub txtProveedorConsulta_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtProveedorConsulta.LostFocus

@@ -184,7 +184,6 @@ Partial Public Class FrmPedComp_InterCias
     End Sub
 
     Private Sub CmdQuitaArticulos_Click(sender As Object, e As EventArgs) Handles CmdQuitaArticulos.Click
-        Dim Articulo As String
 
         If GridArti.Rows.Count < 1 OrElse GridArti.CurrentCell Is Nothing OrElse Len(Trim(Convert.ToString(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value))) = 0 Then
             MsgBox("Selecciona Una Celda Valida e Intenta de Nuevo La Funcion", vbInformation, "Celda Invalida")
@@ -192,8 +191,7 @@ Partial Public Class FrmPedComp_InterCias
         End If
         ' Mode 4 goes with the removal title below; the consult screen uses 3.
         AccionArticulosPedidoSDet = 4
-        Articulo = Trim(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value.ToString)
-        FrmPedArticulos.TxtArticulo.Text = Trim(Articulo)
+        FrmPedArticulos.TxtArticulo.Text = Trim(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value.ToString)
         FrmPedArticulos.TxtSucursal.Text = Trim(CmbSucursal.Text)
         FrmPedArticulos.TxtLimite.Text = Trim(CmbConceptoGastos.Text)
         FrmPedArticulos.TxtPedido.Text = Trim(TxtPedido.Text)
@@ -204,7 +202,7 @@ Partial Public Class FrmPedComp_InterCias
         FrmPedArticulos.TxtDepartamento.Text = Trim(CmbDepartamento.Text)
         FrmPedArticulos.chkInterCias.Checked = True
         FrmPedArticulos.TxtObservacion1.Text = Trim(TxtConcepto.Text)
-        FrmPedArticulos.CmbTablaPedido.Text = Trim("PedidosDet")
+        FrmPedArticulos.CmbTablaPedido.Text = "PedidosDet"
 
         FrmPedArticulos.TxtTitulo.Text = "Quitar Articulos Pedido de Compra (" & Trim(TxtPedido.Text) & ")"
         FrmPedArticulos.ShowDialog()
@@ -216,7 +214,6 @@ Partial Public Class FrmPedComp_InterCias
     End Sub
 
     Private Sub CmdConsultaArticulos_Click(sender As Object, e As EventArgs) Handles CmdConsultaArticulos.Click
-        Dim Articulo As String
 
         If GridArti.Rows.Count < 1 OrElse GridArti.CurrentCell Is Nothing OrElse Len(Trim(Convert.ToString(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value))) = 0 Then
             MsgBox("Selecciona Una Celda Valida e Intenta de Nuevo La Funcion", vbInformation, "Celda Invalida")
@@ -228,8 +225,7 @@ Partial Public Class FrmPedComp_InterCias
             Exit Sub
         End If
         AccionArticulosPedidoSDet = 3
-        Articulo = Trim(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value.ToString)
-        FrmPedArticulos.TxtArticulo.Text = Trim(Articulo)
+        FrmPedArticulos.TxtArticulo.Text = Trim(GridArti.Rows(GridArti.CurrentCell.RowIndex).Cells("ColArticulo").Value.ToString)
         FrmPedArticulos.TxtSucursal.Text = Trim(CmbSucursal.Text)
         FrmPedArticulos.TxtLimite.Text = Trim(CmbConceptoGastos.Text)
         FrmPedArticulos.TxtPedido.Text = Trim(TxtPedido.Text)
@@ -240,7 +236,7 @@ Partial Public Class FrmPedComp_InterCias
         FrmPedArticulos.TxtDepartamento.Text = Trim(CmbDepartamento.Text)
         FrmPedArticulos.chkInterCias.Checked = True
         FrmPedArticulos.TxtObservacion1.Text = Trim(TxtConcepto.Text)
-        FrmPedArticulos.CmbTablaPedido.Text = Trim("PedidosDet")
+        FrmPedArticulos.CmbTablaPedido.Text = "PedidosDet"
 
         FrmPedArticulos.TxtTitulo.Text = "Consultar Articulos Pedido de Compras (" & Trim(TxtPedido.Text) & ")"
         FrmPedArticulos.ShowDialog()
@@ -276,7 +272,7 @@ Partial Public Class FrmPedComp_InterCias
     ''' </summary>
     Sub ResetTABS()
         ' Mode 0 leaves only the index tab.
-        If AccionPedidos = 0 Then
+        If AccionPedidos = Accion.Ninguno Then
             TabPedidos.Parent = Nothing
             TabArticulos.Parent = Nothing
             TabReferencias.Parent = Nothing
@@ -314,7 +310,7 @@ Partial Public Class FrmPedComp_InterCias
             TabIndice.Parent = Nothing
         End If
         ' Every other mode shows all editing tabs and hides the index.
-        If AccionPedidos <> 0 And AccionPedidos <> 1 And AccionPedidos <> 7 And AccionPedidos <> 8 Then
+        If AccionPedidos <> Accion.Ninguno And AccionPedidos <> 1 And AccionPedidos <> 7 And AccionPedidos <> 8 Then
             TabPedidos.Parent = SSTab
             TabArticulos.Parent = SSTab
             TabReferencias.Parent = SSTab

@@ -52,8 +52,8 @@ Partial Public Class FrmPedComp_InterCias
         CboTIpoArticulo.DataSource = tablaTIAR
         ' Caption defaults to the column name, so DisplayMember becomes "Familia" and ValueMember
         ' becomes "CveFamilia".
-        CboTIpoArticulo.DisplayMember = tablaTIAR.Columns(1).Caption.ToString
-        CboTIpoArticulo.ValueMember = tablaTIAR.Columns(0).Caption.ToString.Trim
+        CboTIpoArticulo.DisplayMember = tablaTIAR.Columns(1).Caption
+        CboTIpoArticulo.ValueMember = tablaTIAR.Columns(0).Caption.Trim
 
         ' The guard is needed because SelectedIndex = 0 throws when the branch list came back
         ' empty.

@@ -166,9 +166,7 @@ Partial Public Class FrmPedComp_InterCias
 
         obs = "" : Cliente = "" : SumaCantidad = 0 : SumaSubTotal = 0 : SumaImpuestos = 0 : SumaTotal = 0
 
-        Dim Sql_EncPED As String = EstableceSql()
-
-        Cmd = New SqlCommand(Sql_EncPED, Glb_cnnServer())
+        Cmd = New SqlCommand(EstableceSql(), Glb_cnnServer())
         Dr = Cmd.ExecuteReader()
 
         Dim Partidas As Integer = 0
@@ -179,13 +177,10 @@ Partial Public Class FrmPedComp_InterCias
             While Dr.Read()
                 ' Trim or CDec on a NULL column raises an error that jumps to ErrorRellenaGrid.
                 ' The rows already added stay and no totals row is added.
-                Dim Autorizado As String = Trim(Dr("Autorizado"))
-                Dim Accion As String = Trim(Dr("Accion"))
-
                 ' Values are positional and must follow the grid's column order. The totals row
                 ' below depends on Cantidad at index 21 and on Subtotal, Impuestos and Total at 28
                 ' to 30.
-                Grid.Rows.Add(Trim(Accion), Autorizado, Trim(Dr("EstatusImp")), Trim(Dr("Logistica")), Trim(Dr("TipoRecepcion")), Trim(Dr("Pedido")), Trim(Dr("id_autorizacion")), Dr("Caso"), Trim(Dr("RelPago")), Trim(Dr("id_sucursal")), Trim(Dr("Depto")), Trim(Dr("concepto_gasto")), Format(Dr("fecha"), "dd/MM/yyyy"), Trim(Dr("Tipo")), Trim(Dr("Formato")), Trim(Dr("Estatus")), Trim(Dr("Proveedor")), Trim(Dr("Nomprov")), Trim(Replace(Dr("Rfc"), "-", "")), Trim(Dr("id_comprador")), FormatNumber(Dr("Articulos"), 2), FormatNumber(Dr("Cantidad"), 2),
+                Grid.Rows.Add(Trim(Dr("Accion")), Trim(Dr("Autorizado")), Trim(Dr("EstatusImp")), Trim(Dr("Logistica")), Trim(Dr("TipoRecepcion")), Trim(Dr("Pedido")), Trim(Dr("id_autorizacion")), Dr("Caso"), Trim(Dr("RelPago")), Trim(Dr("id_sucursal")), Trim(Dr("Depto")), Trim(Dr("concepto_gasto")), Format(Dr("fecha"), "dd/MM/yyyy"), Trim(Dr("Tipo")), Trim(Dr("Formato")), Trim(Dr("Estatus")), Trim(Dr("Proveedor")), Trim(Dr("Nomprov")), Trim(Replace(Dr("Rfc"), "-", "")), Trim(Dr("id_comprador")), FormatNumber(Dr("Articulos"), 2), FormatNumber(Dr("Cantidad"), 2),
                 FormatNumber(Dr("costo_sinGastos"), 4), FormatNumber(Dr("Gastos"), 4), FormatNumber(Dr("costo_conGastos"), 4), FormatNumber(Dr("impivacostogastos"), 4), FormatNumber(Dr("VOR"), 4), FormatNumber(Dr("impivaVOR"), 4), FormatNumber(Dr("Subtotal"), 4), FormatNumber(Dr("Impuestos"), 4), FormatNumber(Dr("Total"), 4), Trim(Dr("Observ1")), Trim(Dr("Pedimento")), Trim(Dr("Guia")), Trim(Dr("Referencia")), Trim(Dr("Solicita")), Format(Dr("fum"), "dd/MM/yyyy HH:mm:ss"), Trim(Dr("Id_Usuario")))
                 ' Sums use the raw decimals rather than the formatted text, and every listed order
                 ' counts, cancelled ones included.
@@ -211,8 +206,7 @@ Captura:
                 Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightGray
                 Grid.Rows(Grid.Rows.Count - 1).DefaultCellStyle.ForeColor = Color.DarkBlue
                 'Pinto la columna de acuerdo a la autorizacion si es que se realizo
-                Dim obtnAutorizar = UCase(Trim(Dr("Autorizado")))
-                Select Case obtnAutorizar
+                Select Case UCase(Trim(Dr("Autorizado")))
                     Case "SI"
                         Grid.Rows(Grid.Rows.Count - 1).Cells("ColPedido").Style.BackColor = Color.LightGreen
                         Grid.Rows(Grid.Rows.Count - 1).Cells("ColPedido").Style.ForeColor = Color.DarkBlue

@@ -83,8 +83,7 @@ Partial Public Class FrmPedComp_InterCias
                 NoSucurs = NoSucurs + 1
                 DpFecha.Value = CDate(drRowsx.Item("Fecha")).Date
                 CmbTipoPedido.Text = drRowsx.Item("TIPO").ToString.ToUpper
-                Dim idsuc As String = drRowsx.Item("Id_Suc").ToString
-                CmbSucursal.Text = idsuc
+                CmbSucursal.Text = drRowsx.Item("Id_Suc").ToString
 
                 Conexiones.pubRellenarCboConceptosGastos(CmbConceptoGastos, Trim(Glb_Id_Empresa), Trim(drRowsx.Item("depto")))
                 CmbConceptoGastos.Text = Trim(drRowsx.Item("concepto_gasto"))
@@ -168,8 +167,7 @@ Partial Public Class FrmPedComp_InterCias
 
                 RellenaGridReferencias()
                 TraeGastos(Pedido1)
-                Dim vprov = Trim(drRowsx.Item("Proveedor"))
-                cboProveedor.SelectedValue = vprov
+                cboProveedor.SelectedValue = Trim(drRowsx.Item("Proveedor"))
                 CmbDepartamento.Text = Trim(drRowsx.Item("Depto"))
 
                 RellenaGridArti()

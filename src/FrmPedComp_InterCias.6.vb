@@ -63,7 +63,7 @@ Partial Public Class FrmPedComp_InterCias
         '*Funcion para insertar un pedido (encabezado y detalles)*
         '*********************************************************
         Dim Values() As String
-        Dim Values1() As String
+        Dim Resultado() As String
 
         ' Any runtime error jumps to InsertError, which shows the message and returns False.
         On Error GoTo InsertError
@@ -138,15 +138,15 @@ Partial Public Class FrmPedComp_InterCias
         Values(21) = Trim(CboTIpoArticulo.SelectedValue)
         Values(22) = Trim(CmbMonedaFact.Text)
 
-        ReDim Values1(4)
-        Values1 = PRO_SP_InsertaPedidosCompras(Values)
+        ReDim Resultado(4)
+        Resultado = PRO_SP_InsertaPedidosCompras(Values)
         ' The stored procedure returns the order number in slot 0, the folio in slot 1 and a
         ' status in slot 2. Only a status of 0 counts as success and fills the order and folio
         ' boxes.
-        If Val(Values1(2)) = 0 Then
-            TxtPedido.Text = Values1(0)
-            TxtFolio.Text = Values1(1)
-            AutoNumSuc = Values1(1)
+        If Val(Resultado(2)) = 0 Then
+            TxtPedido.Text = Resultado(0)
+            TxtFolio.Text = Resultado(1)
+            AutoNumSuc = Resultado(1)
             InsertaPedido = True
         Else
             MsgBox("El Pedido  no pudo darse de alta Correctamente, verifique informacion e intente nuevamente ", vbInformation, "Pedido De Compras")
@@ -227,8 +227,8 @@ RutErr:
     End Sub
 
     Private Sub RellenaGridArti()
-        Dim EstiloRowG1 As Color
-        Dim EstiloRowg2 As Color
+        Dim ColorFondo As Color
+        Dim ColorLetra As Color
         Dim StrSql As String
         Dim cmd As SqlCommand
         Dim DataR As SqlDataReader
@@ -288,21 +288,21 @@ RutErr:
                 Select Case Trim(UCase(DataR.Item("estatusMercancia")))
                     Case Is = "ACEPTADO"
 
-                        EstiloRowG1 = Color.White
-                        EstiloRowg2 = Color.DarkBlue
+                        ColorFondo = Color.White
+                        ColorLetra = Color.DarkBlue
                     Case Is = "FALTA PRODUCTO"
-                        EstiloRowG1 = Color.Yellow
-                        EstiloRowg2 = Color.Maroon
+                        ColorFondo = Color.Yellow
+                        ColorLetra = Color.Maroon
                     Case Is = "CANCELA PROVEEDOR"
-                        EstiloRowG1 = Color.DarkGray
-                        EstiloRowg2 = Color.Maroon
+                        ColorFondo = Color.DarkGray
+                        ColorLetra = Color.Maroon
                 End Select
 
                 ' Only the article and description cells take the status colors.
-                GridArti.Rows(GridArti.Rows.Count - 1).Cells("ColArticulo").Style.BackColor = EstiloRowG1
-                GridArti.Rows(GridArti.Rows.Count - 1).Cells("ColArticulo").Style.ForeColor = EstiloRowg2
-                GridArti.Rows(GridArti.Rows.Count - 1).Cells("ColDescripcion").Style.BackColor = EstiloRowG1
-                GridArti.Rows(GridArti.Rows.Count - 1).Cells("ColDescripcion").Style.ForeColor = EstiloRowg2
+                GridArti.Rows(GridArti.Rows.Count - 1).Cells("ColArticulo").Style.BackColor = ColorFondo
+                GridArti.Rows(GridArti.Rows.Count - 1).Cells("ColArticulo").Style.ForeColor = ColorLetra
+                GridArti.Rows(GridArti.Rows.Count - 1).Cells("ColDescripcion").Style.BackColor = ColorFondo
+                GridArti.Rows(GridArti.Rows.Count - 1).Cells("ColDescripcion").Style.ForeColor = ColorLetra
 
             End While
         End If

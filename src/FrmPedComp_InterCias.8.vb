@@ -6,7 +6,6 @@ Partial Public Class FrmPedComp_InterCias
 #Region "Reportes"
     Private Function GeneraReportePedido(ByVal Pedido1 As String, ByVal Tipo As String) As Boolean
         On Error GoTo Problema
-        Dim cnn As SqlConnection
         Dim Cmd As SqlCommand
         Dim Dr As SqlDataReader
         Dim Sql As String
@@ -15,8 +14,7 @@ Partial Public Class FrmPedComp_InterCias
 
         Sql = EstableceSqlPedido(Trim(Pedido1), Trim(Tipo))
         GeneraReportePedido = False
-        cnn = Glb_cnnServer
-        Cmd = New SqlCommand(Sql, cnn)
+        Cmd = New SqlCommand(Sql, Glb_cnnServer)
 
         Dr = Cmd.ExecuteReader
 
@@ -112,7 +110,6 @@ Problema:
 
     Private Function GeneraReportePedidosResumido() As Boolean
         On Error GoTo Problema
-        Dim cnn As SqlConnection
         Dim Cmd As SqlCommand
         Dim Dr As SqlDataReader
         Dim Sql As String
@@ -120,8 +117,7 @@ Problema:
 
         Sql = EstableceSqlReporte()
         GeneraReportePedidosResumido = False
-        cnn = Glb_cnnServer
-        Cmd = New SqlCommand(Sql, cnn)
+        Cmd = New SqlCommand(Sql, Glb_cnnServer)
 
         Dr = Cmd.ExecuteReader
         Me.Cursor = Cursors.WaitCursor
@@ -190,7 +186,6 @@ Problema:
 
     Private Function GeneraReportePedidosDetallado() As Boolean
         On Error GoTo Problema
-        Dim cnn As SqlConnection
         Dim Cmd As SqlCommand
         Dim Dr As SqlDataReader
         Dim Sql As String
@@ -198,8 +193,7 @@ Problema:
 
         Sql = EstableceSqlReporteDetallado()
         GeneraReportePedidosDetallado = False
-        cnn = Glb_cnnServer
-        Cmd = New SqlCommand(Sql, cnn)
+        Cmd = New SqlCommand(Sql, Glb_cnnServer)
 
         Dr = Cmd.ExecuteReader
         Me.Cursor = Cursors.WaitCursor
