@@ -30,7 +30,7 @@ Public Class SqlServerTests
         Call New SqlCommand(sql, cnn).ExecuteNonQuery()
     End Sub
 
-    ' FrmPedComp_InterCias.4.vb: TOP en subconsulta, STUFF((SELECT ', ' + ... FOR XML PATH('')),1,2,''), "Sum (", Prov.
+    ' FrmPedComp_InterCias.ListadoPedidos.vb: TOP en subconsulta, STUFF((SELECT ', ' + ... FOR XML PATH('')),1,2,''), "Sum (", Prov.
     <Fact>
     Public Sub ReglasDeLaListaDePedidos()
         Using cnn = Conexiones.Glb_cnnServer()
@@ -49,12 +49,12 @@ Public Class SqlServerTests
             Assert.Equal({"CH-5", "TR-10"}, CStr(dt.Rows(0)("RelPago")).Split({", "}, StringSplitOptions.None).OrderBy(Function(x) x))
             Assert.Equal("", dt.Rows(1)("RelPago"))
             Assert.Equal("PARCIAL", dt.Rows(0)("TipoRecepcion")) : Assert.Equal("TOTAL", dt.Rows(1)("TipoRecepcion"))
-            ' FrmPedComp_InterCias.6.vb: + entre numeros sigue siendo suma.
+            ' FrmPedComp_InterCias.AltaYRejillas.vb: + entre numeros sigue siendo suma.
             Assert.Equal(29D, CDec(Tabla(" Select ((CostoNeto + ImpIva) * Pedida) As Importe From PedidosDet PD Order By Pedido", cnn).Rows(0)(0)))
         End Using
     End Sub
 
-    ' FrmPedComp_InterCias.10.vb: + entre cadenas (CONCAT) y Control.dbo.Empresas.
+    ' FrmPedComp_InterCias.PedidoTallerYArticulos.vb: + entre cadenas (CONCAT) y Control.dbo.Empresas.
     <Fact>
     Public Sub ReglasDelReporteDeTaller()
         Using cnn = Conexiones.Glb_cnnServer()
