@@ -54,7 +54,6 @@ Partial Public Class frmPedidosSinInv
         cmd.Parameters.AddWithValue("@Tipo", If(Tipo, ""))
         Dim dr As SqlDataReader
         dr = cmd.ExecuteReader
-        Dim rfolio As String
         Dim i As Int32 = 0
         If dr.HasRows Then
             ' The handler is detached while fields are loaded, so setting the supplier code below
@@ -65,8 +64,7 @@ Partial Public Class frmPedidosSinInv
                 ' Only the date part is kept.
                 DpFecha.Value = CDate(dr("Fecha")).Date
                 Glb_Id_Empresa = Trim(dr("id_empresa"))
-                rfolio = dr("Id_Suc")
-                cboSuc.Text = rfolio
+                cboSuc.Text = dr("Id_Suc")
                 CmbDepartamento.SelectedText = Trim(dr("Depto"))
                 CmbDepartamento.Text = Trim(dr("Depto"))
                 cmbTipoPedido.Text = Trim(Tipo)
@@ -380,7 +378,6 @@ L0:
         cmd.Parameters.AddWithValue("@Pedido", Trim(TxtPedido.Text))
         Dim dr As SqlDataReader
         dr = cmd.ExecuteReader
-        Dim i As Int32 = 0
 
         Me.Cursor = Cursors.WaitCursor
         ' Clearing first keeps a reload from appending to the previous order's lines. With no
@@ -416,10 +413,9 @@ L0:
         End If
         Me.Cursor = Cursors.Default
         GridArti.DataSource = dtDetallePedido
-        i = dtDetallePedido.Rows.Count
         ' The progress bar is simply marked complete, whatever the row count.
         Barra.Value = Barra.Maximum
-        Me.Text = My.Application.Info.ProductName & " (" & i & ") Renglones "
+        Me.Text = My.Application.Info.ProductName & " (" & dtDetallePedido.Rows.Count & ") Renglones "
         dr.Close()
         dr = Nothing
         Exit Sub
@@ -505,7 +501,7 @@ L0:
     Private Sub CmdSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdSalir.Click
         ' The action is shared state, so it is zeroed before disposing. This keeps a later opening
         ' of the form from resuming the old mode.
-        AccionPedidosSinInv = 0
+        AccionPedidosSinInv = Accion.Ninguno
         Dispose()
     End Sub
     Private Sub txtProveedor_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtProveedor.LostFocus
@@ -543,7 +539,7 @@ L0:
         DpFechaIni.Value = Date.Today.AddDays(-30)
         DpFechaFin.Value = Date.Today
 
-        AccionPedidosSinInv = 0
+        AccionPedidosSinInv = Accion.Ninguno
         Supervisor = "NO"
         ActivaAcciones()
         DesActivaOpciones()

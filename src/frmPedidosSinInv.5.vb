@@ -112,23 +112,23 @@ Partial Public Class frmPedidosSinInv
             Fila = Grid.CurrentCell.RowIndex
             Columna = Grid.CurrentCell.ColumnIndex
 
-            ' The order type is read by position from column 10, not by name, and matched exactly;
-            ' a type other than these three passes with no permission check.
-            If Grid.Rows(Fila).Cells(10).Value.ToString = "SININVENT" Then
+            ' The order type is matched exactly; a type other than these three passes with no
+            ' permission check.
+            If Grid.Rows(Fila).Cells("ColTipo").Value.ToString = "SININVENT" Then
                 If ChecaPermisoDeUsuario(Glb_Usuario, "ACTUALIZAR_SININVENT") = False Then
                     MsgBox("El usuario no tiene permitido Actualizar este tipo de OC ," & vbCr & "verifique su informacion", vbCritical, "ACTUALIZAR_SININVENT")
                     Exit Sub
                 End If
             End If
 
-            If Grid.Rows(Fila).Cells(10).Value.ToString = "BDP" Then
+            If Grid.Rows(Fila).Cells("ColTipo").Value.ToString = "BDP" Then
                 If ChecaPermisoDeUsuario(Glb_Usuario, "ACTUALIZAR_BDP") = False Then
                     MsgBox("El usuario no tiene permitido Actualizar este tipo de OC ," & vbCr & "verifique su informacion", vbCritical, "ACTUALIZAR_BDP")
                     Exit Sub
                 End If
             End If
 
-            If Grid.Rows(Fila).Cells(10).Value.ToString = "ACT. FIJOS" Then
+            If Grid.Rows(Fila).Cells("ColTipo").Value.ToString = "ACT. FIJOS" Then
                 ' The permission key is spelled differently from the type text "ACT. FIJOS" and
                 ' must match the stored permission name exactly.
                 If ChecaPermisoDeUsuario(Glb_Usuario, "ACTUALIZAR_ACF. FIJOS") = False Then

@@ -121,7 +121,7 @@ Error_Sp:
             Call DatosEmpresa(Glb_Id_Empresa)
 
             ' Orders dated after today are refused. An order dated today is allowed.
-            If CDate(DameFechaPedido(Trim(Pedido))) > CDate(Format(Date.Today, "yyyy/MM/dd")) Then
+            If DameFechaPedido(Trim(Pedido)) > CDate(Format(Date.Today, "yyyy/MM/dd")) Then
                 MsgBox("No Tiene Permiso Para Imprimir el Pedido por Revision de Presupuesto.", MsgBoxStyle.Critical, "Imposible Imprimir Pedido")
             Else
                 ' The status is compared in upper case, so differences in letter case still pass.

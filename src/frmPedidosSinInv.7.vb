@@ -337,7 +337,7 @@ error_handler:
         Dim sheet As Excel.Worksheet = Nothing
 
         Try
-            Dim row_ As Integer = 0
+            Dim lecturasVacias As Integer = 0
             ' Row 1 of the sheet is taken as a header.
             Dim fila As Integer = 2
 
@@ -354,9 +354,9 @@ error_handler:
             dtDetallePedido.Rows.Clear()
             ' fila advances only on data rows, so a blank column B is re-read four times and the
             ' import ends there. Rows after the first gap in column B are never read.
-            While (row_ <= 3)
+            While (lecturasVacias <= 3)
                 If (Len(Trim(sheet.Cells(fila, 2).Value)) = 0) Then
-                    row_ = row_ + 1
+                    lecturasVacias = lecturasVacias + 1
                 Else
                     Dim newR As DataRow = dtDetallePedido.NewRow
                     newR("Pedido") = Trim(sheet.Cells(fila, 1).Value)

@@ -101,7 +101,7 @@ Partial Public Class frmPedidosSinInv
         TxtCodProveedor.Focus()
     End Sub
 
-    Private Sub btnAdd_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         On Error GoTo L0
 
         If txt_CtactbImpuesto.Text.Trim.Length <= 0 Then
@@ -191,7 +191,7 @@ L0:
                 Return
             End If
 
-            Dim paramsError As New Dictionary(Of String, Object) From {
+            Dim paramsPrePago As New Dictionary(Of String, Object) From {
                 {"nameProcedure", "Prov.esPrePago"},
                 {"@proveedor", numProv},
                 {"@idEmpresa", Glb_Id_Empresa},
@@ -199,7 +199,7 @@ L0:
                 {"@iError", 0},
                 {"@msg", ""}}
 
-            Dim resultado = _consultasGenerales.GetConsultaSP(paramsError)
+            Dim resultado = _consultasGenerales.GetConsultaSP(paramsPrePago)
             Dim dt As DataTable = resultado.Item1
             Dim iError As Integer = resultado.Item2
             Dim spError As String = resultado.Item3
@@ -308,11 +308,11 @@ L0:
                             {"@msg", ""}}
 
                         Dim resultadoConfirmar = _consultasGenerales.GetConsultaSP(paramsConfirmar)
-                        Dim iError1 As Integer = resultadoConfirmar.Item2
-                        Dim spError1 As String = resultadoConfirmar.Item3
+                        Dim iErrorConfirmar As Integer = resultadoConfirmar.Item2
+                        Dim spErrorConfirmar As String = resultadoConfirmar.Item3
 
-                        If iError1 <> 0 Then
-                            MsgBox("Error: " & spError1, MsgBoxStyle.Critical, Application.ProductName)
+                        If iErrorConfirmar <> 0 Then
+                            MsgBox("Error: " & spErrorConfirmar, MsgBoxStyle.Critical, Application.ProductName)
                             Exit Sub
                         Else
                             txt_XML_Filename.Clear()
@@ -338,7 +338,7 @@ L0:
 
             Dim numPedido As String = TxtPedido.Text.Trim
 
-            Dim paramsEliminarXML As New Dictionary(Of String, Object) From {
+            Dim paramsConsultarXML As New Dictionary(Of String, Object) From {
                 {"nameProcedure", "dbo.sp_rel_pedidos_xml"},
                 {"@opc", 1},
                 {"@Id", 0},
@@ -350,7 +350,7 @@ L0:
                 {"@iError", 0},
                 {"@msg", ""}}
 
-            Dim resultado = _consultasGenerales.GetConsultaSP(paramsEliminarXML)
+            Dim resultado = _consultasGenerales.GetConsultaSP(paramsConsultarXML)
             Dim dt As DataTable = resultado.Item1
             Dim iError As Integer = resultado.Item2
             Dim spError As String = resultado.Item3
@@ -362,8 +362,7 @@ L0:
                 ' Only the first row's file name is shown. When the order has no XML row, the box
                 ' keeps whatever it held.
                 If dt.Rows.Count > 0 Then
-                    Dim XMLFileName As String = dt.Rows(0)("NombreArchivo").ToString
-                    txt_XML_Filename.Text = XMLFileName
+                    txt_XML_Filename.Text = dt.Rows(0)("NombreArchivo").ToString
                 End If
             End If
         Catch ex As Exception
@@ -468,7 +467,7 @@ L0:
                 If GeneraReportePedidoSinInv(numPedido, tipoPedido) Then
                     NombreReporteCrystal = "rptPedidosSinInv_" & Glb_Prefijo_Reporte & ".rpt"
                     reporte.Load(GlbRutaAccesoReportes & "\" & Glb_Modulo & "\" & NombreReporteCrystal)
-                    reporte.SetDataSource(CType(dtTempPedidosSinInv, DataTable))
+                    reporte.SetDataSource(dtTempPedidosSinInv)
 
                     ' Company data is reloaded for each order before the formula fields read the
                     ' global company values.

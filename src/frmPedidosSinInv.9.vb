@@ -15,9 +15,9 @@ Imports Azure.Storage.Blobs.Models
 Partial Public Class frmPedidosSinInv
     Inherits Form
 
-    Private Async Sub CargarXML(rutaXMLIMAGEs As String, txt_XML_Filenames As String, tipeFiles As String)
+    Private Async Sub CargarXML(rutaXMLIMAGEs As String, nombreArchivoXML As String, tipoArchivo As String)
 
-        If txt_XML_Filenames.Length = 0 Or rutaXMLIMAGEs.Length = 0 Then
+        If nombreArchivoXML.Length = 0 Or rutaXMLIMAGEs.Length = 0 Then
             MsgBox("Favor de agregar  un archivo XML correctamente.", vbInformation, "Referencia Incorrecta")
             Exit Sub
         End If
@@ -38,7 +38,7 @@ Partial Public Class frmPedidosSinInv
                 ' Building SqlXml forces a full parse, so a malformed file lands in the format-error
                 ' message before anything is written.
                 Dim XmlImage As New SqlTypes.SqlXml(XTR)
-                rutaXMLIMAGEs = XmlImage.Value.ToString
+                rutaXMLIMAGEs = XmlImage.Value
             End Using
         Catch ex As Exception
             MsgBox("El XML que quiere importar no tiene el formato correcto, favor de abrirlo con un explorador web como EDGE." & vbLf &
@@ -62,16 +62,16 @@ Partial Public Class frmPedidosSinInv
                 uuid = node.Attributes.GetNamedItem("UUID").InnerText
             Next
 
-            Dim concepto_ As New List(Of String)
+            Dim conceptos As New List(Of String)
             NodeList = document.GetElementsByTagName("cfdi:Concepto")
             Dim concepto As String
             For Each node In NodeList
                 concepto = node.Attributes.GetNamedItem("Descripcion").InnerText
-                concepto_.Add(concepto)
+                conceptos.Add(concepto)
             Next
 
             ' With no Concepto node this throws, and the outer catch shows the message.
-            Dim concepto1 = concepto_(0)
+            Dim primerConcepto = conceptos(0)
 
             ' uuid stays Nothing when no stamp node exists, which this check also catches.
             If String.IsNullOrWhiteSpace(uuid) Then
@@ -83,8 +83,8 @@ Partial Public Class frmPedidosSinInv
             ' For type "XML", order "P100" and file "a.xml", this gives "XML_P100.xml" and path
             ' "PedSinInvt/XML/XML_P100.xml". Every file of one type for an order gets the same
             ' name.
-            Dim blobfilename As String = tipeFiles & "_" & PedidoXML & Path.GetExtension(archivoOriginal)
-            Dim rutaBlob As String = "PedSinInvt/" & tipeFiles & "/" & blobfilename
+            Dim blobfilename As String = tipoArchivo & "_" & PedidoXML & Path.GetExtension(archivoOriginal)
+            Dim rutaBlob As String = "PedSinInvt/" & tipoArchivo & "/" & blobfilename
             'Sp que traera lo datos recibidos de acuerdo a los parámetros que se envíen
             Try
                 'Grabar XML y PDF en BD
@@ -95,7 +95,7 @@ Partial Public Class frmPedidosSinInv
                     {"@Pedido", PedidoXML},
                     {"@Ruta", rutaBlob},
                     {"@NombreArchivo", blobfilename},
-                    {"@TipoArchivo", tipeFiles},
+                    {"@TipoArchivo", tipoArchivo},
                     {"@UUID", uuid},
                     {"@iError", 0},
                     {"@msg", ""}
@@ -115,12 +115,12 @@ Partial Public Class frmPedidosSinInv
                 Exit Sub
             End Try
 
-            Dim AbcSP As New ABC_Blobs_2()
-            Dim uris As List(Of Uri) = Await AbcSP.UploadFilesAsyncXMLPedidos(blobfilename, tipeFiles, blobdata, "PedSinInvt")
+            Dim abcBlobsService As New ABC_Blobs_2()
+            Dim uris As List(Of Uri) = Await abcBlobsService.UploadFilesAsyncXMLPedidos(blobfilename, tipoArchivo, blobdata, "PedSinInvt")
 
             ' The screen changes only after both the record and the upload succeed.
             txt_XML_Filename.Text = blobfilename
-            TxtConcepto.Text = concepto1
+            TxtConcepto.Text = primerConcepto
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -151,7 +151,7 @@ Partial Public Class frmPedidosSinInv
             {"@msg", ""}
         }
             Dim DatosPedidosXML = _consultasGenerales.GetConsultaSP(dicSqlPedidosXML)
-            Dim Etiquetasdtb = DatosPedidosXML.Item1
+            Dim dtPedidosXML = DatosPedidosXML.Item1
             Dim ierror = DatosPedidosXML.Item2
             Dim msg = DatosPedidosXML.Item3
             If ierror <> 0 Then
@@ -159,9 +159,9 @@ Partial Public Class frmPedidosSinInv
                 Exit Sub
             End If
             ' With no rows, nothing is shown.
-            If Etiquetasdtb.Rows.Count > 0 Then
+            If dtPedidosXML.Rows.Count > 0 Then
                 ' Only the first returned row is opened.
-                rutaBlob = Etiquetasdtb.Rows(0)("Ruta").ToString
+                rutaBlob = dtPedidosXML.Rows(0)("Ruta").ToString
 
                 Dim abcBlobsService As New ABC_Blobs_2()
                 Dim blobContent As Byte() = Await abcBlobsService.GetBlobContentAsyncPedidosXML(rutaBlob)
