@@ -7,7 +7,7 @@
 # db/*.sql are (re)loaded in name order, each with fenrolix as current database, when the database is
 # new or db/ changed (the four databases fenrolix, alm, Prov, Control are dropped and made again).
 # The stand-in is rebuilt and restarted when its sources changed.
-#   bash scripts/servicios.sh         (inside your netns: ip netns exec <you> bash -c '...')
+#   bash scripts/servicios.sh
 #   mariadb -S .db/mysqld.sock fenrolix     a SQL shell on the database
 # Stand-in: SQLBatch, sp_executesql with parameters (inlined as literals), procedures by name with
 # OUTPUT parameters (MariaDB CALL; parameters matched by name: @Pedido -> Pedido or p_Pedido),

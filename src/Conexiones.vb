@@ -70,7 +70,7 @@ Public Module Conexiones
         End If
         If Proveedor Is Nothing OrElse IsDBNull(Proveedor) OrElse Not IsNumeric(Proveedor) Then Proveedor = 0
         Dim Cmd As New SqlCommand(Sql, Glb_cnnServer())
-        Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
         Cmd.Parameters.AddWithValue("@FechaInicio", FechaInicio)
         Cmd.Parameters.AddWithValue("@FechaFin", FechaFin)
         Cmd.Parameters.AddWithValue("@Proveedor", CStr(Proveedor))
@@ -118,10 +118,10 @@ Public Module Conexiones
             Using cnn As SqlConnection = Glb_cnnServer()
                 Dim Cmd As New SqlCommand("SELECT D.Pedido, D.FolioTicket AS Folio, P.Proveedor, D.Cantidad FROM ActFijos_Pedidos P INNER JOIN ActFijos_Pedidosdet D ON D.Pedido = P.Pedido" &
                                           " WHERE P.Id_Empresa = @Empresa AND P.Tipo = 'COMBUSTIBLE' AND COALESCE(D.Folio_conc, 0) = 0 ORDER BY COALESCE(D.fechaCarga, P.Fecha), D.Pedido", cnn)
-                Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+                Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
                 Pedidos.Load(Cmd.ExecuteReader())
                 Cmd = New SqlCommand("SELECT Movimiento, Folio, Id_Proveedor, Litros FROM ActFijos_PortalCombustible WHERE Id_Empresa = @Empresa AND COALESCE(Folio_conc, 0) = 0 ORDER BY Fecha, Folio", cnn)
-                Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+                Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
                 Portal.Load(Cmd.ExecuteReader())
                 Dim Trans As SqlTransaction = cnn.BeginTransaction()
                 Try
@@ -154,8 +154,8 @@ Public Module Conexiones
     ' Folio de conciliacion nuevo (encabezado con empresa, usuario y fecha) dentro de la transaccion.
     Private Function NuevoFolioConciliacion(ByVal Trans As SqlTransaction) As Integer
         Dim Cmd As New SqlCommand("INSERT INTO ActFijos_ConciliacionCombustible (Folio_conc, Id_Empresa, Usuario, Fecha) SELECT COALESCE(MAX(Folio_conc), 0) + 1, @Empresa, @Usuario, @Fecha FROM ActFijos_ConciliacionCombustible", Trans.Connection, Trans)
-        Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
-        Cmd.Parameters.AddWithValue("@Usuario", CStr(Glb_Usuario))
+        Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
+        Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
         Cmd.Parameters.AddWithValue("@Fecha", Pub_FechayHora_Str(Date.Now, Union.EnteroHora))
         Cmd.ExecuteNonQuery()
         Cmd = New SqlCommand("SELECT MAX(Folio_conc) FROM ActFijos_ConciliacionCombustible", Trans.Connection, Trans)
@@ -173,7 +173,7 @@ Public Module Conexiones
         End If
         Dim Cmd As New SqlCommand(Sql, Trans.Connection, Trans)
         Cmd.Parameters.AddWithValue("@Folio", Folio)
-        Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
         Cmd.Parameters.AddWithValue("@Registro", CStr(Registro))
         Cmd.Parameters.AddWithValue("@FolioRegistro", CInt(FolioRegistro))
         Return Cmd.ExecuteNonQuery() > 0
@@ -192,7 +192,7 @@ Public Module Conexiones
                     Cmd = New SqlCommand("UPDATE ActFijos_Pedidos SET Estatus = 'CAPTURA' WHERE Pedido = @Pedido AND Id_Empresa = @Empresa", cnn, Trans)
                 End If
                 Cmd.Parameters.AddWithValue("@Pedido", Trim(Pedido))
-                Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+                Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
                 Cmd.Parameters.AddWithValue("@Proveedor", Proveedor)
                 Cmd.Parameters.AddWithValue("@Litros", Litros)
                 Cmd.Parameters.AddWithValue("@Odometro", Odometro)
@@ -202,7 +202,7 @@ Public Module Conexiones
                 Cmd.CommandText = "INSERT INTO ActFijos_PedidosModificacion (Pedido, Opcion, Proveedor, Litros, Kilometraje, Fecha, Concepto, Razon, Usuario, Fum) VALUES (@Pedido, @Opcion, @Proveedor, @Litros, @Odometro, @Fecha, @Concepto, @Razon, @Usuario, @Fum)"
                 Cmd.Parameters.AddWithValue("@Opcion", Opcion)
                 Cmd.Parameters.AddWithValue("@Razon", Razon)
-                Cmd.Parameters.AddWithValue("@Usuario", CStr(Glb_Usuario))
+                Cmd.Parameters.AddWithValue("@Usuario", Glb_Usuario)
                 Cmd.Parameters.AddWithValue("@Fum", Pub_FechayHora_Str(Date.Now, Union.EnteroHora))
                 Cmd.ExecuteNonQuery()
                 Trans.Commit()
@@ -238,7 +238,7 @@ Public Module Conexiones
             " WHERE A.Id_Empresa = @Empresa AND A.Tipo = 'COMBUSTIBLE' AND A.Fecha BETWEEN @FechaInicio AND @FechaFin AND (@Vehiculo = '0' OR A.Id_Vehiculo = @Vehiculo)) X" &
             " ORDER BY X.Id_Vehiculo, X.Fecha, X.Pedido"
         Dim Cmd As New SqlCommand(Sql, Glb_cnnServer())
-        Cmd.Parameters.AddWithValue("@Empresa", CStr(Glb_Id_Empresa))
+        Cmd.Parameters.AddWithValue("@Empresa", Glb_Id_Empresa)
         Cmd.Parameters.AddWithValue("@FechaInicio", FechaInicio)
         Cmd.Parameters.AddWithValue("@FechaFin", FechaFin)
         Cmd.Parameters.AddWithValue("@Vehiculo", Id_Vehiculo)

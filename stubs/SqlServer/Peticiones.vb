@@ -112,15 +112,15 @@ Public Class Sesion
     End Sub
 
     Private Function NumeroError(ex As Exception) As Integer
-        Dim my = TryCast(ex, MySqlException)
-        If my Is Nothing Then Return 50000
-        Select Case my.Number
+        Dim errorMaria = TryCast(ex, MySqlException)
+        If errorMaria Is Nothing Then Return 50000
+        Select Case errorMaria.Number
             Case 1062 : Return 2627      ' llave duplicada
             Case 1451, 1452 : Return 547 ' llave foranea
             Case 1146 : Return 208       ' objeto inexistente
             Case 1054 : Return 207       ' columna inexistente
             Case 1305 : Return 2812      ' procedimiento inexistente
-            Case Else : Return my.Number
+            Case Else : Return errorMaria.Number
         End Select
     End Function
 
@@ -307,8 +307,7 @@ Public Class Sesion
                     Using rd = cmd.ExecuteReader()
                         rd.Read()
                         For k = 0 To salidas.Count - 1
-                            Dim p = ps(salidas(k))
-                            t.ValorRetorno(salidas(k), p.Tipo, rd.GetValue(k))
+                            t.ValorRetorno(salidas(k), ps(salidas(k)).Tipo, rd.GetValue(k))
                         Next
                     End Using
                 End Using
